@@ -1,0 +1,53 @@
+Partial Class FormReportOptions
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents tcReportOptions As DevComponents.DotNetBar.TabControl
+    Friend WithEvents tcpReportName As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents lstReportList As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents colImage As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colReportName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents tiReportName As DevComponents.DotNetBar.TabItem
+    Friend WithEvents tcpSettings As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents tiSettings As DevComponents.DotNetBar.TabItem
+    Friend WithEvents ImageListReports As System.Windows.Forms.ImageList
+    Friend WithEvents DoubleBufferedTableLayoutPanel1 As Urlaubsmanager4.DoubleBufferedTableLayoutPanel
+    Friend WithEvents flpButtons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnClose As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnPrint As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents DoubleBufferedTableLayoutPanel2 As Urlaubsmanager4.DoubleBufferedTableLayoutPanel
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblImage As System.Windows.Forms.Label
+    Friend WithEvents lblReportName As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lstEmployees As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents colName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colOrgUnit As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FlowLayoutPanel3 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnDeleteUser As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnOpenEmployeeList As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnSaveEmployeeList As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnAddUser As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents dtiFrom As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents lblUntil As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiUntil As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents lblDeadline As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiDeadLine As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents cboReportYear As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblReportYear As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnContinue As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cboOrgUnits As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents TabControlPanel1 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents tiSelectionSettings As DevComponents.DotNetBar.TabItem
+    Friend WithEvents rbtnPlanned As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents rbtnCancelled As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents rbtnDismissed As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents rbtnApproved As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents rbtnRequested As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents rbtnAll As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblSelectionUntil As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiSelectionTo As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents dtiSelectionFrom As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents LinkLblEmployee As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLblOrgUnit As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkStatus As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class

@@ -1,0 +1,56 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormSetCalendarEntry
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Wird vom Windows Form-Designer benötigt.
+    Private components As System.ComponentModel.IContainer
+
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
+    'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormSetCalendarEntry))
+        Me.pnlSetCalendarEntry = New Urlaubsmanager4.PanelSetCalendarEntry()
+        Me.SuspendLayout()
+        '
+        'pnlSetCalendarEntry
+        '
+        resources.ApplyResources(Me.pnlSetCalendarEntry, "pnlSetCalendarEntry")
+        Me.pnlSetCalendarEntry.BackColor = System.Drawing.Color.Transparent
+        Me.pnlSetCalendarEntry.CalEntry = Nothing
+        Me.pnlSetCalendarEntry.DisableAbsenceSelection = False
+        Me.pnlSetCalendarEntry.Name = "pnlSetCalendarEntry"
+        Me.pnlSetCalendarEntry.Serial = Nothing
+        Me.pnlSetCalendarEntry.Users = Nothing
+        '
+        'FormSetCalendarEntry
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.pnlSetCalendarEntry)
+        Me.DoubleBuffered = True
+        Me.EnableGlass = False
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FormSetCalendarEntry"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents pnlSetCalendarEntry As Urlaubsmanager4.PanelSetCalendarEntry
+
+End Class

@@ -1,0 +1,22 @@
+Option Explicit On
+Option Strict On
+Option Infer On
+Public Class NomLabel
+    Inherits Label
+
+    Private _color As System.Drawing.Color = Drawing.Color.Transparent
+
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, _color, ButtonBorderStyle.Solid)
+        MyBase.OnPaint(e)
+    End Sub
+
+    Public Property CustomBorderColor() As System.Drawing.Color
+        Get
+            Return _color
+        End Get
+        Set(ByVal value As System.Drawing.Color)
+            _color = value
+        End Set
+    End Property
+End Class

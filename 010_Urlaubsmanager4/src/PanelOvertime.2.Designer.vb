@@ -1,0 +1,55 @@
+Partial Class PanelOvertime
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents TabCtlOvertime As DevComponents.DotNetBar.TabControl
+    Friend WithEvents tcpManageOvertime As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents tlpManageOvertime As DoubleBufferedTableLayoutPanel
+    Friend WithEvents tiManageOvertime As DevComponents.DotNetBar.TabItem
+    Friend WithEvents flpOvertimeDefaultButtons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnClose As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents organisationTreeview As PanelOrganisationalUnits
+    Friend WithEvents grpUserList As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents lstOvertimeUser As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents colMade As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colTaken As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colAvaliable As System.Windows.Forms.ColumnHeader
+    Friend WithEvents grpReports As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents tlpReportButtons As DoubleBufferedTableLayoutPanel
+    Friend WithEvents btnPrintOvertimeListing As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents tlpOvertimeBasic As DoubleBufferedTableLayoutPanel
+    Friend WithEvents colFirstName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colSurname As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colOrgUnit As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colUID As System.Windows.Forms.ColumnHeader
+    Friend WithEvents imglUserList As System.Windows.Forms.ImageList
+    Friend WithEvents dtiRangeUntil As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents lblUntil As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiSelRangeFrom As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents grpOvertimeMade As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents tlpOvertimeMade As DoubleBufferedTableLayoutPanel
+    Friend WithEvents lstOvertimeMade As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents ColOvertimeMadeHours As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColOvertimeMadeChangeDate As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColOverTimeMadeWhen As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColOverTimeMadeStatus As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnOverTimeMadeProperties As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents tlpOvertimeTaken As DoubleBufferedTableLayoutPanel
+    Friend WithEvents grpAnnualOverview As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents tlpAnnualOverview As DoubleBufferedTableLayoutPanel
+    Friend WithEvents lblYear As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cboYear As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btnRefresh As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents grpManualRecording As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents DoubleBufferedTableLayoutPanel1 As DoubleBufferedTableLayoutPanel
+    Friend WithEvents lstManOvertime As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents btnAddOvertime As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnManualEntryEdit As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnManualEntryRemove As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents grpOvertimeTaken As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents grpAddEditOvertime As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents tlpAddEditOvertime As DoubleBufferedTableLayoutPanel
+    Friend WithEvents lblHoursOfOvertime As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblComment As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiManualDate As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents txtComment As DevComponents.DotNetBar.Controls.TextBoxX
+End Class
