@@ -53,7 +53,7 @@ namespace Evrolor.Common
         [Description("DISABLE_AUTOMATIC_UPDATES")]
         DISABLE_AUTOMATIC_UPDATES = 18,
         /// <summary>
-        /// The numeric values run without gaps from 0 to 63. New settings should take the next free
+        /// The numeric values run without gaps from 0 to 64. New settings should take the next free
         /// number rather than reuse one.
         /// </summary>
         [Description("GLOBAL_SYNCHRONIZATION")]
@@ -156,6 +156,8 @@ namespace Evrolor.Common
         [Description("PERSONAL_STRENGTH_CALCAPP")]
         PERSONAL_STRENGTH_CALCAPP = 62,
         [Description("PERSONAL_STRENGTH_HALFDAYS")]
-        PERSONAL_STRENGTH_HALFDAYS = 63
+        PERSONAL_STRENGTH_HALFDAYS = 63,
+        [Description("HISTORIZE_WORKTIMES")]
+        HISTORIZE_WORKTIMES = 64
     }
 }

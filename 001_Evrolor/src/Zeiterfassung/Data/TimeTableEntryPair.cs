@@ -2,7 +2,6 @@ using System;
 using System.Linq;
 using System.Runtime.Serialization;
 using Evrolor.Common;
-using Evrolor.Zeiterfassung.Common;
 
 namespace Evrolor.Zeiterfassung.Data
 {

@@ -1,5 +1,4 @@
 using System;
-using Evrolor.Kalkulationsprogramm.Data.Basis;
 
 namespace Evrolor.Zeiterfassung.Data
 {

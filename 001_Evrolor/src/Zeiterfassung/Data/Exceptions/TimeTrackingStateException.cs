@@ -1,7 +1,6 @@
 using System;
 using System.Runtime.Serialization;
 using Evrolor.Zeiterfassung.Data;
-using Evrolor.Kalkulationsprogramm.Data.Basis;
 using Evrolor.Zeiterfassung.Data.Overtime;
 
 

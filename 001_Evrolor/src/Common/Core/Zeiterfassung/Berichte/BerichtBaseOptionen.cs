@@ -3,11 +3,7 @@ using System.Collections.Generic;
 using Evrolor.Common;
 using Evrolor.Common.Utils;
 using Evrolor.Common.Utils.Option;
-using EvroLor.Core.Zeiterfassung.Globals.Berichte;
-using EvroLor.Core.Zeiterfassung.Utils;
 using Evrolor.Zeiterfassung.Data;
-using EvroLor.Zeiterfassung.Data.Optionen;
-using UserManagement.BusinessLogic.Managers;
 
 
 namespace Evrolor.Common.Core.Zeiterfassung.Berichte
