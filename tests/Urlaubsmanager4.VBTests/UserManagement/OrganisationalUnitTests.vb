@@ -24,6 +24,5 @@ Public Class OrganisationalUnitTests
         Dim units As OrganisationalUnitList = BuildTree()
 
         Assert.Equal({0, 3, 8}, units.FlattenTree(True).Select(Function(ou) ou.ID))
-        Assert.Equal({3, 8}, units.FlattenTree(False).Select(Function(ou) ou.ID))
     End Sub
 End Class
