@@ -1,0 +1,250 @@
+// Stand-in for DevComponents DotNetBar's editors (namespaces DevComponents.Editors and
+// DevComponents.Editors.DateTimeAdv): the combo box entry and the date input, which builds on the
+// Windows Forms date picker and adds the empty value (DateTime.MinValue) of the original.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using DevComponents.DotNetBar;
+
+namespace DevComponents.Editors
+{
+    public enum eDateTimePickerFormat { Long, Short, ShortTime, LongTime, Custom }
+
+    /// <summary>An entry of a combo box: a text with a value.</summary>
+    [DesignTimeVisible(false), ToolboxItem(false)]
+    public class ComboItem : Component
+    {
+        public ComboItem() { }
+        public ComboItem(string text) { Text = text; }
+        public ComboItem(string text, Color foreColor) { Text = text; ForeColor = foreColor; }
+
+        public string Text { get; set; } = "";
+        public object Value { get; set; }
+        public object Tag { get; set; }
+        public string Name { get; set; } = "";
+        public Image Image { get; set; }
+        public int ImageIndex { get; set; } = -1;
+        public Color ForeColor { get; set; } = Color.Empty;
+        public Font FontStyle { get; set; }
+
+        public override string ToString() { return Text; }
+    }
+}
+
+namespace DevComponents.Editors.DateTimeAdv
+{
+    public enum eDateTimeSelectorVisibility { DateSelector, TimeSelector, Both }
+
+    /// <summary>The settings of the calendar that a date input opens.</summary>
+    public class MonthCalendarItem
+    {
+        public DateTime[] AnnuallyMarkedDates { get; set; } = new DateTime[0];
+        public DateTime[] MarkedDates { get; set; } = new DateTime[0];
+        public DateTime[] MonthlyMarkedDates { get; set; } = new DateTime[0];
+        public DayOfWeek[] WeeklyMarkedDays { get; set; } = new DayOfWeek[0];
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+        public ElementStyle CommandsBackgroundStyle { get; } = new ElementStyle();
+        public ElementStyle NavigationBackgroundStyle { get; } = new ElementStyle();
+        public Size CalendarDimensions { get; set; } = new Size(1, 1);
+        public string Category { get; set; }
+        public object CommandParameter { get; set; }
+        public string[] DayNames { get; set; }
+        public string Description { get; set; }
+        public string Text { get; set; }
+        public string Tooltip { get; set; }
+        public object Tag { get; set; }
+        public DateTime DisplayMonth { get; set; } = DateTime.Today;
+        public DayOfWeek FirstDayOfWeek { get; set; } = DayOfWeek.Monday;
+        public DateTime MinDate { get; set; } = DateTimePicker.MinimumDateTime;
+        public DateTime MaxDate { get; set; } = DateTimePicker.MaximumDateTime;
+        public bool ClearButtonVisible { get; set; }
+        public bool TodayButtonVisible { get; set; }
+    }
+
+    /// <summary>A date input; DateTime.MinValue stands for "no date" where AllowEmptyState is set.</summary>
+    public class DateTimeInput : DateTimePicker, ISupportInitialize
+    {
+        private bool _empty = true;
+        private bool _allowEmptyState = true;
+        private bool _internal;
+        private bool _raising;
+        private eDateTimePickerFormat _format = eDateTimePickerFormat.Short;
+        private string _customFormat;
+
+        public DateTimeInput()
+        {
+            base.Format = DateTimePickerFormat.Short;
+            var menu = new ContextMenuStrip();
+            menu.Opening += (s, e) =>
+            {
+                menu.Items.Clear();
+                if (MonthCalendar.TodayButtonVisible || !AllowEmptyState)
+                    menu.Items.Add(Localize(LocalizationKeys.MonthCalendarTodayButtonText, "Today"), null, (s2, e2) => Value = DateTime.Today);
+                if (AllowEmptyState && (MonthCalendar.ClearButtonVisible || ButtonClear.Visible))
+                    menu.Items.Add(Localize(LocalizationKeys.MonthCalendarClearButtonText, "Clear"), null, (s2, e2) => Value = DateTime.MinValue);
+                e.Cancel = menu.Items.Count == 0;
+            };
+            ContextMenuStrip = menu;
+            ShowFormat();
+        }
+
+        /// <summary>Whether the input may be empty; a new input starts empty while this is set.</summary>
+        public bool AllowEmptyState
+        {
+            get { return _allowEmptyState; }
+            set
+            {
+                _allowEmptyState = value;
+                if (!value && _empty) { _empty = false; ShowFormat(); }
+            }
+        }
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+        public InputButtonSettings ButtonClear { get; } = new InputButtonSettings();
+        public InputButtonSettings ButtonCustom { get; } = new InputButtonSettings();
+        public InputButtonSettings ButtonCustom2 { get; } = new InputButtonSettings();
+        public InputButtonSettings ButtonDropDown { get; } = new InputButtonSettings { Visible = true };
+        public InputButtonSettings ButtonFreeText { get; } = new InputButtonSettings();
+        public eDateTimeSelectorVisibility DateTimeSelectorVisibility { get; set; }
+        public MonthCalendarItem MonthCalendar { get; } = new MonthCalendarItem();
+        public eDotNetBarStyle Style { get; set; }
+        public bool IsPopupCalendarOpen { get; set; }
+
+        public event EventHandler<LocalizeEventArgs> LocalizeString;
+
+        public void BeginInit() { }
+        public void EndInit() { }
+
+        private string Localize(string key, string text)
+        {
+            var e = new LocalizeEventArgs(key, text);
+            LocalizeString?.Invoke(this, e);
+            return e.Handled ? e.LocalizedValue : text;
+        }
+
+        public bool IsEmpty { get { return _empty; } }
+
+        /// <summary>The date; DateTime.MinValue when empty.</summary>
+        public new DateTime Value
+        {
+            get { return _empty ? DateTime.MinValue : base.Value; }
+            set
+            {
+                if (value == DateTime.MinValue)
+                {
+                    if (_empty) return;
+                    _empty = true;
+                    ShowFormat();
+                    RaiseValueChanged();
+                    return;
+                }
+                bool wasEmpty = _empty;
+                _empty = false;
+                if (value < MinDate) value = MinDate;
+                if (value > MaxDate) value = MaxDate;
+                ShowFormat();
+                if (base.Value != value) base.Value = value;
+                else if (wasEmpty) RaiseValueChanged();
+            }
+        }
+
+        /// <summary>Empties the input without raising ValueChanged, so that picking the same date again raises it.</summary>
+        public void ResetValue()
+        {
+            _empty = true;
+            ShowFormat();
+        }
+
+        private void RaiseValueChanged()
+        {
+            _raising = true;
+            try { OnValueChanged(EventArgs.Empty); } finally { _raising = false; }
+        }
+
+        /// <summary>The date as an object; null when empty.</summary>
+        public object ValueObject
+        {
+            get { return _empty ? null : (object)base.Value; }
+            set { Value = value == null ? DateTime.MinValue : Convert.ToDateTime(value); }
+        }
+
+        public new DateTime MinDate
+        {
+            get { return base.MinDate; }
+            set { _internal = true; try { base.MinDate = value; } finally { _internal = false; } }
+        }
+
+        public new DateTime MaxDate
+        {
+            get { return base.MaxDate; }
+            set { _internal = true; try { base.MaxDate = value; } finally { _internal = false; } }
+        }
+
+        public new eDateTimePickerFormat Format
+        {
+            get { return _format; }
+            set { _format = value; ShowFormat(); }
+        }
+
+        public new string CustomFormat
+        {
+            get { return _customFormat; }
+            set { _customFormat = value; ShowFormat(); }
+        }
+
+        /// <summary>Shows the chosen format, or a blank text while the value is empty.</summary>
+        private void ShowFormat()
+        {
+            _internal = true;
+            try
+            {
+                if (_empty) { base.Format = DateTimePickerFormat.Custom; base.CustomFormat = " "; return; }
+                switch (_format)
+                {
+                    case eDateTimePickerFormat.Long: base.Format = DateTimePickerFormat.Long; break;
+                    case eDateTimePickerFormat.ShortTime:
+                    case eDateTimePickerFormat.LongTime: base.Format = DateTimePickerFormat.Time; break;
+                    case eDateTimePickerFormat.Custom: base.Format = DateTimePickerFormat.Custom; base.CustomFormat = _customFormat; break;
+                    default: base.Format = DateTimePickerFormat.Short; break;
+                }
+            }
+            finally { _internal = false; }
+        }
+
+        protected override void OnValueChanged(EventArgs eventargs)
+        {
+            if (_internal) return;
+            if (_empty && !_raising)
+            {
+                // the user picked a date in the empty input
+                _empty = false;
+                ShowFormat();
+            }
+            base.OnValueChanged(eventargs);
+        }
+
+        protected override void OnDropDown(EventArgs eventargs)
+        {
+            IsPopupCalendarOpen = true;
+            base.OnDropDown(eventargs);
+        }
+
+        protected override void OnCloseUp(EventArgs eventargs)
+        {
+            IsPopupCalendarOpen = false;
+            if (_empty) Value = base.Value;
+            base.OnCloseUp(eventargs);
+        }
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            if (AllowEmptyState && (e.KeyCode == Keys.Delete || e.KeyCode == Keys.Back))
+            {
+                Value = DateTime.MinValue;
+                e.Handled = true;
+                return;
+            }
+            base.OnKeyDown(e);
+        }
+    }
+}

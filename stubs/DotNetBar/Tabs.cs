@@ -1,0 +1,272 @@
+// Stand-in for DevComponents DotNetBar: the tab controls. Both build on the Windows Forms tab
+// control: each tab item's panel is a tab page, so a click on a tab shows its panel.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+
+namespace DevComponents.DotNetBar
+{
+    /// <summary>What the tab controls need of their tab items.</summary>
+    internal interface ITabItem
+    {
+        string Text { get; }
+        bool Visible { get; }
+        Control AttachedControl { get; }
+        void OnTabClick();
+        void OnTabSelected();
+    }
+
+    /// <summary>A Windows Forms tab control whose pages follow a list of tab items.</summary>
+    public abstract class ItemTabControl : System.Windows.Forms.TabControl, ISupportInitialize
+    {
+        private int _pendingIndex = -1;
+        private bool _initializing;
+
+        internal abstract IList<ITabItem> TabItems { get; }
+
+        public void BeginInit() { _initializing = true; }
+        public void EndInit() { _initializing = false; RefreshPages(); }
+
+        /// <summary>Shows the pages of the visible tab items, in their order.</summary>
+        internal void RefreshPages()
+        {
+            if (_initializing) return;
+            var selected = base.SelectedTab;
+            var wanted = TabItems.Where(t => t.Visible && t.AttachedControl is TabPage).Select(t => (TabPage)t.AttachedControl).ToList();
+            foreach (var page in TabPages.Cast<TabPage>().ToList())
+                if (!wanted.Contains(page)) TabPages.Remove(page);
+            for (int i = 0; i < wanted.Count; i++)
+            {
+                if (i < TabPages.Count && TabPages[i] == wanted[i]) continue;
+                if (TabPages.Contains(wanted[i])) TabPages.Remove(wanted[i]);
+                TabPages.Insert(i, wanted[i]);
+            }
+            foreach (var t in TabItems) if (t.AttachedControl is TabPage p) p.Text = t.Text;
+            if (_pendingIndex >= 0 && _pendingIndex < TabItems.Count && TabItems[_pendingIndex].AttachedControl is TabPage pending && TabPages.Contains(pending))
+            {
+                base.SelectedTab = pending;
+                _pendingIndex = -1;
+            }
+            else if (selected != null && TabPages.Contains(selected)) base.SelectedTab = selected;
+        }
+
+        internal ITabItem SelectedItem
+        {
+            get { var page = base.SelectedTab; return page == null ? null : TabItems.FirstOrDefault(t => t.AttachedControl == page); }
+            set
+            {
+                if (value == null) return;
+                if (value.AttachedControl is TabPage page && TabPages.Contains(page)) base.SelectedTab = page;
+                else _pendingIndex = TabItems.IndexOf(value);
+            }
+        }
+
+        /// <summary>The index of the selected tab among all tab items.</summary>
+        public int SelectedTabIndex
+        {
+            get { var item = SelectedItem; return item == null ? -1 : TabItems.IndexOf(item); }
+            set
+            {
+                if (value >= 0 && value < TabItems.Count) SelectedItem = TabItems[value];
+                else _pendingIndex = value;
+            }
+        }
+
+        public event EventHandler SelectedTabChanged;
+
+        protected override void OnSelected(TabControlEventArgs e)
+        {
+            base.OnSelected(e);
+            SelectedItem?.OnTabSelected();
+            SelectedTabChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        protected override void OnMouseClick(MouseEventArgs e)
+        {
+            base.OnMouseClick(e);
+            for (int i = 0; i < TabPages.Count; i++)
+            {
+                if (!GetTabRect(i).Contains(e.Location)) continue;
+                TabItems.FirstOrDefault(t => t.AttachedControl == TabPages[i])?.OnTabClick();
+                break;
+            }
+        }
+    }
+
+    /// <summary>The tabs of a TabControl.</summary>
+    public class TabsCollection : CollectionBase
+    {
+        private readonly TabControl _owner;
+
+        internal TabsCollection(TabControl owner) { _owner = owner; }
+
+        public TabItem this[int index] { get { return (TabItem)List[index]; } }
+        public int Add(TabItem tab) { return List.Add(tab); }
+        public void Insert(int index, TabItem tab) { List.Insert(index, tab); }
+        public void Remove(TabItem tab) { List.Remove(tab); }
+        public bool Contains(TabItem tab) { return List.Contains(tab); }
+        public int IndexOf(TabItem tab) { return List.IndexOf(tab); }
+
+        protected override void OnInsertComplete(int index, object value)
+        {
+            ((TabItem)value).Parent = _owner;
+            _owner.RefreshPages();
+        }
+
+        protected override void OnRemoveComplete(int index, object value) { _owner.RefreshPages(); }
+        protected override void OnClearComplete() { _owner.RefreshPages(); }
+    }
+
+    public class TabControl : ItemTabControl
+    {
+        public TabControl() { Tabs = new TabsCollection(this); }
+
+        public TabsCollection Tabs { get; }
+        public bool CanReorderTabs { get; set; }
+        public Font SelectedTabFont { get; set; }
+        public eTabStripStyle Style { get; set; }
+        public eTabLayoutType TabLayoutType { get; set; }
+        public bool ThemeAware { get; set; }
+        public eDotNetBarStyle ColorSchemeStyle { get; set; }
+
+        internal override IList<ITabItem> TabItems { get { return Tabs.Cast<ITabItem>().ToList(); } }
+
+        public new TabItem SelectedTab
+        {
+            get { return (TabItem)SelectedItem; }
+            set { SelectedItem = value; }
+        }
+    }
+
+    /// <summary>A tab of a TabControl; its AttachedControl is the panel it shows.</summary>
+    [DesignTimeVisible(false), ToolboxItem(false)]
+    public class TabItem : Component, ITabItem
+    {
+        private string _text = "";
+        private bool _visible = true;
+        private Control _attached;
+
+        public TabItem() { }
+        public TabItem(IContainer container) { container?.Add(this); }
+
+        public string Name { get; set; } = "";
+        public object Tag { get; set; }
+        public Image Image { get; set; }
+        public Color BackColor { get; set; } = Color.Empty;
+        public Color BackColor2 { get; set; } = Color.Empty;
+        public TabControl Parent { get; internal set; }
+
+        public string Text
+        {
+            get { return _text; }
+            set { _text = value ?? ""; if (_attached is TabPage p) p.Text = _text; }
+        }
+
+        public bool Visible
+        {
+            get { return _visible; }
+            set { _visible = value; Parent?.RefreshPages(); }
+        }
+
+        public Control AttachedControl
+        {
+            get { return _attached; }
+            set { _attached = value; if (value is TabPage p) p.Text = _text; Parent?.RefreshPages(); }
+        }
+
+        public bool IsSelected { get { return Parent != null && Parent.SelectedTab == this; } }
+
+        public event EventHandler Click;
+
+        void ITabItem.OnTabClick() { Click?.Invoke(this, EventArgs.Empty); }
+        void ITabItem.OnTabSelected() { }
+    }
+
+    /// <summary>The page of a TabControl tab.</summary>
+    public class TabControlPanel : TabPage
+    {
+        public ItemStyle Style { get; } = new ItemStyle();
+        public ItemStyle StyleMouseDown { get; } = new ItemStyle();
+        public ItemStyle StyleMouseOver { get; } = new ItemStyle();
+        public eDotNetBarStyle ColorSchemeStyle { get; set; }
+        public TabItem TabItem { get; set; }
+    }
+
+    /// <summary>The close and menu boxes of a SuperTabControl's strip.</summary>
+    public class SuperTabControlBox : BaseItem
+    {
+        public BaseItem CloseBox { get; } = new BaseItem();
+        public BaseItem MenuBox { get; } = new BaseItem();
+    }
+
+    public class SuperTabControl : ItemTabControl
+    {
+        public SuperTabControl()
+        {
+            Tabs = new SubItemsCollection(this);
+            Tabs.Changed += (s, e) =>
+            {
+                foreach (var tab in Tabs.Items.OfType<SuperTabItem>()) tab.TabControl = this;
+                RefreshPages();
+            };
+        }
+
+        public SubItemsCollection Tabs { get; }
+        public SuperTabControlBox ControlBox { get; } = new SuperTabControlBox();
+        public bool ReorderTabsEnabled { get; set; }
+        public eTabStripStyle TabStyle { get; set; }
+
+        internal override IList<ITabItem> TabItems { get { return Tabs.Items.OfType<ITabItem>().ToList(); } }
+
+        public new SuperTabItem SelectedTab
+        {
+            get { return (SuperTabItem)SelectedItem; }
+            set { SelectedItem = value; }
+        }
+
+        public void RecalcLayout() { RefreshPages(); PerformLayout(); }
+    }
+
+    /// <summary>A tab of a SuperTabControl; its AttachedControl is the panel it shows.</summary>
+    public class SuperTabItem : BaseItem, ITabItem
+    {
+        private Control _attached;
+
+        public SuperTabItem()
+        {
+            TextChanged += (s, e) => { if (_attached is TabPage p) p.Text = Text; };
+        }
+
+        internal SuperTabControl TabControl { get; set; }
+        public Image Image { get; set; }
+        public bool GlobalItem { get; set; }
+
+        public Control AttachedControl
+        {
+            get { return _attached; }
+            set { _attached = value; if (value is TabPage p) p.Text = Text; TabControl?.RefreshPages(); }
+        }
+
+        public new bool Visible
+        {
+            get { return base.Visible; }
+            set { base.Visible = value; TabControl?.RefreshPages(); }
+        }
+
+        public bool IsSelected { get { return TabControl != null && TabControl.SelectedTab == this; } }
+
+        public event EventHandler GotFocus;
+
+        void ITabItem.OnTabClick() { RaiseClick(); }
+        void ITabItem.OnTabSelected() { GotFocus?.Invoke(this, EventArgs.Empty); }
+    }
+
+    public class SuperTabControlPanel : TabPage
+    {
+        public SuperTabItem TabItem { get; set; }
+    }
+}
