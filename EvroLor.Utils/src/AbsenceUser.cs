@@ -90,6 +90,31 @@ namespace EvroLor.Utils
     }
 
     /// <summary>
+    /// What a user does on a day of an availability overview: present, or absent with the entry
+    /// that makes him so.
+    /// </summary>
+    public class UserDayInformation
+    {
+        public AbsenceUser User { get; set; }
+        public CalendarEntry CalEntry { get; set; }
+        public bool IsAbsent { get; set; }
+        public string Reason { get; set; }
+        public DateTime InfoStartDate { get; set; }
+        public DateTime InfoEndDate { get; set; }
+    }
+
+    public class UserDayInformationList : List<UserDayInformation>
+    {
+    }
+
+    /// <summary>
+    /// An observable collection, as the user list panel shows it.
+    /// </summary>
+    public class RangedObservableCollection<T> : System.Collections.ObjectModel.ObservableCollection<T>
+    {
+    }
+
+    /// <summary>
     /// An organisational unit with its leave settings: colours, staffing limits, overtime
     /// limits, working days, date lists and Exchange calendar.
     /// </summary>
@@ -103,6 +128,12 @@ namespace EvroLor.Utils
             ExchangeCalendar = string.Empty;
         }
 
+        public AbsenceOrganisationalUnit(int id, string name) : this()
+        {
+            ID = id;
+            Name = name;
+        }
+
         public int ForeColor { get; set; }
         public int BackColor { get; set; }
         public int MinPresentPersons { get; set; }
@@ -114,9 +145,31 @@ namespace EvroLor.Utils
         public string ExchangeCalendar { get; set; }
 
         /// <summary>
-        /// Level of the logged-in user in this unit: 0 none, 1 assistant, 2 leader (User.LVL_*).
+        /// Level of the logged-in user in this unit (OrgUnitLevel).
         /// </summary>
         public int OrgUnitLevelOfLoggedUser { get; set; }
+    }
+
+    /// <summary>
+    /// Rank of a user in an organisational unit, as User.LVL_STANDARD, LVL_ASSISTANT and
+    /// LVL_LEADER count it.
+    /// </summary>
+    public static class OrgUnitLevel
+    {
+        public const int EMPLOYEE = User.LVL_STANDARD;
+        public const int ASSISTANT = User.LVL_ASSISTANT;
+        public const int EMPLOYER = User.LVL_LEADER;
+    }
+
+    /// <summary>
+    /// The values that User.OrgUnitLevel is set to when a unit's leaders and assistants change;
+    /// a member who is neither counts as an external employee of the unit.
+    /// </summary>
+    public enum OrgUnitLevels
+    {
+        ExternalEmployee = User.LVL_STANDARD,
+        Assistant = User.LVL_ASSISTANT,
+        Leader = User.LVL_LEADER
     }
 
     /// <summary>
@@ -125,13 +178,13 @@ namespace EvroLor.Utils
     [Serializable]
     public class UserLevelAssignment
     {
-        public UserLevelAssignment(User assignmentUser, OrganisationalUnit assignedUnit)
+        public UserLevelAssignment(AbsenceUser assignmentUser, OrganisationalUnit assignedUnit)
         {
             AssignmentUser = assignmentUser;
             AssignedUnit = assignedUnit;
         }
 
-        public User AssignmentUser { get; set; }
+        public AbsenceUser AssignmentUser { get; set; }
         public OrganisationalUnit AssignedUnit { get; set; }
     }
 

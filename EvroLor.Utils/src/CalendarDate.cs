@@ -241,5 +241,18 @@ namespace EvroLor.Utils
     [Serializable]
     public class DateListCollection : List<Datelist>
     {
+        /// <summary>
+        /// The lists with all their children, each parent before its children.
+        /// </summary>
+        public DateListCollection GetAllDateListsRecursive()
+        {
+            DateListCollection all = new DateListCollection();
+            foreach (Datelist dl in this)
+            {
+                all.Add(dl);
+                all.AddRange(dl.Children.GetAllDateListsRecursive());
+            }
+            return all;
+        }
     }
 }
