@@ -56,6 +56,26 @@ namespace EvroLor.Utils
         public CalendarDateList ActualRegionHolidays { get; set; }
         public DateListCollection ActualProjects { get; set; }
 
+        public decimal ActualAnnualLeaveInDays
+        {
+            get { return ActualCalendarEntries.SpareLeaveInDays; }
+        }
+
+        public decimal ActualOvertimeInHoursMade
+        {
+            get { return ActualCalendarEntries.OvertimeMadeInHours; }
+        }
+
+        public decimal ActualOvertimeInHoursTaken
+        {
+            get { return ActualCalendarEntries.OvertimeTakenInHours; }
+        }
+
+        public decimal ActualTotalOvertimeInHours
+        {
+            get { return ActualCalendarEntries.TotalOvertimeInHours; }
+        }
+
         public bool IsWorkDay(DayOfWeek day)
         {
             return WorkDays != null && WorkDays.WeekDays.Contains(day);

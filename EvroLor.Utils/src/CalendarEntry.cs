@@ -66,6 +66,16 @@ namespace EvroLor.Utils
         /// </summary>
         public DateTime EntryTimeStamp { get; set; }
 
+        /// <summary>
+        /// Type of the entry that this one lies within (a sickness around a leave day ...).
+        /// </summary>
+        public CalendarEntryType SubAbsenceOf { get; set; }
+
+        /// <summary>
+        /// The entry may be reported as an indisposition of the entry it lies within.
+        /// </summary>
+        public bool CanBeReportedAsIndisposition { get; set; }
+
         public DateTime EntryStart
         {
             get { return _entryStart; }
@@ -296,17 +306,101 @@ namespace EvroLor.Utils
         }
     }
 
+    /// <summary>
+    /// Entries of a user with, for a leave year, the figures of his leave account: annual
+    /// (spare), special and carried leave, its expiry, and paid-out leave. The taken, requested
+    /// and remaining leave follow from the entries of the list.
+    /// </summary>
     [Serializable]
     public class CalendarEntryList : List<CalendarEntry>
     {
         public CalendarEntryList()
         {
             CalendarDates = new List<CalendarDate>();
+            LeaveExpiration = new DateTime(2200, 1, 1);
         }
 
-        public CalendarEntryList(IEnumerable<CalendarEntry> entries) : base(entries)
+        public CalendarEntryList(IEnumerable<CalendarEntry> entries) : this()
         {
-            CalendarDates = new List<CalendarDate>();
+            AddRange(entries);
+        }
+
+        /// <summary>
+        /// Annual leave of the year in days.
+        /// </summary>
+        public decimal SpareLeaveInDays { get; set; }
+
+        /// <summary>
+        /// Special leave granted for the year in days.
+        /// </summary>
+        public decimal ExtraLeaveInDays { get; set; }
+
+        /// <summary>
+        /// Leave carried over from the previous year in days.
+        /// </summary>
+        public decimal LeaveOfPrevYearInDays { get; set; }
+
+        /// <summary>
+        /// Date on which carried leave expires; 2200-01-01 for never.
+        /// </summary>
+        public DateTime LeaveExpiration { get; set; }
+
+        /// <summary>
+        /// Leave paid out instead of taken, in days.
+        /// </summary>
+        public decimal LeavePaidInDays { get; set; }
+
+        private decimal Charge(string calClass, Func<CalendarEntry, bool> state, DateTime? before = null)
+        {
+            return this.Where(ce => ce.Type != null && ce.Type.CalClass == calClass && state(ce) && (before == null || ce.EntryStart < before))
+                       .Sum(ce => ce.TotalChargeValueInDays);
+        }
+
+        /// <summary>
+        /// Days of approved leave.
+        /// </summary>
+        public decimal TotalLeaveChargeInDaysApproved
+        {
+            get { return -Charge("LEAVESUB_ABSENCE", ce => ce.IsCompleted); }
+        }
+
+        /// <summary>
+        /// Days of leave requested and not decided yet.
+        /// </summary>
+        public decimal LeaveInDaysApplied
+        {
+            get { return -Charge("LEAVESUB_ABSENCE", ce => ce.IsPending); }
+        }
+
+        /// <summary>
+        /// Days that approved leave modifications add to the account.
+        /// </summary>
+        public decimal SpecialLeaveInDaysApproved
+        {
+            get { return Charge("LEAVEMOD_PRESENCE", ce => ce.IsCompleted); }
+        }
+
+        /// <summary>
+        /// Carried leave not taken before it expired.
+        /// </summary>
+        public decimal ExpiredLeaveInDays
+        {
+            get { return Math.Max(0, LeaveOfPrevYearInDays + Charge("LEAVESUB_ABSENCE", ce => ce.IsCompleted, LeaveExpiration)); }
+        }
+
+        /// <summary>
+        /// Leave of the year still to take: annual, special and modified leave less what is
+        /// taken (and requested, when applications count) and paid out. Until the carried leave
+        /// expires it is not included; after, the part of it that was taken is given back.
+        /// </summary>
+        public decimal GetRemainingLeaveInDays(bool includeApplications)
+        {
+            decimal remaining = SpareLeaveInDays + ExtraLeaveInDays + SpecialLeaveInDaysApproved - TotalLeaveChargeInDaysApproved - LeavePaidInDays;
+            if (includeApplications)
+                remaining -= LeaveInDaysApplied;
+            if (DateTime.Now >= LeaveExpiration)
+                remaining += LeaveOfPrevYearInDays - ExpiredLeaveInDays;
+            return remaining;
         }
 
         /// <summary>

@@ -45,6 +45,34 @@ namespace Urlaubsmanager4.Tests.Utils
             Assert.Equal(4m, entry.TotalLengthInDays);
         }
 
+        [Fact]
+        public void LeaveAccountGivesBackTakenCarriedLeaveOnceItExpired()
+        {
+            var user = Worker();
+            // 2 to 4 March (3 days) before the carried leave expires on 9 March, 9 to 12 March
+            // (4 days) after, and a request for 16 and 17 March.
+            var taken1 = Leave(user, Monday, Monday.AddDays(2));
+            var taken2 = Leave(user, Monday.AddDays(7), Monday.AddDays(10));
+            var requested = Leave(user, Monday.AddDays(14), Monday.AddDays(15));
+            taken1.ActualStatus = taken2.ActualStatus = "APPROVAL";
+            requested.ActualStatus = "APPLICATION";
+            var account = new CalendarEntryList { taken1, taken2, requested };
+            account.SpareLeaveInDays = 30;
+            account.ExtraLeaveInDays = 2;
+            account.LeavePaidInDays = 1;
+            account.LeaveOfPrevYearInDays = 5;
+            account.LeaveExpiration = Monday.AddDays(7);
+
+            Assert.Equal(7m, account.TotalLeaveChargeInDaysApproved);
+            Assert.Equal(2m, account.LeaveInDaysApplied);
+            Assert.Equal(2m, account.ExpiredLeaveInDays);
+            Assert.Equal(27m, account.GetRemainingLeaveInDays(false));
+            Assert.Equal(25m, account.GetRemainingLeaveInDays(true));
+
+            account.LeaveExpiration = new DateTime(2200, 1, 1);
+            Assert.Equal(24m, account.GetRemainingLeaveInDays(false));
+        }
+
         [Theory]
         [InlineData("CREATE", false, false, false)]
         [InlineData("APPLICATION", true, false, false)]
