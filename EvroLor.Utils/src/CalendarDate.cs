@@ -155,13 +155,17 @@ namespace EvroLor.Utils
         public CalendarDate EndDate { get; set; }
     }
 
+    /// <summary>
+    /// DateList.dateListTypeID: 1 holidays of a country or region, 2 date bar, the others date
+    /// bars of their origin.
+    /// </summary>
     public enum DateListType
     {
         DEFAULT = 0,
         RegionCalendar = 1,
-        USER = 2,
-        Project = 3,
-        Datebar = 4,
+        Datebar = 2,
+        USER = 3,
+        Project = 4,
         QUARTER_DATELIST = 5,
         CalExtern = 6
     }
