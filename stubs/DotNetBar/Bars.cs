@@ -236,7 +236,7 @@ namespace DevComponents.DotNetBar
                     Height = _strip.PreferredSize.Height;
                 }
                 else if (_expandedHeight > 0) Height = _expandedHeight;
-                PerformLayout();
+                ArrangeParts();
             }
         }
 
@@ -298,7 +298,7 @@ namespace DevComponents.DotNetBar
                 var first = Items.Items.OfType<RibbonTabItem>().FirstOrDefault(t => t.Visible);
                 if (first != null) first.Checked = true;
             }
-            PerformLayout();
+            ArrangeParts();
         }
 
         private void Item_StructureChanged(object sender, EventArgs e) { Rebuild(); }
@@ -312,7 +312,7 @@ namespace DevComponents.DotNetBar
                     if (other != tab && other.Checked) other.Checked = false;
                 if (!Expanded) Expanded = true;
             }
-            PerformLayout();
+            ArrangeParts();
         }
 
         protected override void OnHandleCreated(EventArgs e)
@@ -325,6 +325,18 @@ namespace DevComponents.DotNetBar
         {
             if (IsHandleCreated) BuildIfDirty();
             base.OnLayout(levent);
+            ArrangeParts();
+        }
+
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            ArrangeParts();
+        }
+
+        /// <summary>Puts the tab strip on top and the selected tab's panel under it.</summary>
+        private void ArrangeParts()
+        {
             int stripHeight = _strip.PreferredSize.Height;
             _strip.Bounds = new Rectangle(0, 0, Width, stripHeight);
             var selected = SelectedRibbonTabItem;

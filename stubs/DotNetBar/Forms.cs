@@ -109,7 +109,7 @@ namespace DevComponents.DotNetBar
         public string FinishButtonText { get { return _finish.Text; } set { _finish.Text = value; } }
         public string CancelButtonText { get { return _cancel.Text; } set { _cancel.Text = value; } }
         public string HelpButtonText { get { return _help.Text; } set { _help.Text = value; } }
-        public bool HelpButtonVisible { get { return _help.Visible; } set { _help.Visible = value; PerformLayout(); } }
+        public bool HelpButtonVisible { get { return _help.Visible; } set { _help.Visible = value; ArrangeParts(); } }
         public int BackButtonTabIndex { get { return _back.TabIndex; } set { _back.TabIndex = value; } }
         public int NextButtonTabIndex { get { return _next.TabIndex; } set { _next.TabIndex = value; } }
         public int FinishButtonTabIndex { get { return _finish.TabIndex; } set { _finish.TabIndex = value; } }
@@ -131,7 +131,7 @@ namespace DevComponents.DotNetBar
                 _selected = value;
                 foreach (WizardPage p in WizardPages) p.Visible = p == value;
                 UpdateButtons();
-                PerformLayout();
+                ArrangeParts();
                 Invalidate();
                 value.OnDisplayed();
                 WizardPageChanged?.Invoke(this, EventArgs.Empty);
@@ -150,6 +150,7 @@ namespace DevComponents.DotNetBar
             if (_selected == null) SelectedPage = page;
             else page.Visible = false;
             UpdateButtons();
+            ArrangeParts();
         }
 
         internal void PageRemoved(WizardPage page)
@@ -196,15 +197,35 @@ namespace DevComponents.DotNetBar
             _next.Enabled = State(page?.NextButtonEnabled ?? eWizardButtonState.Auto, index >= 0 && index < last);
             _finish.Enabled = State(page?.FinishButtonEnabled ?? eWizardButtonState.Auto, index == last);
             _cancel.Enabled = State(page?.CancelButtonEnabled ?? eWizardButtonState.Auto, true);
+            foreach (var b in new[] { _back, _next, _finish, _cancel }) b.ForeColor = b.Enabled ? SystemColors.ControlText : SystemColors.GrayText;
         }
 
         protected override void OnLayout(LayoutEventArgs levent)
         {
             base.OnLayout(levent);
+            ArrangeParts();
+        }
+
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            ArrangeParts();
+        }
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            ArrangeParts();
+        }
+
+        /// <summary>Puts the pages between header and footer and the buttons into the footer.</summary>
+        private void ArrangeParts()
+        {
             var pageBounds = new Rectangle(0, HeaderHeight, Width, Math.Max(0, Height - HeaderHeight - FooterHeight));
             foreach (WizardPage p in WizardPages)
             {
                 p.Dock = DockStyle.None;
+                p.Anchor = AnchorStyles.Top | AnchorStyles.Left;
                 p.Bounds = pageBounds;
             }
             int x = Width - 8, y = Height - FooterHeight + (FooterHeight - 23) / 2;
