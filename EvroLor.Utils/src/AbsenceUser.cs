@@ -214,7 +214,7 @@ namespace EvroLor.Utils
     [Serializable]
     public class ExtendedNotificationRule
     {
-        public AbsenceUser User { get; set; }
+        public User User { get; set; }
         public OrganisationalUnit OrgUnit { get; set; }
         public CalendarEntryType Type { get; set; }
         public string Status { get; set; }
@@ -239,8 +239,8 @@ namespace EvroLor.Utils
         }
 
         public ulong ID { get; set; }
-        public AbsenceUser FromUser { get; set; }
-        public AbsenceUser ToUser { get; set; }
+        public User FromUser { get; set; }
+        public User ToUser { get; set; }
         public string Subject { get; set; }
         public string Body { get; set; }
         public DateTime MsgDate { get; set; }
@@ -285,7 +285,7 @@ namespace EvroLor.Utils
         }
 
         public AType ActionType { get; set; }
-        public AbsenceUser AssociatedUser { get; set; }
+        public User AssociatedUser { get; set; }
         public string ShortText { get; set; }
         public string LongText { get; set; }
     }

@@ -479,7 +479,7 @@ namespace EvroLor.Utils
     [Serializable]
     public class CalendarEntryChange
     {
-        public CalendarEntryChange(string changeID, string changeName, DateTime changeDate, AbsenceUser changerUser)
+        public CalendarEntryChange(string changeID, string changeName, DateTime changeDate, User changerUser)
         {
             ChangeID = changeID;
             ChangeName = changeName;
@@ -490,7 +490,7 @@ namespace EvroLor.Utils
         public string ChangeID { get; set; }
         public string ChangeName { get; set; }
         public DateTime ChangeDate { get; set; }
-        public AbsenceUser ChangerUser { get; set; }
+        public User ChangerUser { get; set; }
     }
 
     /// <summary>
