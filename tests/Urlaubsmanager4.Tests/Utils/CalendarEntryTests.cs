@@ -91,6 +91,23 @@ namespace Urlaubsmanager4.Tests.Utils
         }
 
         [Fact]
+        public void CollisionResultsCarryTheirHighestLevelAndViewsDropClosedEntries()
+        {
+            var results = new CollisionTestResults();
+            Assert.Equal(EntryCreationWarningLevel.None, results.HighestWarnLevel);
+            results.EntryCollisions.Add(new CalendarEntryCollision { CollisionLevel = EntryCreationWarningLevel.Warning });
+            results.EntryCollisions.Add(new CalendarEntryCollision { CollisionLevel = EntryCreationWarningLevel.Severe });
+            Assert.NotEqual(EntryCreationWarningLevel.None, results.HighestWarnLevel & EntryCreationWarningLevel.Severe);
+
+            var light = new CalendarEntryLight();
+            Assert.False(light.IsForView());
+            light.ActualStatus = new CalendarEntryActualStatus("APPLICATION");
+            Assert.True(light.IsForView());
+            light.ActualStatus = new CalendarEntryActualStatus("CANCELATION");
+            Assert.False(light.IsForView());
+        }
+
+        [Fact]
         public void OvertimeSumsCountMadeAndTakenButNotCancelled()
         {
             var made = new CalendarEntryType { CalClass = "OVERTIME_MADE" };

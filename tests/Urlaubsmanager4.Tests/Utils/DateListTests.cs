@@ -58,5 +58,11 @@ namespace Urlaubsmanager4.Tests.Utils
             Assert.Equal(string.Empty, cryptor.Decrypt(string.Empty));
             Assert.ThrowsAny<Exception>(() => cryptor.Decrypt("not encrypted"));
         }
+
+        [Fact]
+        public void LicenceVerifierRefusesWhatItCannotCheck()
+        {
+            Assert.False(new EvrolorRSAVerifier("no key").VerifyText("licence", "c2lnbmF0dXJl"));
+        }
     }
 }
