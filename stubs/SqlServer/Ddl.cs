@@ -54,7 +54,8 @@ namespace SqlServerStandIn
                         if (!t[1].Is("DATABASE")) return;
                         int d = t.FindIndex(x => x.Is("DISK"));
                         string db = t[2].K == TK.Var ? Values.ToText(c.Var(t[2].V)?.Value) : t[2].V;
-                        var pathToks = t.GetRange(d + 2, Math.Max(1, t.FindIndex(d + 2, x => x.Is("WITH")) is int w && w > 0 ? w - d - 2 : t.Count - d - 2));
+                        int end = t.FindIndex(d + 2, x => x.Is("WITH") || x.K == TK.Comma);
+                        var pathToks = t.GetRange(d + 2, (end < 0 ? t.Count : end) - d - 2);
                         string path = Values.ToText(c.Eval(pathToks).Value);
                         if (kind == "BACKUP") srv.Backup(db, path); else srv.Restore(db, path);
                         c.Out.Message(new TdsError(kind == "BACKUP" ? 3014 : 3014, 0, $"{kind} DATABASE successfully processed."), false);
@@ -205,7 +206,13 @@ namespace SqlServerStandIn
                     s += ty;
                     if (col.NotNull) s += " NOT NULL";
                 }
-                if (col.Default != null) s += " DEFAULT (" + new Translator(c).Translate(Lexer.Lex(col.Default)) + ")";
+                if (col.Default != null)
+                {
+                    string d = new Translator(c).Translate(Lexer.Lex(col.Default));
+                    var st = col.SqlType;
+                    if (st.Kind == SqlKind.Bit || st.IsDateLike || st.Kind == SqlKind.UniqueIdentifier) d = $"tsql_convert('{st.Name}', {d})";
+                    s += " DEFAULT (" + d + ")";
+                }
                 parts.Add(s);
             }
             foreach (var k in def.Constraints)

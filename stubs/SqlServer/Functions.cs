@@ -95,6 +95,11 @@ namespace SqlServerStandIn
                 return p == "month" ? d.ToString("MMMM", Inv) : p == "weekday" ? d.ToString("dddd", Inv) : DatePart(p, d).ToString(Inv);
             });
             Add(db, "STR", 1, a => a[0] == null ? null : Math.Round(Values.ToDouble(a[0], null)).ToString(Inv).PadLeft(10));
+            Add(db, "DATABASEPROPERTYEX", 2, a => S(a[1])?.ToLowerInvariant() switch
+            {
+                "recovery" => "SIMPLE", "status" => "ONLINE", "updateability" => "READ_WRITE", "useraccess" => "MULTI_USER",
+                "collation" => "SQL_Latin1_General_CP1_CI_AS", "version" => 904L, _ => null
+            });
             Add(db, "ASCII", 1, a => a[0] == null || S(a[0]).Length == 0 ? null : (object)(long)S(a[0])[0]);
         }
 

@@ -348,7 +348,7 @@ namespace SqlServerStandIn
                         }
                     case "IIF": return args.Count > 1 ? Infer(args[1]) ?? (args.Count > 2 ? Infer(args[2]) : null) : null;
                     case "GETDATE": case "SYSDATETIME": case "GETUTCDATE": case "EOMONTH": case "DATEFROMPARTS": return SqlType.DateTime;
-                    case "DATEADD": return args.Count == 3 ? Infer(args[2]) ?? SqlType.DateTime : SqlType.DateTime;
+                    case "DATEADD": return args.Count == 3 && Infer(args[2]) is SqlType dt && dt.IsDateLike ? dt : SqlType.DateTime;
                     case "SYSDATETIMEOFFSET": return SqlType.Parse("datetimeoffset");
                     case "NEWID": case "NEWSEQUENTIALID": return SqlType.Guid;
                     case "SCOPE_IDENTITY": case "IDENT_CURRENT": return SqlType.Identity;
