@@ -248,11 +248,17 @@ namespace EvroLor.Utils
 
         /// <summary>
         /// What the entry charges to the leave account: the counted days times the type's day
-        /// value (negative for a deduction).
+        /// value, taken off (negative) for a leave-subtracting absence.
         /// </summary>
         public decimal TotalChargeValueInDays
         {
-            get { return EntryDays.Sum(d => d.DayMultiplier) * (Type == null ? 0 : Type.DayValue); }
+            get
+            {
+                if (Type == null)
+                    return 0;
+                decimal charge = EntryDays.Sum(d => d.DayMultiplier) * Type.DayValue;
+                return Type.CalClass == "LEAVESUB_ABSENCE" ? -charge : charge;
+            }
         }
 
         /// <summary>

@@ -19,7 +19,7 @@ namespace Urlaubsmanager4.Tests.Utils
 
         private static CalendarEntry Leave(AbsenceUser user, DateTime start, DateTime end)
         {
-            var type = new CalendarEntryType { CalClass = "LEAVESUB_ABSENCE", DayTypeX = "WORK_DAY", DayValue = -1 };
+            var type = new CalendarEntryType { CalClass = "LEAVESUB_ABSENCE", DayTypeX = "WORK_DAY", DayValue = 1 };
             return new CalendarEntry(start, end, 0, type, user, "", true, null, null, 0, null, "");
         }
 
