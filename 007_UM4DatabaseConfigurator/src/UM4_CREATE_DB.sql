@@ -1212,3 +1212,60 @@ INSERT INTO TimeTableProject (timeTableProjectID, timeTableProject, timeTablePro
 GO
 
 -- AbsenceManager ---------------------------------------------------------------------------------
+
+-- Employees who must not be absent at the same time as the user.
+CREATE TABLE User_has_Exclusion (
+    userID bigint NOT NULL,
+    excludedUserID bigint NOT NULL,
+    PRIMARY KEY (userID, excludedUserID)
+)
+GO
+
+-- Exchange synchronisation: a leader's members' entries into his own calendar, the user's own
+-- entries into his unit's public calendar.
+ALTER TABLE [User] ADD membersInPersonalCalendarSync bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE [User] ADD syncOwnInPublic bit NOT NULL DEFAULT 0
+GO
+
+-- deleted: gone from the recipient's inbox; deletedBySender: gone from the sender's outbox.
+ALTER TABLE Message ADD deletedBySender bit NOT NULL DEFAULT 0
+GO
+
+-- Who is told about the entries of a type reaching a status in a unit; sendMail 0 switches a rule off.
+CREATE TABLE UserExtendedNotification (
+    userID bigint NOT NULL,
+    organisationalUnitID int NOT NULL,
+    calendarEntryTypeID int NOT NULL,
+    calendarEntryChangeTypeID nvarchar(20) NOT NULL,
+    sendMail bit NOT NULL DEFAULT 1,
+    PRIMARY KEY (userID, organisationalUnitID, calendarEntryTypeID, calendarEntryChangeTypeID)
+)
+GO
+
+CREATE TABLE Plugin (
+    pluginID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    pluginGUID nvarchar(100) NOT NULL,
+    pluginName nvarchar(255) NULL,
+    version nvarchar(50) NOT NULL,
+    pluginType int NOT NULL DEFAULT 0,
+    installCount int NOT NULL DEFAULT 0,
+    autoInstall bit NOT NULL DEFAULT 0,
+    autoUpdate bit NOT NULL DEFAULT 0,
+    description nvarchar(max) NULL,
+    urlPath nvarchar(max) NULL
+)
+GO
+
+CREATE TABLE PluginUserConfig (
+    userID bigint NOT NULL,
+    pluginGUID nvarchar(100) NOT NULL,
+    configKey nvarchar(255) NOT NULL,
+    value nvarchar(max) NULL,
+    PRIMARY KEY (userID, pluginGUID, configKey)
+)
+GO
+
+-- The database version; UpdateDatabase brings older ones up to the program's.
+INSERT INTO GlobalParameter (parameter, value) VALUES ('DB_VERSION', '1')
+GO
