@@ -395,6 +395,7 @@ namespace SqlServerStandIn
             StripHints(t);
             AddScope(t);
             MarkConcat(t);
+            DateLiterals(t);
             Top(t);
             Functions(t);
             SelectAliases(t);
@@ -458,6 +459,25 @@ namespace SqlServerStandIn
                 if (operands.Any(o => o.Count > 0 && (o.All(x => x.K == TK.Str) || Infer(o)?.Kind == SqlKind.NVarChar)))
                     foreach (int o in ops) t[o] = new Tok(TK.Op, "||");
                 i = j;
+            }
+        }
+
+        static readonly System.Text.RegularExpressions.Regex DateLiteral = new(@"^(\d{8}|\d{4}-\d{2}-\d{2})([ T]\d{1,2}:\d{2}(:\d{2}(\.\d{1,7})?)?)?$");
+        static readonly HashSet<string> Comparisons = new() { "=", "<", ">", "<=", ">=", "<>", "!=" };
+
+        /// <summary>Date strings compared with a date column are written in the stored form, so that they compare as dates.</summary>
+        void DateLiterals(List<Tok> t)
+        {
+            for (int i = 0; i < t.Count; i++)
+            {
+                if (t[i].K != TK.Str || !DateLiteral.IsMatch(t[i].V)) continue;
+                List<Tok> other = null;
+                if (i + 1 < t.Count && t[i + 1].K == TK.Op && Comparisons.Contains(t[i + 1].V)) other = t.GetRange(i + 2, OperandEnd(t, i + 2) - i - 1);
+                else if (i > 0 && t[i - 1].K == TK.Op && Comparisons.Contains(t[i - 1].V) && i > 1 && IsOperandEnd(t[i - 2])) other = t.GetRange(OperandStart(t, i - 2), i - 1 - OperandStart(t, i - 2));
+                else if (i > 1 && t[i - 1].Is("BETWEEN") && IsOperandEnd(t[i - 2])) other = t.GetRange(OperandStart(t, i - 2), i - 1 - OperandStart(t, i - 2));
+                else if (i > 3 && t[i - 1].Is("AND") && t[i - 3].Is("BETWEEN") && IsOperandEnd(t[i - 4])) other = t.GetRange(OperandStart(t, i - 4), i - 3 - OperandStart(t, i - 4));
+                if (other == null || other.Count == 0 || Infer(other) is not SqlType ty || !ty.IsDateLike) continue;
+                try { t[i] = new Tok(TK.Str, (string)Values.Convert_(ty.Kind == SqlKind.DateTimeOffset ? SqlType.DateTime : ty, t[i].V, null)); } catch (TdsError) { }
             }
         }
 

@@ -151,6 +151,11 @@ namespace SqlServerStandIn
         public static object Convert_(SqlType t, object v, int? style)
         {
             if (v == null) return null;
+            if (LooksDate(v) && (t.Kind == SqlKind.Float || t.Kind == SqlKind.Real || t.Kind == SqlKind.Decimal || t.Kind == SqlKind.Int || t.Kind == SqlKind.BigInt))
+            {
+                double days = (ToDate(v, null) - new DateTime(1900, 1, 1)).TotalDays;
+                v = t.Kind == SqlKind.Int || t.Kind == SqlKind.BigInt ? (object)(long)Math.Round(days) : days;
+            }
             switch (t.Kind)
             {
                 case SqlKind.Bit: return ToBit(v);

@@ -135,6 +135,35 @@ namespace Urlaubsmanager4.Tests.SqlServer
         }
 
         [Fact]
+        public void FailuresCarrySqlServerErrorNumbers()
+        {
+            using (var cn = Open())
+            {
+                new SqlCommand("CREATE TABLE Code (code nvarchar(10) NOT NULL PRIMARY KEY); INSERT INTO Code VALUES ('abc')", cn).ExecuteNonQuery();
+                Assert.Equal(2627, Assert.Throws<SqlException>(() => new SqlCommand("INSERT INTO Code VALUES ('ABC')", cn).ExecuteNonQuery()).Number);
+                Assert.Equal(208, Assert.Throws<SqlException>(() => new SqlCommand("SELECT * FROM NoSuchTable", cn).ExecuteNonQuery()).Number);
+            }
+            Assert.Equal(4060, Assert.Throws<SqlException>(() => new SqlConnection(_server.ConnectionStringFor("NoSuchDatabase") + ";ConnectRetryCount=0").Open()).Number);
+            Assert.Equal(18456, Assert.Throws<SqlException>(() => new SqlConnection(_server.ConnectionString.Replace("StandIn#1", "wrong")).Open()).Number);
+        }
+
+        [Fact]
+        public void RolledBackTransactionLeavesNoRows()
+        {
+            using (var cn = Open())
+            {
+                using (var tx = cn.BeginTransaction())
+                {
+                    new SqlCommand("INSERT INTO Entry (userID) VALUES (1)", cn, tx).ExecuteNonQuery();
+                    Assert.Equal(1, new SqlCommand("SELECT COUNT(*) FROM Entry", cn, tx).ExecuteScalar());
+                    tx.Rollback();
+                }
+                new SqlCommand("BEGIN TRANSACTION; INSERT INTO Entry (userID) VALUES (2); ROLLBACK TRANSACTION", cn).ExecuteNonQuery();
+                Assert.Equal(0, new SqlCommand("SELECT COUNT(*) FROM Entry", cn).ExecuteScalar());
+            }
+        }
+
+        [Fact]
         public void CreatedDatabaseIsListedBySpDatabases()
         {
             string name = _server.CreateDatabase();
