@@ -105,10 +105,23 @@ namespace DevComponents.DotNetBar
 
         public RibbonBar()
         {
-            Padding = new Padding(0, 0, 0, TitleHeight);
-            Strip.BackColor = Color.Transparent;
-            Strip.Renderer = new ToolStripSystemRenderer();
+            Strip.Dock = DockStyle.None;
+            Strip.AutoSize = true;
+            Strip.SizeChanged += (s, e) => ArrangeStrip();
             SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer, true);
+        }
+
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            ArrangeStrip();
+        }
+
+        /// <summary>Centres the items in the space over the title.</summary>
+        private void ArrangeStrip()
+        {
+            int space = Height - (TitleVisible ? TitleHeight : 0);
+            Strip.Location = new Point(0, Math.Max(0, (space - Strip.Height) / 2));
         }
 
         public bool AlwaysDisplayKeyAccelerators { get; set; }

@@ -237,7 +237,11 @@ namespace DevComponents.DotNetBar
                 foreach (var word in System.Text.RegularExpressions.Regex.Split(text, @"(?<=\s)"))
                 {
                     if (word.Length == 0) continue;
-                    var size = TextRenderer.MeasureText(word, font, new Size(int.MaxValue, int.MaxValue), TextFormatFlags.NoPadding | TextFormatFlags.NoPrefix);
+                    var trimmed = word.TrimEnd();
+                    var size = TextRenderer.MeasureText(trimmed.Length > 0 ? trimmed : " ", font, new Size(int.MaxValue, int.MaxValue), TextFormatFlags.NoPadding | TextFormatFlags.NoPrefix);
+                    if (trimmed.Length < word.Length)
+                        size.Width += (word.Length - trimmed.Length) * TextRenderer.MeasureText("x x", font, new Size(int.MaxValue, int.MaxValue), TextFormatFlags.NoPadding).Width
+                            - (word.Length - trimmed.Length) * TextRenderer.MeasureText("xx", font, new Size(int.MaxValue, int.MaxValue), TextFormatFlags.NoPadding).Width;
                     if (x > 0 && x + size.Width > width) NewLine();
                     runs?.Add(new Run { Text = word, Font = font, HRef = href, Bounds = new Rectangle(x, y, size.Width, size.Height) });
                     x += size.Width;

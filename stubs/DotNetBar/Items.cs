@@ -413,7 +413,6 @@ namespace DevComponents.DotNetBar
             }
             box.AutoSize = true;
             box.Text = Text;
-            box.BackColor = Color.Transparent;
             return new ToolStripControlHost(box);
         }
     }
@@ -570,7 +569,8 @@ namespace DevComponents.DotNetBar
         {
             if (Control == null || Views.Count > 0) return null;
             Control.Parent = null;
-            return new ToolStripControlHost(Control) { AutoSize = AllowItemResize };
+            var size = Control.AutoSize ? Control.PreferredSize : Control.Size;
+            return new ToolStripControlHost(Control) { AutoSize = false, Size = size };
         }
     }
 
