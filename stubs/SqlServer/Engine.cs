@@ -162,7 +162,8 @@ namespace SqlServerStandIn
             }
         }
 
-        public void Close() { Conn.Close(); Conn.Dispose(); SqliteConnection.ClearAllPools(); }
+        public bool Closed;
+        public void Close() { Closed = true; Conn.Close(); Conn.Dispose(); SqliteConnection.ClearAllPools(); }
 
         public void SaveTable(TableDef t)
         {
@@ -204,6 +205,7 @@ namespace SqlServerStandIn
         /// <summary>Runs one SQLite statement with its parameters bound by name.</summary>
         public RawResult Raw(string sql, Func<string, object> bind = null)
         {
+            if (Closed) throw new TdsError(911, 16, $"Database '{Name}' does not exist. Make sure that the name is entered correctly.");
             var db = Conn.Handle;
             var res = new RawResult();
             int rc = raw.sqlite3_prepare_v2(db, sql, out sqlite3_stmt stmt, out string tail);

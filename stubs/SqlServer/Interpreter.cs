@@ -268,7 +268,21 @@ namespace SqlServerStandIn
                 var q = new List<Tok>(t);
                 for (int n = items.Count - 1; n >= 0; n--) q.RemoveRange(items[n].Start, 2);
                 var tr = new Translator(this);
-                var res = Db.Raw(tr.Translate(q), Bind);
+                string sql = tr.Translate(q);
+                bool accumulates = !t.Any(x => x.Is("TOP")) && items.Any(it => it.Expr.Any(x => x.K == TK.Var && items.Any(j => j.Assign == x.V)));
+                if (accumulates)
+                {
+                    // SELECT @s = @s + col FROM ...: each row sees the value that the row before left.
+                    long n = (long)Db.Raw("SELECT COUNT(*) FROM (" + sql + ")", Bind).Rows[0][0];
+                    for (long k = 0; k < n; k++)
+                    {
+                        var row = Db.Raw(sql + " LIMIT 1 OFFSET " + k, Bind).Rows[0];
+                        for (int m = 0; m < items.Count; m++) Var(items[m].Assign).Value = Values.Convert_(Var(items[m].Assign).Type, row[m], null);
+                    }
+                    S.RowCount = n;
+                    return;
+                }
+                var res = Db.Raw(sql, Bind);
                 if (res.Rows.Count > 0)
                 {
                     var last = res.Rows[^1];

@@ -52,6 +52,7 @@ namespace SqlServerStandIn
                     lock (Server.Lock)
                     {
                         if ((status & 0x18) != 0) Reset((status & 0x10) != 0);
+                        if (Db.Closed && Server.Exists(Db.Name)) Db = Server.Get(Db.Name);
                         try
                         {
                             switch (type)
