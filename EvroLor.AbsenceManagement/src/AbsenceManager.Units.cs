@@ -306,16 +306,20 @@ namespace EvroLor.AbsenceManagement
         public List<UserLevelAssignment> GetInheritedUserLevelAssignmentsForOrgUnit(OrganisationalUnit unit, bool includeAssistants)
         {
             List<UserLevelAssignment> roles = new List<UserLevelAssignment>();
-            object parent = unit.ID == 0 ? null : Scalar("SELECT parentID FROM OrganisationalUnit WHERE organisationalUnitID = @p0", unit.ID);
-            while (parent != null)
-            {
-                AbsenceOrganisationalUnit above = GetOrganisationalUnitByIDLight(Convert.ToInt32(parent));
-                if (above == null)
-                    break;
+            for (AbsenceOrganisationalUnit above = ParentOf(unit); above != null; above = ParentOf(above))
                 roles.AddRange(GetUserLevelAssignmentsForOrgUnit(above, includeAssistants));
-                parent = above.ID == 0 ? null : (above.Parent == null ? (object)0 : above.Parent.ID);
-            }
             return roles;
+        }
+
+        /// <summary>
+        /// The unit above; null above the company.
+        /// </summary>
+        private AbsenceOrganisationalUnit ParentOf(OrganisationalUnit unit)
+        {
+            if (unit.ID == 0)
+                return null;
+            object parent = Scalar("SELECT parentID FROM OrganisationalUnit WHERE organisationalUnitID = @p0", unit.ID);
+            return GetOrganisationalUnitByIDLight(parent == null ? 0 : Convert.ToInt32(parent));
         }
 
         /// <summary>
@@ -324,23 +328,15 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         public List<AbsenceUser> GetResponsibleUsersForUser(User user)
         {
-            AbsenceOrganisationalUnit unit = GetOrganisationalUnitByIDLight(GetUserLight(user.ID).OrgUnit.ID);
-            List<UserLevelAssignment> roles = new List<UserLevelAssignment>();
-            if (unit != null)
-            {
-                roles.AddRange(GetUserLevelAssignmentsForOrgUnit(unit, false));
-                roles.AddRange(GetInheritedUserLevelAssignmentsForOrgUnit(unit, false));
-            }
             List<AbsenceUser> leaders = new List<AbsenceUser>();
-            foreach (UserLevelAssignment role in roles)
-                if (role.AssignmentUser.ID != user.ID && !leaders.Exists(l => l.ID == role.AssignmentUser.ID))
-                {
-                    if (leaders.Count > 0 && leaders[leaders.Count - 1].OrgUnit.ID != role.AssignedUnit.ID && leaders.Exists(l => l.OrgUnit.ID != 0))
-                        break;
-                    AbsenceUser leader = (AbsenceUser)role.AssignmentUser;
-                    leader.OrgUnit = role.AssignedUnit;
-                    leaders.Add(leader);
-                }
+            AbsenceOrganisationalUnit unit = GetOrganisationalUnitByIDLight(GetUserLight(user.ID).OrgUnit.ID);
+            while (unit != null && leaders.Count == 0)
+            {
+                foreach (UserLevelAssignment role in GetUserLevelAssignmentsForOrgUnit(unit, false))
+                    if (role.AssignmentUser.ID != user.ID)
+                        leaders.Add((AbsenceUser)role.AssignmentUser);
+                unit = ParentOf(unit);
+            }
             return leaders;
         }
 
@@ -523,7 +519,7 @@ namespace EvroLor.AbsenceManagement
             }
             foreach (DataRow row in Query("SELECT organisationalUnitID, weekDayID, workTime FROM OrganisationalUnitWorkDay").Rows)
                 if (units.ContainsKey(Convert.ToInt32(row[0])))
-                    units[Convert.ToInt32(row[0])].WorkDays.AddRange(ReadWorkDays(row.Table.Clone().Rows.Add(row.ItemArray).Table));
+                    units[Convert.ToInt32(row[0])].WorkDays.Add(ReadWorkDay(row));
             return units;
         }
 

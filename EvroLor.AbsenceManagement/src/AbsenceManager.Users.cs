@@ -250,14 +250,20 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// Shown (visible true) or hidden employees whose names are like the pattern (% and _).
+        /// Shown (visible true) or hidden employees of the unit and its sub-units whose names are
+        /// like the pattern (% and _).
         /// </summary>
         public List<AbsenceUser> GetUserList(OrganisationalUnit unit, string likeSearch, bool visible)
         {
             string pattern = "%" + (likeSearch ?? string.Empty) + "%";
-            return ReadUsers(UserSelect + "WHERE u.deleted = 0 AND u.userID <> 0 AND u.appVisible = @p0 AND (@p1 = 0 OR h.organisationalUnitID = @p1) " +
-                             "AND (u.surname LIKE @p2 OR u.firstname LIKE @p2 OR u.firstname + ' ' + u.surname LIKE @p2) ORDER BY u.surname, u.firstname",
-                             visible, unit.ID, pattern);
+            List<AbsenceUser> users = ReadUsers(UserSelect + "WHERE u.deleted = 0 AND u.userID <> 0 AND u.appVisible = @p0 " +
+                                                "AND (u.surname LIKE @p1 OR u.firstname LIKE @p1 OR u.firstname + ' ' + u.surname LIKE @p1) ORDER BY u.surname, u.firstname",
+                                                visible, pattern);
+            if (unit.ID == 0)
+                return users;
+            List<int> units = GetSubUnitIDs(unit.ID);
+            units.Add(unit.ID);
+            return users.FindAll(u => units.Contains(u.OrgUnit.ID));
         }
 
         /// <summary>
@@ -506,8 +512,13 @@ namespace EvroLor.AbsenceManagement
         {
             WorkDayList days = new WorkDayList();
             foreach (DataRow row in table.Rows)
-                days.Add(new WorkDay((WorkWeekDay)(Convert.ToInt32(row["weekDayID"]) % 7 + 1), Convert.ToDecimal(row["workTime"])));
+                days.Add(ReadWorkDay(row));
             return days;
+        }
+
+        private static WorkDay ReadWorkDay(DataRow row)
+        {
+            return new WorkDay((WorkWeekDay)(Convert.ToInt32(row["weekDayID"]) % 7 + 1), Convert.ToDecimal(row["workTime"]));
         }
 
         private static int WeekDayID(WorkWeekDay day)
