@@ -1,4 +1,5 @@
 using System;
+using EvroLor.Utils;
 using Evrolor.Common;
 using Evrolor.Zeiterfassung.Data;
 using Evrolor.Zeiterfassung.Data.Overtime;
@@ -39,6 +40,18 @@ namespace Urlaubsmanager4.Tests.Evrolor
             Assert.Equal(42, unknown.id);
             Assert.False(unknown.IsMitarbeiter() || unknown.IsZeitprofil());
             Assert.True(new Mitarbeiter().KtxTyp.IsMitarbeiter());
+        }
+
+        [Fact]
+        public void AnEmployeeMadeFromAnAbsenceUserIsThatUsersContextWithItsVisibilityAsDeletedAndHidden()
+        {
+            var absenceUser = new AbsenceUser { ID = 12, FirstName = "Eva", SurName = "Lorenz", Visible = false, AppVisible = true };
+            var mitarbeiter = new Mitarbeiter(absenceUser);
+            Assert.Equal(12ul, mitarbeiter.KtxId);
+            Assert.Equal("Eva Lorenz", mitarbeiter.FullName);
+            Assert.True(mitarbeiter.IsDeleted);
+            Assert.False(mitarbeiter.IsHidden);
+            Assert.Same(absenceUser, mitarbeiter.AbsUser);
         }
 
         [Fact]

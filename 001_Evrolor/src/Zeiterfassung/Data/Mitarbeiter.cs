@@ -1,3 +1,5 @@
+using EvroLor.Common;
+using EvroLor.Utils;
 using Evrolor.Common.Core.Zeiterfassung;
 
 namespace Evrolor.Zeiterfassung.Data
@@ -28,6 +30,12 @@ namespace Evrolor.Zeiterfassung.Data
             RetirementDate = user.RetirementDate;
             IsDeleted = user.IsDeleted;
             IsHidden = user.IsHidden;
+            AbsUser = user.AbsUser;
+        }
+
+        public Mitarbeiter(AbsenceUser user)
+            : this(ObjektKonverter.BenutzerAusOldAbsenceUser(user))
+        {
         }
 
         public KontextTyp KtxTyp { get; set; } = KontextTyp.Mitarbeiter;

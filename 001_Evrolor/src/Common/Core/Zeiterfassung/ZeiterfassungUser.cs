@@ -1,5 +1,6 @@
 using System;
 using Evrolor.Zeiterfassung.Data;
+using EvroLor.Utils;
 using Gender = EvroLor.UserManagement.Gender;
 
 namespace Evrolor.Common.Core.Zeiterfassung
@@ -28,5 +29,10 @@ namespace Evrolor.Common.Core.Zeiterfassung
         public bool IsDeleted { get; set; }
 
         public bool IsHidden { get; set; }
+
+        /// <summary>
+        /// The absence manager's user it was made from, where it is at hand.
+        /// </summary>
+        public AbsenceUser AbsUser { get; set; }
     }
 }
