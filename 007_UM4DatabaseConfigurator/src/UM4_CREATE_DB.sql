@@ -1269,3 +1269,45 @@ GO
 -- The database version; UpdateDatabase brings older ones up to the program's.
 INSERT INTO GlobalParameter (parameter, value) VALUES ('DB_VERSION', '1')
 GO
+
+-- AbsenceManager: calendar entries, leave accounts, overtime --------------------------------------
+
+-- Flags the import tool sets on the entries it brings in.
+ALTER TABLE CalendarEntry ADD calculatedChargeInDays bit NOT NULL DEFAULT 0, imported bit NOT NULL DEFAULT 0
+GO
+
+-- Comment on the special leave of a year, and who set its carried leave by hand.
+ALTER TABLE VacationLimit ADD specialLeaveComment nvarchar(max) NULL, carriedLeaveModifierID bigint NULL
+GO
+
+-- Years whose entries and leave accounts may no longer change.
+CREATE TABLE YearLock (
+    lockYear int NOT NULL PRIMARY KEY
+)
+GO
+
+-- The rule of a series of entries; its entries carry its ID in serialCalendarEntryID. dates: the
+-- chosen days as yyyy-MM-dd;yyyy-MM-dd...
+CREATE TABLE CalendarEntrySerial (
+    serialID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    startDate datetime NOT NULL,
+    endDate datetime NOT NULL,
+    entryLength int NOT NULL DEFAULT 1,
+    repeats int NOT NULL DEFAULT 0,
+    everyWorkDay bit NOT NULL DEFAULT 0,
+    dates nvarchar(max) NULL,
+    ignoresDeputyEntries bit NOT NULL DEFAULT 0,
+    ignoresExclusions bit NOT NULL DEFAULT 0,
+    noNotificationMail bit NOT NULL DEFAULT 0,
+    skipsCollisions bit NOT NULL DEFAULT 0
+)
+GO
+
+-- Overtime booked by hand (and imported) is kept as entries of these hidden types.
+SET IDENTITY_INSERT CalendarEntryType ON
+INSERT INTO CalendarEntryType (calendarEntryTypeID, calendarEntryType, calendarEntryType_DE, shortName, calendarEntryClassID, calendarEntryCollisionTypeID, calendarEntryDayTypeID, dayValue, isAbsence, isCustom, visibleInApp, approvalRequired, sortingNumber)
+VALUES (1000, 'Overtime made (manual)', 'Überstunden aufgebaut (manuell)', 'Ü+', 'OVERTIME_MADE', 'OFF', 'EVERY_DAY', 0, 0, 0, 0, 0, 1000)
+INSERT INTO CalendarEntryType (calendarEntryTypeID, calendarEntryType, calendarEntryType_DE, shortName, calendarEntryClassID, calendarEntryCollisionTypeID, calendarEntryDayTypeID, dayValue, isAbsence, isCustom, visibleInApp, approvalRequired, sortingNumber)
+VALUES (1001, 'Overtime taken (manual)', 'Überstunden abgebaut (manuell)', 'Ü-', 'OVERTIME_TAKEN', 'OFF', 'EVERY_DAY', 0, 0, 0, 0, 0, 1001)
+SET IDENTITY_INSERT CalendarEntryType OFF
+GO
