@@ -17,7 +17,8 @@ namespace EvroLor.AbsenceManagement
     {
         /// <summary>
         /// The units (with their sub-units when the logged-on user holds UM_CAN_VIEW_SUB_GROUPS)
-        /// in which he is assistant or leader; all units for the administrator.
+        /// in which he is assistant or leader, or, with DEPUTY_PERMISSION_INHERITANCE, in which
+        /// someone is whose approved absence he covers today; all units for the administrator.
         /// </summary>
         public OrganisationalUnitList AuthOrgUnits { get; private set; }
 
@@ -35,8 +36,13 @@ namespace EvroLor.AbsenceManagement
                 else
                 {
                     bool subUnits = LoggedUser.HasAuthorisation("UM_CAN_VIEW_SUB_GROUPS");
-                    foreach (DataRow row in Query("SELECT organisationalUnitID, unitUserLevelID FROM User_has_OrganisationalUnit " +
-                                                  "WHERE userID = @p0 AND unitUserLevelID >= 1 ORDER BY unitUserLevelID DESC", LoggedUser.ID).Rows)
+                    DataTable roles = Query("SELECT organisationalUnitID, unitUserLevelID FROM User_has_OrganisationalUnit " +
+                                            "WHERE userID = @p0 AND unitUserLevelID >= 1 ORDER BY unitUserLevelID DESC", LoggedUser.ID);
+                    if (GetGlobalParameter("DEPUTY_PERMISSION_INHERITANCE") == "1")
+                        roles.Merge(Query("SELECT h.organisationalUnitID, h.unitUserLevelID FROM CalendarEntry e JOIN User_has_OrganisationalUnit h " +
+                                          "ON h.userID = e.userID AND h.unitUserLevelID >= 1 WHERE e.deputyID = @p0 AND e.enabled = 1 AND e.entryStart < @p2 " +
+                                          "AND e.entryEnd >= @p1 AND " + LatestStatus + " = 'APPROVAL'", LoggedUser.ID, DateTime.Today, DateTime.Today.AddDays(1)));
+                    foreach (DataRow row in roles.Rows)
                     {
                         int id = Convert.ToInt32(row[0]);
                         if (tree.ContainsKey(id) && !units.IDExistsInTrees(id))
@@ -363,10 +369,16 @@ namespace EvroLor.AbsenceManagement
         {
             return Scalar("SELECT TOP 1 e.calendarEntryID FROM CalendarEntry e JOIN CalendarEntryType t ON t.calendarEntryTypeID = e.calendarEntryTypeID " +
                           "WHERE e.userID = @p0 AND e.enabled = 1 AND t.isAbsence = 1 AND e.entryStart <= @p2 AND e.entryEnd >= @p1 AND " +
-                          "(SELECT TOP 1 c.calendarEntryChangeTypeID FROM CalendarEntryChange c JOIN CalendarEntryChangeType ct " +
-                          "ON ct.calendarEntryChangeTypeID = c.calendarEntryChangeTypeID WHERE c.calendarEntryID = e.calendarEntryID " +
-                          "AND ct.displayPriority IS NOT NULL ORDER BY c.calendarEntryChangeID DESC) = 'APPROVAL'", userID, start, end) != null;
+                          LatestStatus + " = 'APPROVAL'", userID, start, end) != null;
         }
+
+        /// <summary>
+        /// SQL: the status of the entry e, its latest change that counts as a status.
+        /// </summary>
+        private const string LatestStatus =
+            "(SELECT TOP 1 c.calendarEntryChangeTypeID FROM CalendarEntryChange c JOIN CalendarEntryChangeType ct " +
+            "ON ct.calendarEntryChangeTypeID = c.calendarEntryChangeTypeID WHERE c.calendarEntryID = e.calendarEntryID " +
+            "AND ct.displayPriority IS NOT NULL ORDER BY c.calendarEntryChangeID DESC)";
 
         /// <summary>
         /// The employees the logged-on user may choose as deputy: those of his home unit and of
