@@ -268,7 +268,8 @@ namespace EvroLor.AbsenceManagement
 
         /// <summary>
         /// Reads the entries that the condition (on CalendarEntry ce, values @p0 ...) selects. Their
-        /// users are taken from the given ones where they are among them.
+        /// users are taken from the given ones where they are among them. Entries whose day
+        /// charges were never stored (imported ones) are counted from their user's working days.
         /// </summary>
         private CalendarEntryList LoadEntries(string where, object[] args, IEnumerable<AbsenceUser> knownUsers)
         {
@@ -290,6 +291,7 @@ namespace EvroLor.AbsenceManagement
             Dictionary<string, string> dayTimes = Query("SELECT * FROM CalendarEntryDayTime").Rows.Cast<DataRow>()
                 .ToDictionary(r => Text(r["calendarEntryDayTimeID"]), r => Text(r[German ? "calendarEntryDayTime_DE" : "calendarEntryDayTime"]));
             Dictionary<int, CalendarEntryType> types = EntryTypesByID();
+            Dictionary<ulong, AbsenceUser> calculationUsers = new Dictionary<ulong, AbsenceUser>();
             Dictionary<ulong, AbsenceUser> users = (knownUsers ?? Enumerable.Empty<AbsenceUser>()).GroupBy(u => u.ID).ToDictionary(g => g.Key, g => g.First());
             Func<ulong, AbsenceUser> userOf = id =>
             {
@@ -324,6 +326,13 @@ namespace EvroLor.AbsenceManagement
                 entry.EntryTimeStamp = Convert.ToDateTime(row["entryTimeStamp"]);
                 if (days[id].Any())
                     entry.EntryDays = days[id].Select(d => new CalendarEntryDay(Convert.ToDateTime(d["dayDate"]), Convert.ToDecimal(d["dayMultiplier"]))).ToList();
+                else if (type != null && !type.IsOvertime)
+                {
+                    AbsenceUser counting;
+                    if (!calculationUsers.TryGetValue(entry.User.ID, out counting))
+                        calculationUsers[entry.User.ID] = counting = CalculationUser(entry.User.ID);
+                    entry.EntryDays = CountDays(entry, counting);
+                }
                 result.Add(entry);
             }
             return result;
@@ -362,6 +371,17 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
+        /// The entry's days with the share each counts with for the user (his working days and
+        /// holidays).
+        /// </summary>
+        private static List<CalendarEntryDay> CountDays(CalendarEntry entry, AbsenceUser calculationUser)
+        {
+            return new CalendarEntry(entry.EntryStart, entry.EntryEnd, entry.ID, entry.Type, calculationUser, entry.Caption, entry.Visible, entry.Deputy,
+                                     entry.EntryDayTime, entry.OverTimeMinutes, null, entry.Comment)
+            { StartNachmittag = entry.StartNachmittag, EndVormittag = entry.EndVormittag }.EntryDays;
+        }
+
+        /// <summary>
         /// Stores what the entry charges on each of its days (overtime is counted in minutes and
         /// has none) and its total, as the days count now or as given.
         /// </summary>
@@ -370,17 +390,7 @@ namespace EvroLor.AbsenceManagement
             Execute("DELETE FROM Calculation WHERE calendarEntryID = @p0", entry.ID);
             if (entry.Type.IsOvertime)
                 return;
-            List<CalendarEntryDay> days = entry.EntryDays;
-            if (!daysGiven)
-            {
-                CalendarEntry counted = new CalendarEntry(entry.EntryStart, entry.EntryEnd, entry.ID, entry.Type, CalculationUser(entry.User.ID), entry.Caption,
-                                                          entry.Visible, entry.Deputy, entry.EntryDayTime, entry.OverTimeMinutes, null, entry.Comment)
-                {
-                    StartNachmittag = entry.StartNachmittag,
-                    EndVormittag = entry.EndVormittag
-                };
-                days = counted.EntryDays;
-            }
+            List<CalendarEntryDay> days = daysGiven ? entry.EntryDays : CountDays(entry, CalculationUser(entry.User.ID));
             foreach (CalendarEntryDay day in days)
                 Execute("INSERT INTO Calculation (calendarEntryID, userID, calendarEntryTypeID, calendarEntryChangeTypeID, dayDate, dayMultiplier, dayMultiplierNeu) " +
                         "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p5)", entry.ID, entry.User.ID, entry.Type.ID, status, day.DayDate, (double)day.DayMultiplier);

@@ -14,15 +14,18 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
     /// <summary>Calendar entries, their workflow and the leave accounts, on a database made by the schema script.</summary>
     public class CalendarEntryTests : IClassFixture<SqlServerFixture>
     {
+        readonly SqlServerFixture _server;
+        readonly string _db;
         readonly AbsenceManager _manager;
         readonly AbsenceOrganisationalUnit _sales;
         readonly AbsenceUser _leader, _member;
 
         public CalendarEntryTests(SqlServerFixture server)
         {
-            string db = server.CreateDatabase();
-            server.RunScript(db, Path.Combine(SqlServerFixture.RepositoryRoot, "007_UM4DatabaseConfigurator", "src", "UM4_CREATE_DB.sql"));
-            _manager = new AbsenceManager(DbEngine.SQLServer, server.ConnectionStringFor(db), new ErrorManager(HandlingOption.LogOnly));
+            _server = server;
+            _db = server.CreateDatabase();
+            server.RunScript(_db, Path.Combine(SqlServerFixture.RepositoryRoot, "007_UM4DatabaseConfigurator", "src", "UM4_CREATE_DB.sql"));
+            _manager = new AbsenceManager(DbEngine.SQLServer, server.ConnectionStringFor(_db), new ErrorManager(HandlingOption.LogOnly));
             _sales = new AbsenceOrganisationalUnit { Name = "Sales", Parent = new OrganisationalUnit(0, "") };
             _sales.ID = _manager.SetOrganisationalUnit(_sales);
             _leader = NewUser("Leader", User.LVL_LEADER);
@@ -167,6 +170,9 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
             Assert.Equal(-3.5m, _manager.GetCalendarEntryByID(week.ID).TotalChargeValueInDays);
             _manager.RecalculateCalendarEntry(week);
             Assert.Equal(-4m, _manager.GetCalendarEntryByID(week.ID).TotalChargeValueInDays);
+
+            _server.Execute(_db, "DELETE FROM Calculation");
+            Assert.Equal(-4m, _manager.GetCalendarEntriesOfUser(_member.ID, new DateTime(2031, 4, 1), new DateTime(2031, 5, 31), true, true).Single().TotalChargeValueInDays);
         }
 
         [Fact]
