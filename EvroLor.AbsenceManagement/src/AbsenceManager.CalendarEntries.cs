@@ -113,7 +113,7 @@ namespace EvroLor.AbsenceManagement
         /// sickness when asked) that touch the span, cut to it; a user without any is present for
         /// the whole span.
         /// </summary>
-        public UserDayInformationList GetUserAvailability(List<AbsenceUser> users, DateTime start, DateTime end, bool showRequested, bool vacationAndIllnessOnly)
+        public UserDayInformationList GetUserAvailability(IEnumerable<AbsenceUser> users, DateTime start, DateTime end, bool showRequested, bool vacationAndIllnessOnly)
         {
             UserDayInformationList list = new UserDayInformationList();
             foreach (AbsenceUser user in users)

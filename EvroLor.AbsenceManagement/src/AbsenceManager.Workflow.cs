@@ -24,7 +24,7 @@ namespace EvroLor.AbsenceManagement
 
         /// <summary>
         /// Stores the entry and takes the workflow step "change" (or, for CREATE, stores a new
-        /// entry; for CHANGE or its present status, only its data). Answers the entry's ID, 0 when
+        /// entry; for CHANGE or its present status, only its data, noted as a MODIFICATION). Answers the entry's ID, 0 when
         /// the step is not allowed (message tells why, and withMessage reports it). An application
         /// that needs no approval is approved at once; an approval of an entry that needs several
         /// becomes a partial approval until enough leaders have approved. mailChange DEPUTYAPPROVAL
@@ -47,7 +47,10 @@ namespace EvroLor.AbsenceManagement
             AbsenceUser user = GetUser(entry.User.ID, false, false, true, false) ?? entry.User;
             StoreEntry(entry);
             string status = current;
-            if (change == "CREATE" || step)
+            if (change != "CREATE" && !step)
+                Execute("INSERT INTO CalendarEntryChange (calendarEntryID, changerUserID, changeDateTime, calendarEntryChangeTypeID) VALUES (@p0, @p1, @p2, 'MODIFICATION')",
+                        entry.ID, LoggedUser.ID, DateTime.Now);
+            else
             {
                 status = change == "CREATE" ? "CREATE" : NextStatus(entry, user, change, current, stored);
                 Execute("INSERT INTO CalendarEntryChange (calendarEntryID, changerUserID, changeDateTime, calendarEntryChangeTypeID) VALUES (@p0, @p1, @p2, @p3)",
