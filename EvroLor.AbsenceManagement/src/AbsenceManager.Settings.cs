@@ -10,17 +10,21 @@ namespace EvroLor.AbsenceManagement
     public partial class AbsenceManager
     {
         /// <summary>
-        /// The parameter's value; empty when it is not set.
+        /// The parameter's value; empty when it is not set. Values are kept until ClearCache.
         /// </summary>
         public string GetGlobalParameter(string parameter)
         {
-            return Text(Scalar("SELECT value FROM GlobalParameter WHERE parameter = @p0", parameter));
+            object value;
+            if (!cache.TryGetValue("GlobalParameter:" + parameter, out value))
+                cache["GlobalParameter:" + parameter] = value = Text(Scalar("SELECT value FROM GlobalParameter WHERE parameter = @p0", parameter));
+            return (string)value;
         }
 
         public bool SetGlobalParameter(string parameter, string value)
         {
             if (Execute("UPDATE GlobalParameter SET value = @p1 WHERE parameter = @p0", parameter, value) == 0)
                 Execute("INSERT INTO GlobalParameter (parameter, value) VALUES (@p0, @p1)", parameter, value);
+            cache["GlobalParameter:" + parameter] = value ?? string.Empty;
             return true;
         }
 

@@ -1,4 +1,6 @@
 using System;
+using System.Data;
+using EvroLor.Utils;
 
 namespace EvroLor.AbsenceManagement
 {
@@ -13,7 +15,9 @@ namespace EvroLor.AbsenceManagement
         internal const int DatabaseVersion = 1;
 
         /// <summary>
-        /// A database of a newer program version ends this one (TerminateProcess).
+        /// A database of a newer program version ends this one (TerminateProcess). Entries whose
+        /// days were never counted (written by other programs) get them, reported through
+        /// UpdateDbProgress from (0, total) to (total, total).
         /// </summary>
         public void UpdateDatabase()
         {
@@ -27,6 +31,21 @@ namespace EvroLor.AbsenceManagement
             }
             if (version < DatabaseVersion)
                 SetGlobalParameter("DB_VERSION", DatabaseVersion.ToString());
+
+            DataTable entries = Query("SELECT e.calendarEntryID FROM CalendarEntry e JOIN CalendarEntryType t ON t.calendarEntryTypeID = e.calendarEntryTypeID " +
+                                      "WHERE t.calendarEntryClassID NOT IN ('OVERTIME_MADE', 'OVERTIME_TAKEN') AND NOT EXISTS " +
+                                      "(SELECT 1 FROM Calculation c WHERE c.calendarEntryID = e.calendarEntryID) ORDER BY e.calendarEntryID");
+            int total = entries.Rows.Count;
+            for (int i = 0; i < total; i++)
+            {
+                if (UpdateDbProgress != null)
+                    UpdateDbProgress(i, total);
+                CalendarEntry entry = new CalendarEntry();
+                entry.ID = Convert.ToUInt64(entries.Rows[i][0]);
+                RecalculateCalendarEntry(entry);
+            }
+            if (total > 0 && UpdateDbProgress != null)
+                UpdateDbProgress(total, total);
         }
     }
 }

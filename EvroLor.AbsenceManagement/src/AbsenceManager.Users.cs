@@ -218,6 +218,8 @@ namespace EvroLor.AbsenceManagement
                 user.DefaultDeputy = GetUserLight(user.DefaultDeputy.ID);
             if (getExclusion)
                 user.ExclusionUsers = ReadUsers(UserSelect + "WHERE u.userID IN (SELECT excludedUserID FROM User_has_Exclusion WHERE userID = @p0)", userID);
+            if (getRegion)
+                user.DefaultHolidayDateList = GetRegionOfUser(user);
             if (!getNTSID)
                 user.NTSID = string.Empty;
             return user;

@@ -1,4 +1,5 @@
 using System.IO;
+using System.Linq;
 using EvroLor.AbsenceManagement;
 using EvroLor.DataManagement;
 using EvroLor.ErrorManagement;
@@ -12,13 +13,16 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
     /// <summary>The leave manager on a database made by the schema script, as 002, 008 and 010 create it.</summary>
     public class AbsenceManagerTests : IClassFixture<SqlServerFixture>
     {
+        readonly SqlServerFixture _server;
+        readonly string _db;
         readonly AbsenceManager _manager;
 
         public AbsenceManagerTests(SqlServerFixture server)
         {
-            string db = server.CreateDatabase();
-            server.RunScript(db, Path.Combine(SqlServerFixture.RepositoryRoot, "007_UM4DatabaseConfigurator", "src", "UM4_CREATE_DB.sql"));
-            _manager = new AbsenceManager(DbEngine.SQLServer, server.ConnectionStringFor(db), new ErrorManager(HandlingOption.LogOnly));
+            _server = server;
+            _db = server.CreateDatabase();
+            server.RunScript(_db, Path.Combine(SqlServerFixture.RepositoryRoot, "007_UM4DatabaseConfigurator", "src", "UM4_CREATE_DB.sql"));
+            _manager = new AbsenceManager(DbEngine.SQLServer, server.ConnectionStringFor(_db), new ErrorManager(HandlingOption.LogOnly));
         }
 
         AbsenceUser NewUser(string name, string password, OrganisationalUnit unit, int level)
@@ -87,6 +91,28 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
             _manager.AuthenticateUser(leader.ID, "l", ref message);
             Assert.True(_manager.MayViewEntriesOfUser(teamMember));
             Assert.Equal(User.LVL_LEADER, ((AbsenceOrganisationalUnit)_manager.AuthOrgUnits.GetOrganisationalUnitByIDInTrees(team.ID)).OrgUnitLevelOfLoggedUser);
+        }
+    
+        [Fact]
+        public void UpdateDatabaseCountsTheDaysOfEntriesWrittenByOtherProgramsAndStopsAtNewerDatabases()
+        {
+            ulong id = NewUser("Meier", "m", new AbsenceOrganisationalUnit { ID = 0 }, User.LVL_STANDARD).ID;
+            _server.Execute(_db, "INSERT INTO CalendarEntry (userID, calendarEntryTypeID, entryStart, entryEnd) VALUES (" + id + ", 1, '20240603', '20240609')");
+            var progress = new System.Collections.Generic.List<string>();
+            _manager.UpdateDbProgress += (actual, total) => progress.Add(actual + "/" + total);
+            bool terminated = false;
+            _manager.TerminateProcess += () => terminated = true;
+
+            _manager.UpdateDatabase();
+            Assert.Equal(new[] { "0/1", "1/1" }, progress);
+            Assert.Equal(5m, _manager.GetCalendarEntryByID(1).EntryDays.Sum(day => day.DayMultiplier));
+            _manager.UpdateDatabase();
+            Assert.Equal(2, progress.Count);
+            Assert.False(terminated);
+
+            _manager.SetGlobalParameter("DB_VERSION", "99");
+            _manager.UpdateDatabase();
+            Assert.True(terminated);
         }
     }
 }
