@@ -100,12 +100,6 @@ namespace DevComponents.DotNetBar
             }
         }
 
-        public SuperTooltipInfo GetSuperTooltip(object component)
-        {
-            _infos.TryGetValue(component, out var info);
-            return info;
-        }
-
         private void Control_MouseEnter(object sender, EventArgs e)
         {
             if (_infos.TryGetValue(sender, out var info) && info != null)
@@ -135,8 +129,6 @@ namespace DevComponents.DotNetBar
         }
 
         public void SetBalloonText(Control control, string text) { _tip.SetToolTip(control, text); }
-
-        public string GetBalloonText(Control control) { return _tip.GetToolTip(control); }
 
         private void Control_MouseEnter(object sender, EventArgs e)
         {
@@ -200,7 +192,7 @@ namespace DevComponents.DotNetBar.Rendering
 
 namespace DevComponents.DotNetBar.Validator
 {
-    public enum eHighlightColor { None, Red, Blue, Green, Orange, Custom }
+    public enum eHighlightColor { None, Red, Blue, Green, Orange }
 
     /// <summary>Draws a coloured frame around controls that are marked (or focused).</summary>
     [ProvideProperty("HighlightColor", typeof(Control))]
@@ -213,7 +205,6 @@ namespace DevComponents.DotNetBar.Validator
 
         public Control ContainerControl { get; set; }
         public string LicenseKey { get; set; }
-        public Color CustomHighlightColors { get; set; } = Color.Purple;
 
         public bool CanExtend(object extendee) { return extendee is Control; }
 
@@ -262,7 +253,7 @@ namespace DevComponents.DotNetBar.Validator
             return r;
         }
 
-        private static Color ToColor(eHighlightColor color, Color custom)
+        private static Color ToColor(eHighlightColor color)
         {
             switch (color)
             {
@@ -270,7 +261,6 @@ namespace DevComponents.DotNetBar.Validator
                 case eHighlightColor.Blue: return Color.DodgerBlue;
                 case eHighlightColor.Green: return Color.Green;
                 case eHighlightColor.Orange: return Color.Orange;
-                case eHighlightColor.Custom: return custom;
                 default: return Color.Empty;
             }
         }
@@ -281,7 +271,7 @@ namespace DevComponents.DotNetBar.Validator
             foreach (Control c in parent.Controls)
             {
                 if (!c.Visible) continue;
-                var color = ToColor(GetHighlightColor(c), CustomHighlightColors);
+                var color = ToColor(GetHighlightColor(c));
                 if (color.IsEmpty && _onFocus.Contains(c) && c.ContainsFocus) color = Color.DodgerBlue;
                 if (color.IsEmpty) continue;
                 var r = c.Bounds;

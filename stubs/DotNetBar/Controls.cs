@@ -23,7 +23,6 @@ namespace DevComponents.DotNetBar
         public bool FocusCuesEnabled { get; set; } = true;
         public int SubItemsExpandWidth { get; set; }
         public bool Checked { get; set; }
-        public string Symbol { get; set; } = "";
 
         public new Image Image
         {
@@ -89,10 +88,8 @@ namespace DevComponents.DotNetBar
         }
 
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
-        public bool EnableMarkup { get; set; } = true;
         public bool WordWrap { get; set; }
         public string Symbol { get; set; } = "";
-        public eDotNetBarStyle Style { get; set; }
         public int PaddingLeft { get { return Padding.Left; } set { Padding = new Padding(value, Padding.Top, Padding.Right, Padding.Bottom); } }
         public int PaddingRight { get { return Padding.Right; } set { Padding = new Padding(Padding.Left, Padding.Top, value, Padding.Bottom); } }
         public int PaddingTop { get { return Padding.Top; } set { Padding = new Padding(Padding.Left, value, Padding.Right, Padding.Bottom); } }
@@ -112,7 +109,7 @@ namespace DevComponents.DotNetBar
 
         public event MarkupLinkClickEventHandler MarkupLinkClick;
 
-        private bool IsMarkup { get { return EnableMarkup && MarkupText.HasMarkup(Text); } }
+        private bool IsMarkup { get { return MarkupText.HasMarkup(Text); } }
 
         protected override void OnTextChanged(EventArgs e)
         {
@@ -261,8 +258,6 @@ namespace DevComponents.DotNetBar
         public Color CanvasColor { get; set; }
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
         public ItemStyle Style { get; } = new ItemStyle();
-        public ItemStyle StyleMouseDown { get; } = new ItemStyle();
-        public ItemStyle StyleMouseOver { get; } = new ItemStyle();
 
         [Browsable(true)]
         public override string Text { get { return base.Text; } set { base.Text = value; Invalidate(); } }
@@ -295,14 +290,10 @@ namespace DevComponents.DotNetBar
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
         public ItemStyle Style { get; } = new ItemStyle();
         public ItemStyle TitleStyle { get; } = new ItemStyle();
-        public ItemStyle TitleStyleMouseOver { get; } = new ItemStyle();
         public eCollapseDirection CollapseDirection { get; set; } = eCollapseDirection.BottomToTop;
         public bool ExpandOnTitleClick { get; set; }
         public bool HideControlsWhenCollapsed { get; set; }
         public int AnimationTime { get; set; }
-        public bool ShowExpandButton { get; set; } = true;
-
-        public event EventHandler ExpandedChanged;
 
         public string TitleText
         {
@@ -337,7 +328,6 @@ namespace DevComponents.DotNetBar
                     Size = Horizontal ? new Size(_expandedSize.Width, Height) : new Size(Width, _expandedSize.Height);
                 if (HideControlsWhenCollapsed) foreach (Control c in Controls) c.Visible = value;
                 Invalidate();
-                ExpandedChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 
@@ -354,14 +344,13 @@ namespace DevComponents.DotNetBar
             using (var b = new SolidBrush(back)) e.Graphics.FillRectangle(b, title);
             var text = new Rectangle(4, 0, Width - TitleHeight - 4, TitleHeight);
             TextRenderer.DrawText(e.Graphics, TitleText, TitleStyle.Font ?? Font, text, fore, TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
-            if (ShowExpandButton)
-                TextRenderer.DrawText(e.Graphics, Expanded ? "\u25B2" : "\u25BC", Font, ButtonBounds, fore, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            TextRenderer.DrawText(e.Graphics, Expanded ? "\u25B2" : "\u25BC", Font, ButtonBounds, fore, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
         }
 
         protected override void OnMouseClick(MouseEventArgs e)
         {
             base.OnMouseClick(e);
-            if ((ShowExpandButton && ButtonBounds.Contains(e.Location)) || (ExpandOnTitleClick && TitleBounds.Contains(e.Location)))
+            if (ButtonBounds.Contains(e.Location) || (ExpandOnTitleClick && TitleBounds.Contains(e.Location)))
                 Expanded = !Expanded;
         }
     }
@@ -399,8 +388,6 @@ namespace DevComponents.DotNetBar
         public Color HotGripLightColor { get; set; }
         public eColorSchemePart HotGripLightColorSchemePart { get; set; }
 
-        public event EventHandler ExpandedChanged;
-
         public bool Expanded
         {
             get { return _expanded; }
@@ -410,7 +397,6 @@ namespace DevComponents.DotNetBar
                 _expanded = value;
                 if (ExpandableControl != null) ExpandableControl.Visible = value;
                 Invalidate();
-                ExpandedChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 

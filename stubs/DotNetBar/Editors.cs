@@ -9,7 +9,7 @@ using DevComponents.DotNetBar;
 
 namespace DevComponents.Editors
 {
-    public enum eDateTimePickerFormat { Long, Short, ShortTime, LongTime, Custom }
+    public enum eDateTimePickerFormat { Long, Short, ShortTime, LongTime }
 
     /// <summary>An entry of a combo box: a text with a value.</summary>
     [DesignTimeVisible(false), ToolboxItem(false)]
@@ -17,16 +17,10 @@ namespace DevComponents.Editors
     {
         public ComboItem() { }
         public ComboItem(string text) { Text = text; }
-        public ComboItem(string text, Color foreColor) { Text = text; ForeColor = foreColor; }
 
         public string Text { get; set; } = "";
         public object Value { get; set; }
         public object Tag { get; set; }
-        public string Name { get; set; } = "";
-        public Image Image { get; set; }
-        public int ImageIndex { get; set; } = -1;
-        public Color ForeColor { get; set; } = Color.Empty;
-        public Font FontStyle { get; set; }
 
         public override string ToString() { return Text; }
     }
@@ -70,7 +64,6 @@ namespace DevComponents.Editors.DateTimeAdv
         private bool _internal;
         private bool _raising;
         private eDateTimePickerFormat _format = eDateTimePickerFormat.Short;
-        private string _customFormat;
 
         public DateTimeInput()
         {
@@ -186,12 +179,6 @@ namespace DevComponents.Editors.DateTimeAdv
             set { _format = value; ShowFormat(); }
         }
 
-        public new string CustomFormat
-        {
-            get { return _customFormat; }
-            set { _customFormat = value; ShowFormat(); }
-        }
-
         /// <summary>Shows the chosen format, or a blank text while the value is empty.</summary>
         private void ShowFormat()
         {
@@ -204,7 +191,6 @@ namespace DevComponents.Editors.DateTimeAdv
                     case eDateTimePickerFormat.Long: base.Format = DateTimePickerFormat.Long; break;
                     case eDateTimePickerFormat.ShortTime:
                     case eDateTimePickerFormat.LongTime: base.Format = DateTimePickerFormat.Time; break;
-                    case eDateTimePickerFormat.Custom: base.Format = DateTimePickerFormat.Custom; base.CustomFormat = _customFormat; break;
                     default: base.Format = DateTimePickerFormat.Short; break;
                 }
             }

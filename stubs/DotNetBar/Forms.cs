@@ -12,8 +12,6 @@ namespace DevComponents.DotNetBar
     public class Office2007Form : Form
     {
         public bool EnableGlass { get; set; }
-        public string TitleText { get { return Text; } set { Text = value; } }
-        public bool CaptionVisible { get; set; } = true;
     }
 
     public class OfficeForm : Office2007Form { }
@@ -27,43 +25,22 @@ namespace DevComponents.DotNetBar
 
         internal WizardPageCollection(Wizard owner) { _owner = owner; }
 
-        public WizardPage this[int index] { get { return (WizardPage)List[index]; } }
-        public int Add(WizardPage page) { return List.Add(page); }
+        internal WizardPage this[int index] { get { return (WizardPage)List[index]; } }
         public void AddRange(WizardPage[] pages) { foreach (var p in pages) List.Add(p); }
-        public void Insert(int index, WizardPage page) { List.Insert(index, page); }
-        public void Remove(WizardPage page) { List.Remove(page); }
-        public bool Contains(WizardPage page) { return List.Contains(page); }
-        public int IndexOf(WizardPage page) { return List.IndexOf(page); }
+        internal bool Contains(WizardPage page) { return List.Contains(page); }
+        internal int IndexOf(WizardPage page) { return List.IndexOf(page); }
 
         protected override void OnInsertComplete(int index, object value) { _owner.PageAdded((WizardPage)value); }
         protected override void OnRemoveComplete(int index, object value) { _owner.PageRemoved((WizardPage)value); }
     }
 
-    public enum eWizardButtonState { Auto, True, False }
-
-    /// <summary>One page of a wizard: a panel with a title and a description for the header.</summary>
+    /// <summary>One page of a wizard.</summary>
     public class WizardPage : Panel
     {
         public bool AntiAlias { get; set; }
         public ElementStyle Style { get; } = new ElementStyle();
         public ElementStyle StyleMouseDown { get; } = new ElementStyle();
         public ElementStyle StyleMouseOver { get; } = new ElementStyle();
-        public string PageTitle { get; set; } = "";
-        public string PageDescription { get; set; } = "";
-        public Image PageHeaderImage { get; set; }
-        public bool InteriorPage { get; set; } = true;
-        public eWizardButtonState BackButtonEnabled { get; set; }
-        public eWizardButtonState NextButtonEnabled { get; set; }
-        public eWizardButtonState FinishButtonEnabled { get; set; }
-        public eWizardButtonState CancelButtonEnabled { get; set; }
-
-        public event CancelEventHandler NextButtonClick;
-        public event CancelEventHandler BackButtonClick;
-        public event EventHandler AfterPageDisplayed;
-
-        internal void OnNext(CancelEventArgs e) { NextButtonClick?.Invoke(this, e); }
-        internal void OnBack(CancelEventArgs e) { BackButtonClick?.Invoke(this, e); }
-        internal void OnDisplayed() { AfterPageDisplayed?.Invoke(this, EventArgs.Empty); }
     }
 
     /// <summary>A wizard: header, the selected page, and a row of buttons that switch the pages.</summary>
@@ -86,7 +63,6 @@ namespace DevComponents.DotNetBar
             _next.Click += (s, e) => Next();
             _finish.Click += (s, e) => Raise(FinishButtonClick);
             _cancel.Click += (s, e) => Raise(CancelButtonClick);
-            _help.Click += (s, e) => Raise(HelpButtonClick);
         }
 
         public WizardPageCollection WizardPages { get; }
@@ -104,25 +80,15 @@ namespace DevComponents.DotNetBar
 
         public int HeaderHeight { get; set; } = 60;
 
-        public string BackButtonText { get { return _back.Text; } set { _back.Text = value; } }
-        public string NextButtonText { get { return _next.Text; } set { _next.Text = value; } }
-        public string FinishButtonText { get { return _finish.Text; } set { _finish.Text = value; } }
-        public string CancelButtonText { get { return _cancel.Text; } set { _cancel.Text = value; } }
-        public string HelpButtonText { get { return _help.Text; } set { _help.Text = value; } }
         public bool HelpButtonVisible { get { return _help.Visible; } set { _help.Visible = value; ArrangeParts(); } }
-        public int BackButtonTabIndex { get { return _back.TabIndex; } set { _back.TabIndex = value; } }
-        public int NextButtonTabIndex { get { return _next.TabIndex; } set { _next.TabIndex = value; } }
         public int FinishButtonTabIndex { get { return _finish.TabIndex; } set { _finish.TabIndex = value; } }
-        public int CancelButtonTabIndex { get { return _cancel.TabIndex; } set { _cancel.TabIndex = value; } }
 
         public event CancelEventHandler NextButtonClick;
         public event CancelEventHandler BackButtonClick;
         public event CancelEventHandler FinishButtonClick;
         public event CancelEventHandler CancelButtonClick;
-        public event CancelEventHandler HelpButtonClick;
-        public event EventHandler WizardPageChanged;
 
-        public WizardPage SelectedPage
+        internal WizardPage SelectedPage
         {
             get { return _selected; }
             set
@@ -133,12 +99,10 @@ namespace DevComponents.DotNetBar
                 UpdateButtons();
                 ArrangeParts();
                 Invalidate();
-                value.OnDisplayed();
-                WizardPageChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 
-        public int SelectedPageIndex
+        internal int SelectedPageIndex
         {
             get { return _selected == null ? -1 : WizardPages.IndexOf(_selected); }
             set { if (value >= 0 && value < WizardPages.Count) SelectedPage = WizardPages[value]; }
@@ -161,42 +125,34 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Asks the handlers, then goes to the next page.</summary>
-        public void Next()
+        private void Next()
         {
             int index = SelectedPageIndex;
             if (index < 0 || index >= WizardPages.Count - 1) return;
             var e = new CancelEventArgs();
             NextButtonClick?.Invoke(this, e);
-            if (!e.Cancel) _selected?.OnNext(e);
             if (!e.Cancel && !IsDisposed && SelectedPageIndex == index) SelectedPageIndex = index + 1;
         }
 
         /// <summary>Asks the handlers, then goes back to the previous page.</summary>
-        public void Back()
+        private void Back()
         {
             int index = SelectedPageIndex;
             if (index <= 0) return;
             var e = new CancelEventArgs();
             BackButtonClick?.Invoke(this, e);
-            if (!e.Cancel) _selected?.OnBack(e);
             if (!e.Cancel && !IsDisposed && SelectedPageIndex == index) SelectedPageIndex = index - 1;
         }
 
         private void Raise(CancelEventHandler handler) { handler?.Invoke(this, new CancelEventArgs()); }
 
-        private static bool State(eWizardButtonState state, bool auto)
-        {
-            return state == eWizardButtonState.Auto ? auto : state == eWizardButtonState.True;
-        }
-
+        /// <summary>Back from the second page on, Next up to the last but one, Finish on the last.</summary>
         private void UpdateButtons()
         {
             int index = SelectedPageIndex, last = WizardPages.Count - 1;
-            var page = _selected;
-            _back.Enabled = State(page?.BackButtonEnabled ?? eWizardButtonState.Auto, index > 0);
-            _next.Enabled = State(page?.NextButtonEnabled ?? eWizardButtonState.Auto, index >= 0 && index < last);
-            _finish.Enabled = State(page?.FinishButtonEnabled ?? eWizardButtonState.Auto, index == last);
-            _cancel.Enabled = State(page?.CancelButtonEnabled ?? eWizardButtonState.Auto, true);
+            _back.Enabled = index > 0;
+            _next.Enabled = index >= 0 && index < last;
+            _finish.Enabled = index == last;
             foreach (var b in new[] { _back, _next, _finish, _cancel }) b.ForeColor = b.Enabled ? SystemColors.ControlText : SystemColors.GrayText;
         }
 
@@ -244,20 +200,10 @@ namespace DevComponents.DotNetBar
             e.Graphics.FillRectangle(SystemBrushes.Window, header);
             e.Graphics.DrawLine(SystemPens.ControlDark, 0, HeaderHeight - 1, Width, HeaderHeight - 1);
             e.Graphics.DrawLine(SystemPens.ControlDark, 0, Height - FooterHeight, Width, Height - FooterHeight);
-            int textLeft = HeaderTitleIndent;
             if (HeaderImage != null)
             {
                 int imageX = HeaderImageAlignment == eWizardTitleImageAlignment.Left ? 4 : Width - HeaderImage.Width - 4;
                 e.Graphics.DrawImage(HeaderImage, imageX, Math.Max(0, (HeaderHeight - HeaderImage.Height) / 2));
-            }
-            var page = _selected;
-            if (page == null) return;
-            var titleFont = HeaderCaptionFont ?? new Font(Font, FontStyle.Bold);
-            TextRenderer.DrawText(e.Graphics, page.PageTitle, titleFont, new Point(textLeft, 10), ForeColor);
-            if (HeaderDescriptionVisible)
-            {
-                var descriptionBounds = new Rectangle(HeaderDescriptionIndent, 12 + titleFont.Height, Width - HeaderDescriptionIndent - 8, HeaderHeight - titleFont.Height - 14);
-                TextRenderer.DrawText(e.Graphics, page.PageDescription, HeaderDescriptionFont ?? Font, descriptionBounds, ForeColor, TextFormatFlags.WordBreak);
             }
         }
     }

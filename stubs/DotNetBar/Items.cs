@@ -23,24 +23,11 @@ namespace DevComponents.DotNetBar
 
         public BaseItem this[int index] { get { return (BaseItem)List[index]; } }
 
-        public BaseItem this[string name]
-        {
-            get { return InnerList.Cast<BaseItem>().FirstOrDefault(i => i.Name == name); }
-        }
-
         public int Add(BaseItem item) { return List.Add(item); }
 
         public void AddRange(BaseItem[] items) { foreach (var i in items) List.Add(i); }
 
-        public void Insert(int index, BaseItem item) { List.Insert(index, item); }
-
         public void Remove(BaseItem item) { if (List.Contains(item)) List.Remove(item); }
-
-        public bool Contains(BaseItem item) { return List.Contains(item); }
-
-        public bool Contains(string name) { return this[name] != null; }
-
-        public int IndexOf(BaseItem item) { return List.IndexOf(item); }
 
         internal IEnumerable<BaseItem> Items { get { return InnerList.Cast<BaseItem>(); } }
 
@@ -121,16 +108,12 @@ namespace DevComponents.DotNetBar
             set { _tooltip = value ?? ""; foreach (var v in Views) v.ToolTipText = _tooltip; }
         }
 
-        /// <summary>Whether one of the item's views is shown on the screen.</summary>
-        public bool Displayed { get { return Views.Any(v => v.Visible); } }
-
         public event EventHandler Click;
         public event EventHandler MouseEnter;
-        public event EventHandler MouseLeave;
-        public event EventHandler TextChanged;
+        internal event EventHandler TextChanged;
         internal event EventHandler StructureChanged;
 
-        public void RaiseClick() { OnClick(EventArgs.Empty); }
+        internal void RaiseClick() { OnClick(EventArgs.Empty); }
 
         protected virtual void OnClick(EventArgs e) { Click?.Invoke(this, e); }
 
@@ -164,7 +147,6 @@ namespace DevComponents.DotNetBar
             view.ToolTipText = Tooltip;
             view.Tag = this;
             view.MouseEnter += (s, e) => MouseEnter?.Invoke(this, EventArgs.Empty);
-            view.MouseLeave += (s, e) => MouseLeave?.Invoke(this, EventArgs.Empty);
             view.Disposed += (s, e) => Views.Remove(view);
             if (ItemAlignment == eItemAlignment.Far) view.Alignment = ToolStripItemAlignment.Right;
         }
@@ -205,7 +187,7 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Shows the sub items as a context menu at a point on the screen.</summary>
-        public void Popup(Point screenLocation)
+        internal void Popup(Point screenLocation)
         {
             var menu = new ContextMenuStrip();
             FillViews(menu.Items, SubItems.Items, true);
@@ -221,10 +203,6 @@ namespace DevComponents.DotNetBar
     {
         private bool _checked;
         private Image _image;
-
-        public ButtonItem() { }
-        public ButtonItem(string name) { Name = name; }
-        public ButtonItem(string name, string text) { Name = name; Text = text; }
 
         public bool Checked
         {
@@ -252,13 +230,11 @@ namespace DevComponents.DotNetBar
         public eImagePosition ImagePosition { get; set; }
         public eButtonStyle ButtonStyle { get; set; }
         public eButtonColor ColorTable { get; set; }
-        public bool AutoCheckOnClick { get; set; }
         public bool AutoExpandOnClick { get; set; }
         public bool AutoCollapseOnClick { get; set; } = true;
         public bool FontBold { get; set; }
         public bool HotFontBold { get; set; }
         public Color HotForeColor { get; set; } = Color.Empty;
-        public Color ForeColor { get; set; } = Color.Empty;
         public int SubItemsExpandWidth { get; set; }
         public bool FocusCuesEnabled { get; set; } = true;
         public bool UseVisualStyleBackColor { get; set; }
@@ -268,16 +244,14 @@ namespace DevComponents.DotNetBar
         public int ImagePaddingVertical { get; set; }
         public eHotTrackingStyle HotTrackingStyle { get; set; }
 
-        public event EventHandler CheckedChanged;
+        internal event EventHandler CheckedChanged;
 
         protected virtual void OnCheckedChanged() { CheckedChanged?.Invoke(this, EventArgs.Empty); }
 
         /// <summary>Opens the sub items as a menu at the given point on the screen.</summary>
         public void PopupMenu(Point screenLocation) { Popup(screenLocation); }
 
-        /// <summary>Draws attention to the button by flashing it a few times.</summary>
-        public void Pulse() { Pulse(3); }
-
+        /// <summary>Draws attention to the button by flashing it count times; with 0 while it stays visible.</summary>
         public void Pulse(int count)
         {
             var timer = new Timer { Interval = 250 };
@@ -285,7 +259,7 @@ namespace DevComponents.DotNetBar
             timer.Tick += (s, e) =>
             {
                 foreach (var v in Views) if (v is ToolStripButton b) b.Checked = !b.Checked;
-                if (--ticks <= 0)
+                if ((count > 0 && --ticks <= 0) || (count <= 0 && (!Visible || Views.Count == 0)))
                 {
                     timer.Dispose();
                     foreach (var v in Views) if (v is ToolStripButton b) b.Checked = Checked;
@@ -301,12 +275,6 @@ namespace DevComponents.DotNetBar
                 if (_image == null || ImageFixedSize.IsEmpty) return _image;
                 return new Bitmap(_image, ImageFixedSize);
             }
-        }
-
-        protected override void OnClick(EventArgs e)
-        {
-            if (AutoCheckOnClick) Checked = !Checked;
-            base.OnClick(e);
         }
 
         internal override ToolStripItem CreateView(bool inMenu)
@@ -342,7 +310,6 @@ namespace DevComponents.DotNetBar
                 case eImagePosition.Right: view.TextImageRelation = TextImageRelation.TextBeforeImage; break;
             }
             if (FontBold) view.Font = new Font(view.Font, FontStyle.Bold);
-            if (!ForeColor.IsEmpty) view.ForeColor = ForeColor;
             if (!(view is ToolStripSplitButton))
                 view.Click += (s, e) => { if (!(view is ToolStripDropDownButton)) RaiseClick(); };
             return view;
@@ -422,9 +389,6 @@ namespace DevComponents.DotNetBar
     {
         private Image _image;
 
-        public LabelItem() { }
-        public LabelItem(string name, string text) { Name = name; Text = text; }
-
         public Color BackColor { get; set; } = Color.Empty;
         public Color ForeColor { get; set; } = Color.Empty;
         public eBorderSide BorderSide { get; set; }
@@ -455,11 +419,9 @@ namespace DevComponents.DotNetBar
     {
         public int TextBoxWidth { get; set; } = 64;
         public Color WatermarkColor { get; set; } = SystemColors.GrayText;
-        public string WatermarkText { get; set; } = "";
 
         public event KeyEventHandler KeyDown;
         public event KeyEventHandler KeyUp;
-        public event KeyPressEventHandler KeyPress;
 
         internal override ToolStripItem CreateView(bool inMenu)
         {
@@ -467,7 +429,6 @@ namespace DevComponents.DotNetBar
             box.TextChanged += (s, e) => { if (box.Text != Text) SetTextFromView(box.Text); };
             box.KeyDown += (s, e) => KeyDown?.Invoke(this, e);
             box.KeyUp += (s, e) => KeyUp?.Invoke(this, e);
-            box.KeyPress += (s, e) => KeyPress?.Invoke(this, e);
             return box;
         }
 
@@ -480,20 +441,10 @@ namespace DevComponents.DotNetBar
         private int _selectedIndex = -1;
 
         public ComboBoxItem() { Items = new ArrayList(); }
-        public ComboBoxItem(string name) : this() { Name = name; }
         public ComboBoxItem(string name, string text) : this() { Name = name; Text = text; }
 
         public ArrayList Items { get; }
         public int DropDownHeight { get; set; }
-        public int ComboWidth { get; set; } = 64;
-        public int ItemHeight { get; set; }
-        public int ImageIndex { get; set; } = -1;
-        public Color BackColor { get; set; } = Color.Empty;
-        public Color ForeColor { get; set; } = Color.Empty;
-        public ComboBoxStyle DropDownStyle { get; set; } = ComboBoxStyle.DropDownList;
-        public string ToolTipText { get { return Tooltip; } set { Tooltip = value; } }
-
-        public event EventHandler SelectedIndexChanged;
 
         public int SelectedIndex
         {
@@ -504,7 +455,6 @@ namespace DevComponents.DotNetBar
                 if (_selectedIndex == value) return;
                 _selectedIndex = value;
                 foreach (var v in Views.OfType<ToolStripComboBox>()) if (v.SelectedIndex != value) v.SelectedIndex = value;
-                SelectedIndexChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 
@@ -516,7 +466,8 @@ namespace DevComponents.DotNetBar
 
         internal override ToolStripItem CreateView(bool inMenu)
         {
-            var box = new ToolStripComboBox { Width = ComboWidth, DropDownStyle = DropDownStyle };
+            var box = new ToolStripComboBox { Width = 120, DropDownStyle = ComboBoxStyle.DropDownList };
+            if (DropDownHeight > 0) box.DropDownHeight = DropDownHeight;
             foreach (var i in Items) box.Items.Add(i);
             box.SelectedIndex = _selectedIndex < box.Items.Count ? _selectedIndex : -1;
             box.DropDown += (s, e) =>
@@ -537,7 +488,6 @@ namespace DevComponents.DotNetBar
         public Size FixedSize { get; set; }
         public Size MinimumSize { get; set; }
         public int ItemSpacing { get; set; }
-        public bool MultiLine { get; set; }
         public eVerticalItemsAlignment VerticalItemAlignment { get; set; }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public ElementStyle TitleStyle { get; } = new ElementStyle();
@@ -555,6 +505,7 @@ namespace DevComponents.DotNetBar
     public class GalleryContainer : ItemContainer
     {
         public bool EnableGalleryPopup { get; set; } = true;
+        public bool MultiLine { get; set; }
         public bool PopupUsesStandardScrollbars { get; set; } = true;
     }
 
@@ -579,18 +530,14 @@ namespace DevComponents.DotNetBar
     {
         private int _value;
 
-        public int Minimum { get; set; }
         public int Maximum { get; set; } = 100;
-        public int Step { get; set; } = 1;
-        public int Width { get; set; } = 136;
-        public bool LabelVisible { get; set; } = true;
 
         public int Value
         {
             get { return _value; }
             set
             {
-                value = Math.Max(Minimum, Math.Min(Maximum, value));
+                value = Math.Max(0, Math.Min(Maximum, value));
                 if (_value == value) return;
                 _value = value;
                 foreach (var v in Views.OfType<ToolStripControlHost>()) ((TrackBar)v.Control).Value = value;
@@ -602,7 +549,7 @@ namespace DevComponents.DotNetBar
 
         internal override ToolStripItem CreateView(bool inMenu)
         {
-            var bar = new TrackBar { Minimum = Minimum, Maximum = Maximum, Value = Math.Max(Minimum, Math.Min(Maximum, Value)), TickStyle = TickStyle.None, Width = Width, AutoSize = false, Height = 24 };
+            var bar = new TrackBar { Maximum = Maximum, Value = Math.Min(Maximum, Value), TickStyle = TickStyle.None, Width = 136, AutoSize = false, Height = 24 };
             bar.ValueChanged += (s, e) => Value = bar.Value;
             return new ToolStripControlHost(bar);
         }
@@ -661,7 +608,7 @@ namespace DevComponents.DotNetBar
     public class CircularProgressItem : BaseItem
     {
         public int Diameter { get; set; } = 24;
-        public bool IsRunning { get; private set; }
+        private bool IsRunning { get; set; }
 
         public void Start()
         {
@@ -684,29 +631,10 @@ namespace DevComponents.DotNetBar
     /// <summary>An on/off switch in a bar.</summary>
     public class SwitchButtonItem : BaseItem
     {
-        private bool _value;
-
-        public string OnText { get; set; } = "ON";
-        public string OffText { get; set; } = "OFF";
-
-        public bool Value
-        {
-            get { return _value; }
-            set
-            {
-                if (_value == value) return;
-                _value = value;
-                foreach (var v in Views.OfType<ToolStripControlHost>()) ((CheckBox)v.Control).Checked = value;
-                ValueChanged?.Invoke(this, EventArgs.Empty);
-            }
-        }
-
-        public event EventHandler ValueChanged;
-
         internal override ToolStripItem CreateView(bool inMenu)
         {
-            var box = new CheckBox { Checked = Value, Appearance = Appearance.Button, AutoSize = true, Text = Value ? OnText : OffText };
-            box.CheckedChanged += (s, e) => { Value = box.Checked; box.Text = Value ? OnText : OffText; };
+            var box = new CheckBox { Appearance = Appearance.Button, AutoSize = true, Text = "OFF" };
+            box.CheckedChanged += (s, e) => box.Text = box.Checked ? "ON" : "OFF";
             return new ToolStripControlHost(box);
         }
     }

@@ -56,7 +56,6 @@ namespace DevComponents.DotNetBar
     {
         public Color Color { get; set; } = Color.Empty;
         public eColorSchemePart ColorSchemePart { get; set; }
-        public int Alpha { get; set; } = 255;
     }
 
     /// <summary>The style of a DotNetBar element (backgrounds, borders, text placement).</summary>
@@ -66,7 +65,6 @@ namespace DevComponents.DotNetBar
         public string Name { get; set; } = "";
         public string Class { get; set; } = "";
         public Color BackColor { get; set; } = Color.Empty;
-        public Color BackColor2 { get; set; } = Color.Empty;
         public eColorSchemePart BackColorSchemePart { get; set; }
         public eColorSchemePart BackColor2SchemePart { get; set; }
         public int BackColorGradientAngle { get; set; }

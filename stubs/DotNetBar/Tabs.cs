@@ -76,13 +76,10 @@ namespace DevComponents.DotNetBar
             }
         }
 
-        public event EventHandler SelectedTabChanged;
-
         protected override void OnSelected(TabControlEventArgs e)
         {
             base.OnSelected(e);
             SelectedItem?.OnTabSelected();
-            SelectedTabChanged?.Invoke(this, EventArgs.Empty);
         }
 
         protected override void OnMouseClick(MouseEventArgs e)
@@ -104,12 +101,7 @@ namespace DevComponents.DotNetBar
 
         internal TabsCollection(TabControl owner) { _owner = owner; }
 
-        public TabItem this[int index] { get { return (TabItem)List[index]; } }
         public int Add(TabItem tab) { return List.Add(tab); }
-        public void Insert(int index, TabItem tab) { List.Insert(index, tab); }
-        public void Remove(TabItem tab) { List.Remove(tab); }
-        public bool Contains(TabItem tab) { return List.Contains(tab); }
-        public int IndexOf(TabItem tab) { return List.IndexOf(tab); }
 
         protected override void OnInsertComplete(int index, object value)
         {
@@ -131,7 +123,6 @@ namespace DevComponents.DotNetBar
         public eTabStripStyle Style { get; set; }
         public eTabLayoutType TabLayoutType { get; set; }
         public bool ThemeAware { get; set; }
-        public eDotNetBarStyle ColorSchemeStyle { get; set; }
 
         internal override IList<ITabItem> TabItems { get { return Tabs.Cast<ITabItem>().ToList(); } }
 
@@ -154,11 +145,9 @@ namespace DevComponents.DotNetBar
         public TabItem(IContainer container) { container?.Add(this); }
 
         public string Name { get; set; } = "";
-        public object Tag { get; set; }
         public Image Image { get; set; }
         public Color BackColor { get; set; } = Color.Empty;
-        public Color BackColor2 { get; set; } = Color.Empty;
-        public TabControl Parent { get; internal set; }
+        internal TabControl Parent { get; set; }
 
         public string Text
         {
@@ -190,8 +179,6 @@ namespace DevComponents.DotNetBar
     public class TabControlPanel : TabPage
     {
         public ItemStyle Style { get; } = new ItemStyle();
-        public ItemStyle StyleMouseDown { get; } = new ItemStyle();
-        public ItemStyle StyleMouseOver { get; } = new ItemStyle();
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
         public TabItem TabItem { get; set; }
     }
@@ -218,7 +205,6 @@ namespace DevComponents.DotNetBar
         public SubItemsCollection Tabs { get; }
         public SuperTabControlBox ControlBox { get; } = new SuperTabControlBox();
         public bool ReorderTabsEnabled { get; set; }
-        public eTabStripStyle TabStyle { get; set; }
 
         internal override IList<ITabItem> TabItems { get { return Tabs.Items.OfType<ITabItem>().ToList(); } }
 
