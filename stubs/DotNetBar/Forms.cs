@@ -88,7 +88,7 @@ namespace DevComponents.DotNetBar
         public event CancelEventHandler FinishButtonClick;
         public event CancelEventHandler CancelButtonClick;
 
-        internal WizardPage SelectedPage
+        public WizardPage SelectedPage
         {
             get { return _selected; }
             set
@@ -102,7 +102,7 @@ namespace DevComponents.DotNetBar
             }
         }
 
-        internal int SelectedPageIndex
+        public int SelectedPageIndex
         {
             get { return _selected == null ? -1 : WizardPages.IndexOf(_selected); }
             set { if (value >= 0 && value < WizardPages.Count) SelectedPage = WizardPages[value]; }
@@ -125,7 +125,7 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Asks the handlers, then goes to the next page.</summary>
-        private void Next()
+        public void Next()
         {
             int index = SelectedPageIndex;
             if (index < 0 || index >= WizardPages.Count - 1) return;
@@ -135,7 +135,7 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Asks the handlers, then goes back to the previous page.</summary>
-        private void Back()
+        public void Back()
         {
             int index = SelectedPageIndex;
             if (index <= 0) return;
