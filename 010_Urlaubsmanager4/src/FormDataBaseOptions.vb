@@ -95,8 +95,27 @@ Public Class FormDatabaseOptions
     End Sub
 
     Private Sub btnReviewHolidayCalculation_Click(sender As System.Object, e As System.EventArgs) Handles btnReviewHolidayCalculation.Click
-        Dim dlg = New FormEntryReview
+        Dim dlg = New FormRewriteEntryCalculation
         dlg.ShowDialog()
+        ' The chosen entries get their days counted anew.
+        Dim fromDate As Date
+        Select Case dlg.Result.Value
+            Case FormRewriteEntryCalculation.RewriteSelection.All
+                fromDate = New Date(1900, 1, 1)
+            Case FormRewriteEntryCalculation.RewriteSelection.Future
+                fromDate = Date.Today
+            Case FormRewriteEntryCalculation.RewriteSelection.FromDate
+                fromDate = dlg.Result.FromDate
+            Case Else
+                Return
+        End Select
+        Me.Cursor = Cursors.WaitCursor
+        For Each ce As CalendarEntry In UM4.GetCalendarEntriesOfUsers(UM4.GetUserList(2), fromDate, New Date(2200, 12, 31), False, True, True, False)
+            UM4.RecalculateCalendarEntry(ce)
+        Next
+        Me.Cursor = Cursors.Default
+        MessageBox.Show(My.Resources.MSG_RECALCULATIONDONE)
+
     End Sub
 
 End Class

@@ -215,7 +215,7 @@ Partial Public Class FormReportOptions
         Me.lstReportList.Items.Add(IT)
 
         If PluginManager.Instance.ValidInterface Then
-            For Each plugin In PluginManager.Instance.GetPluginsByType(PluginInterface.PluginType.ReportPlugin)
+            For Each plugin In PluginManager.Instance.GetPluginsByType(PluginInterface.PluginType.Report)
                 Dim rp = CType(plugin, PluginInterface.IReportPlugin)
                 IT = New ListViewItem
                 IT.SubItems.Add(plugin.DisplayName)
@@ -223,10 +223,10 @@ Partial Public Class FormReportOptions
                 ' again by this name in its Case Else.
                 IT.Tag = rp.RdlcName
                 Select Case rp.ReportPluginType
-                    Case PluginInterface.ReportPluginType.ExcelReport
+                    Case PluginInterface.ReportPluginType.Excel
                         SetItemEnabled(IT, IsOfficeInstalled(rp.ReportPluginType.ToString))
                         IT.ImageIndex = 1
-                    Case PluginInterface.ReportPluginType.WordReport
+                    Case PluginInterface.ReportPluginType.Word
                         SetItemEnabled(IT, IsOfficeInstalled(rp.ReportPluginType.ToString))
                         IT.ImageIndex = 2
                     Case Else
@@ -399,11 +399,11 @@ Partial Public Class FormReportOptions
                         Dim defaultPluginSettingKey As String = String.Empty
 
                         ' A plugin that takes no options leaves the settings tab hidden.
-                        If plugin.ReportPluginOptions = PluginInterface.ReportPluginOptionsType.NoReportOptions Then
+                        If plugin.ReportPluginOptions = PluginInterface.ReportPluginOptionsType.DefaultSelectionOptions Then
                             tiSettings.Visible = False
                         End If
 
-                        If plugin.ReportPluginOptions <> PluginInterface.ReportPluginOptionsType.NoReportOptions Then
+                        If plugin.ReportPluginOptions <> PluginInterface.ReportPluginOptionsType.DefaultSelectionOptions Then
                             ' When the plugin loads no default options of its own, the plain
                             ' from/until range is offered instead.
                             If LoadPluginDefaultOptions(plugin) = False Then

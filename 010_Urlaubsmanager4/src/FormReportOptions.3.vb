@@ -18,11 +18,11 @@ Partial Class FormReportOptions
         Dim pluginConfig = plugin.GetConfiguration(True)
         Dim rdlcHasStartDateOrEndDate As Boolean = False
         ' False means no usable plugin defaults; True otherwise.
-        If (IsNothing(pluginConfig) OrElse (plugin.ReportPluginOptions = ReportPluginOptionsType.None)) Then
+        If (IsNothing(pluginConfig) OrElse (plugin.ReportPluginOptions = ReportPluginOptionsType.DefaultOptions)) Then
             Return False
         Else
             ' Custom plugins keep their options and the controls are left as they are.
-            If (Not (plugin.ReportPluginOptions = ReportPluginOptionsType.Custom)) Then
+            If (Not (plugin.ReportPluginOptions = ReportPluginOptionsType.PluginProvidesOptions)) Then
                 rdlcHasStartDateOrEndDate = pluginConfig.ConfigData.ContainsKey("StartDate")
                 dtiFrom.Visible = pluginConfig.ConfigData.ContainsKey("StartDate")
                 ' dtiFrom.Value is passed ByRef as a property, so VB writes the converted
@@ -223,7 +223,7 @@ Partial Class FormReportOptions
                         If ((Not IsNothing(plugin))) Then
                             ' Plugins with no options run without a selection; all others need
                             ' at least one employee row.
-                            If (plugin.ReportPluginOptions = ReportPluginOptionsType.None) Then
+                            If (plugin.ReportPluginOptions = ReportPluginOptionsType.DefaultOptions) Then
                                 Return True
                             Else
                                 Return CheckUserSelection(lstEmployees.Items)

@@ -115,6 +115,17 @@ Partial Public Class FormReportOptions
 #Region "Methods"
 
     ''' <summary>
+    ''' Writes the detail report of each selected employee as a Word document into a folder that
+    ''' the user picks.
+    ''' </summary>
+    Private Sub GenerateDetailReport()
+        Using dlg As New FolderBrowserDialog
+            If dlg.ShowDialog() = DialogResult.OK Then CreateDetailReportList("Word", dlg.SelectedPath)
+        End Using
+    End Sub
+
+
+    ''' <summary>
     ''' Detailreports in verschiedenen Formaten ausgeben
     ''' </summary>
     ''' <param name="fmt">Output format : Word | Excel | PDF</param>

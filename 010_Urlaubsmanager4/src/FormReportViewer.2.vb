@@ -1669,7 +1669,7 @@ Partial Public Class FormReportViewer
                         {"EndDate", _endDate}
                     }
                     Select Case plugin.ReportPluginType
-                        Case ReportPluginType.ReportParameterResult
+                        Case ReportPluginType.Rdlc
                             ' The plugin receives the LocalReport itself so it can set the
                             ' report's parameters.
                             request.Parameters.Add("Report", ReportViewer.LocalReport)

@@ -52,7 +52,7 @@ Public Class FormSetCalendarEntry
 
         ' Stellvertreteraccounts im Mitarbeiter auf Stellvertreter im Organisationsmodell prüfen
         For Each user As AbsenceUser In _users
-            If user.UserType = UnitUserType.substituteAccount Then
+            If user.UserType = UnitUserType.UAlias Then
                 user = Program.UM4.GetUser(user.ID, True, True, True, False)
             End If
 

@@ -95,8 +95,8 @@ Partial Public Class FormSetOrganisationalUnit
 
     Private Sub AssignOrganisationalUnitData()
         txtOrganisationalUnitName.Text = _orgUnit.Name
-        cpbBackColor.SelectedColor = _orgUnit.BackColor
-        cpbForeColor.SelectedColor = _orgUnit.ForeColor
+        cpbBackColor.SelectedColor = Color.FromArgb(_orgUnit.BackColor)
+        cpbForeColor.SelectedColor = Color.FromArgb(_orgUnit.ForeColor)
         ' NumericUpDown.Value throws if the stored count lies outside the control's Minimum and
         ' Maximum.
         numMinPresentPersons.Value = _orgUnit.MinPresentPersons

@@ -7,23 +7,6 @@ Imports EvroLor
 Partial Public Class FormSetOrganisationalUnit
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Friend WithEvents lstvLeaderList As DevComponents.DotNetBar.Controls.ListViewEx
-    Friend WithEvents lstvAssistantList As DevComponents.DotNetBar.Controls.ListViewEx
-    Friend WithEvents lstvNotificationReceivers As DevComponents.DotNetBar.Controls.ListViewEx
-    Private WithEvents txtOrganisationalUnitName As DevComponents.DotNetBar.Controls.TextBoxX
-    Private WithEvents lblColorPreview As DevComponents.DotNetBar.LabelX
-    Private WithEvents btnRemoveAssistant As DevComponents.DotNetBar.ButtonX
-    Private WithEvents btnRemoveLeader As DevComponents.DotNetBar.ButtonX
-    Private WithEvents btnLeaderUp As DevComponents.DotNetBar.ButtonX
-    Private WithEvents btnLeaderDown As DevComponents.DotNetBar.ButtonX
-
-    Private _orgUnit As EvroLor.Utils.AbsenceOrganisationalUnit
-    ''' <summary>
-    ''' Own-unit assignments removed in this session. Adding the same user again takes the entry
-    ''' back out of this list, so a remove followed by an add cancels out.
-    ''' </summary>
-    Private _leadersToDelete As List(Of EvroLor.Utils.UserLevelAssignment)
-    Private _assistantsToDelete As List(Of EvroLor.Utils.UserLevelAssignment)
 
     ''' <summary>
     ''' Adds one assistant row. Rows for this unit's own assignments come before inherited rows. The

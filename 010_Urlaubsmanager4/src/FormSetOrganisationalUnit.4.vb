@@ -19,8 +19,8 @@ Partial Public Class FormSetOrganisationalUnit
         If oOrgUnit.ID = Int32.MaxValue Then oOrgUnit.ID = 0
 
         oOrgUnit.Name = txtOrganisationalUnitName.Text
-        oOrgUnit.BackColor = cpbBackColor.SelectedColor
-        oOrgUnit.ForeColor = cpbForeColor.SelectedColor
+        oOrgUnit.BackColor = cpbBackColor.SelectedColor.ToArgb()
+        oOrgUnit.ForeColor = cpbForeColor.SelectedColor.ToArgb()
         oOrgUnit.MinPresentPersons = CInt(numMinPresentPersons.Value)
 
         oOrgUnit.MaxAbsentPersons = CInt(numMaxAbsentPersons.Value)
@@ -61,7 +61,7 @@ Partial Public Class FormSetOrganisationalUnit
                 ' The level is set to Leader first so the store call knows which assignment to
                 ' drop. Field users are not removed but kept in the unit as external employees.
                 oUla.AssignmentUser.OrgUnitLevel = OrgUnitLevels.Leader
-                If oUla.AssignmentUser.UserType <> UnitUserType.Field Then
+                If oUla.AssignmentUser.UserType <> UnitUserType.UAlias Then
                     Program.UM4.DeleteUserFromOrganisationalUnit(oUla.AssignmentUser, _orgUnit)
                 Else
                     oUla.AssignmentUser.OrgUnitLevel = OrgUnitLevels.ExternalEmployee
@@ -81,7 +81,7 @@ Partial Public Class FormSetOrganisationalUnit
                     ' rest of the save does not run.
                     oUla.AssignmentUser.Priority = Integer.Parse(lvi.Text)
                     ' A user whose home unit is elsewhere is marked Leaser.
-                    If oUla.AssignmentUser.OrgUnit.ID <> _orgUnit.ID Then oUla.AssignmentUser.UserType = UnitUserType.Leaser
+                    If oUla.AssignmentUser.OrgUnit.ID <> _orgUnit.ID Then oUla.AssignmentUser.UserType = UnitUserType.Control
                     Program.UM4.SetUserOrganisationalUnit(oUla.AssignmentUser, _orgUnit)
                     ul.Add(oUla.AssignmentUser)
                 End If
@@ -107,7 +107,7 @@ Partial Public Class FormSetOrganisationalUnit
                 If oUla.AssignedUnit.ID = _orgUnit.ID Then
                     oUla.AssignmentUser.OrgUnitLevel = OrgUnitLevels.Assistant
                     oUla.AssignmentUser.Priority = 0
-                    If oUla.AssignmentUser.OrgUnit.ID <> _orgUnit.ID Then oUla.AssignmentUser.UserType = UnitUserType.Leaser
+                    If oUla.AssignmentUser.OrgUnit.ID <> _orgUnit.ID Then oUla.AssignmentUser.UserType = UnitUserType.Control
                     Program.UM4.SetUserOrganisationalUnit(oUla.AssignmentUser, _orgUnit)
                 End If
             Next
@@ -409,7 +409,26 @@ Partial Public Class FormSetOrganisationalUnit
 
     End Sub
 
+    ''' <summary>
+    ''' Offers the Exchange public calendars that the main window has read, selecting the unit's own.
+    ''' </summary>
+    Private Sub FillExchangeFolders()
+        flpMapiCalendar.Visible = False
+        lblExchangeCalendar.Visible = True
+        cboPublicFolders.Visible = True
+        cboPublicFolders.DisplayMember = "Text"
+        cboPublicFolders.Items.Clear()
+        For Each publicfolder As Folder In Program.FormUrlaubsManager.ExchangePublicFolders
+            Dim item As New ComboBoxItem(publicfolder.DisplayName, publicfolder.DisplayName) With {.Tag = publicfolder}
+            cboPublicFolders.Items.Add(item)
+            If _orgUnit.ExchangeCalendar <> String.Empty AndAlso _orgUnit.ExchangeCalendar = Program.FormUrlaubsManager.EwsIDToHexID(publicfolder.Id.UniqueId) Then
+                cboPublicFolders.SelectedItem = item
+            End If
+        Next
+    End Sub
+
     Function TranslateFolderPath(Item As Redemption.RDOFolder) As String
+
         Dim myfolder As Redemption.RDOFolder
         Dim sPath As String
 

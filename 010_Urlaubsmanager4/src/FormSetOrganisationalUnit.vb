@@ -26,11 +26,7 @@ Partial Public Class FormSetOrganisationalUnit
 
 #Region "Events"
 
-    ''' <summary>
-    ''' The event is Private, so AddHandler can only be called inside this class. Code outside the
-    ''' form cannot subscribe to it.
-    ''' </summary>
-    Private Event Saved As SavedEventHandler
+    Public Event Saved As SavedEventHandler
 
 #End Region
 

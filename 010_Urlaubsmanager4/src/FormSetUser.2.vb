@@ -56,8 +56,8 @@ Partial Public Class FormSetUser
             ' Assumes the combo box has at least three ComboItems in this designer order. Each
             ' index is tied to one enum value.
             DirectCast(cboSubstitutionLimitAction.Items.Item(0), DevComponents.Editors.ComboItem).Tag = SubstitutionLimitActionType.None
-            DirectCast(cboSubstitutionLimitAction.Items.Item(1), DevComponents.Editors.ComboItem).Tag = SubstitutionLimitActionType.YellowMarkingWhenExceeded
-            DirectCast(cboSubstitutionLimitAction.Items.Item(2), DevComponents.Editors.ComboItem).Tag = SubstitutionLimitActionType.RedMarkingWhenExceeded
+            DirectCast(cboSubstitutionLimitAction.Items.Item(1), DevComponents.Editors.ComboItem).Tag = SubstitutionLimitActionType.Warning
+            DirectCast(cboSubstitutionLimitAction.Items.Item(2), DevComponents.Editors.ComboItem).Tag = SubstitutionLimitActionType.Fail
             Me.cboGender.SelectedItem = Me.cboGenderUnknown
             Call FillHolidayList()
             Call AssignUserData()

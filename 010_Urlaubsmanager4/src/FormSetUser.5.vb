@@ -159,7 +159,7 @@ Partial Public Class FormSetUser
             Case "female"
                 au.Gender = UserManagement.Gender.Female
             Case Else
-                au.Gender = UserManagement.Gender.None
+                au.Gender = UserManagement.Gender.unknown
         End Select
 
         au.EMail = txtEMail.Text.Trim()

@@ -27,12 +27,8 @@ Partial Public Class FormSetUser
     Private _user As AbsenceUser
 
     Private _selectedOrgUnit As OrganisationalUnit
-    ''' <summary>
-    ''' Private events can be raised and subscribed to only inside this class. RaiseEvent with no
-    ''' subscribers does nothing, so raising them before any AddHandler is harmless.
-    ''' </summary>
-    Private Event YearDataChanged As YearDataChangedEventHandler
-    Private Event EntriesChanged As EntriesChangedEventHandler
+    Public Event YearDataChanged As YearDataChangedEventHandler
+    Public Event EntriesChanged As EntriesChangedEventHandler
 
     Private m_NTSID As String
     ''' <summary>

@@ -235,7 +235,7 @@ Partial Class FormUrlaubsmanager
 
         ' All aliases are dropped and the current alias list is re-added, so aliases removed in
         ' the database disappear on every reload.
-        timeLineMain.Users.RemoveAll(Function(usr) usr.UserType = UnitUserType.Alias)
+        timeLineMain.Users.RemoveAll(Function(usr) usr.UserType = UnitUserType.UAlias)
         For Each aliasUser As AbsenceUser In aliasList
             ' An alias counts as present only if both its ID and its unit ID match, so the same
             ' alias ID can appear once per unit. The step bar advances only for added aliases.

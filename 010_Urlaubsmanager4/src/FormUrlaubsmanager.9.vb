@@ -221,7 +221,7 @@ Partial Public Class FormUrlaubsmanager
         ' being enumerated. Only the first absence-type row with the saved ID is taken.
         Dim _toRemove As New List(Of AbsenceUser)
         For Each u2 As AbsenceUser In timeLineMain.Users
-            If u2.ID = e.ID AndAlso u2.UserType = UnitUserType.ABSENCE Then
+            If u2.ID = e.ID AndAlso u2.UserType = UnitUserType.Normal Then
                 _toRemove.Add(u2)
                 Exit For
             End If
@@ -494,24 +494,24 @@ Partial Public Class FormUrlaubsmanager
         ' the user's flag, so later calls take the path above. A default outside these four cases
         ' sorts nothing.
         Select Case My.Settings.UM4_SortEmployeesBy
-            Case SortModes.BY_NAME
+            Case TimeLineSort.BY_NAME
                 UM4.SetUserSettings(CType(UM4.LoggedUser, User).ID, "UM4_SortByName", True.ToString())
                 ' Only name sorting shows the first name before the surname. Every other mode sets
                 ' SurnameFirst to True before the personal number view is refreshed.
                 timeLineMain.SurnameFirst = False
                 timeLineMain.RefreshPersonalNumberView()
                 timeLineMain.Sort("BY_NAME")
-            Case SortModes.BY_PERSONAL_NUMBER
+            Case TimeLineSort.BY_PERSONAL_NUMBER
                 UM4.SetUserSettings(CType(UM4.LoggedUser, User).ID, "UM4_SortByPersNr", True.ToString())
                 timeLineMain.SurnameFirst = True
                 timeLineMain.RefreshPersonalNumberView()
                 timeLineMain.Sort("BY_PERSONAL_NUMBER")
-            Case SortModes.BY_POSITION
+            Case TimeLineSort.BY_POSITION
                 UM4.SetUserSettings(CType(UM4.LoggedUser, User).ID, "UM4_SortByPosition", True.ToString())
                 timeLineMain.SurnameFirst = True
                 timeLineMain.RefreshPersonalNumberView()
                 timeLineMain.Sort("BY_POSITION")
-            Case SortModes.BY_SURNAME
+            Case TimeLineSort.BY_SURNAME
                 UM4.SetUserSettings(CType(UM4.LoggedUser, User).ID, "UM4_SortBySurname", True.ToString())
                 timeLineMain.SurnameFirst = True
                 timeLineMain.RefreshPersonalNumberView()

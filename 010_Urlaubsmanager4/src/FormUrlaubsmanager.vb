@@ -95,6 +95,7 @@ Partial Public Class FormUrlaubsmanager
 
 #Region "Sync Data"
 
+    Public Delegate Sub SwitchUserEventHandler()
     Public Event SwitchUser As SwitchUserEventHandler
     ''' <summary>
     ''' This stays Nothing until it is assigned, so code using it must check that first.

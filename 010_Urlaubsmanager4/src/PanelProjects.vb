@@ -375,7 +375,7 @@ Public Class PanelProjects
     ''' Saves the docking state, marks the panel as not open and reports whether a project was
     ''' saved.
     ''' </summary>
-    Public Sub CloseThis() Implements IPopUpAblePanel.Close
+    Public Sub CloseThis() Implements IPopUpAblePanel.CloseThis
         My.Settings.UM4_UI_PopUp_Projects = _poppedupvalue
         My.Settings.Save()
         _openedvalue = False

@@ -23,7 +23,7 @@ Public Class PanelStatusBar
         lblGenderIcon.ImageIndex = 0
         lblEmployeeName.Text = Program.UM4.LoggedUser.FirstName & " " & Program.UM4.LoggedUser.SurName
         lblOrgUnitName.Text = Program.UM4.LoggedUser.OrgUnit.Name
-        If Program.UM4.LoggedUser.Gender = Gender.F Then
+        If Program.UM4.LoggedUser.Gender = Gender.female Then
             lblGenderIcon.ImageIndex = 1
         End If
     End Sub

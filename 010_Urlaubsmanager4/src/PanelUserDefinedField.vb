@@ -72,7 +72,7 @@ Public Class PanelUserDefinedField
 
         If cboListValue.Visible Then
             ' StringSplitOptions.None keeps blank lines as empty choices.
-            For Each value In _customFieldType.ListOfValues.Split({Environment.NewLine}, StringSplitOptions.None)
+            For Each value As String In _customFieldType.ListOfValues.Split({Environment.NewLine}, StringSplitOptions.None)
                 cboListValue.Items.Add(value.Trim())
             Next
             If cboListValue.Items.Count <> 0 Then _

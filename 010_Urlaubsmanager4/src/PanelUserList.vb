@@ -189,7 +189,7 @@ Public Class PanelUserList
                     If absUser.IsActive Then liUser.ImageIndex = 0 Else liUser.ImageIndex = 2
             End Select
             ' The alias icon replaces any gender or active icon chosen above.
-            If absUser.UserType = UnitUserType.AliasUser Then liUser.ImageIndex = 4
+            If absUser.UserType = UnitUserType.UAlias Then liUser.ImageIndex = 4
             lstvUserList.Items.Add(liUser)
         Next
 
@@ -329,7 +329,7 @@ Public Class PanelUserList
         For Each usr As ListViewItem In lstvUserList.Items
             Dim p As User = TryCast(usr.Tag, User)
             ' Only a User tag with the same ID and UserType Active is matched.
-            If Not p Is Nothing AndAlso p.ID = e.ID AndAlso p.UserType = UnitUserType.Active Then
+            If Not p Is Nothing AndAlso p.ID = e.ID AndAlso p.UserType = UnitUserType.Normal Then
                 currentItem = usr
                 Exit For
             End If

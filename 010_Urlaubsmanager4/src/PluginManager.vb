@@ -172,7 +172,7 @@ Public Class PluginManager
 
             Dim rPluginGuids As List(Of String) = GetRegistryPluginGUIDs()
 
-            For Each plugin In _dbLatestPlugins
+            For Each plugin As PluginData In _dbLatestPlugins
                 If (plugin.AutoInstall AndAlso Not rPluginGuids.Contains(plugin.PluginGUID)) Then
                     DownloadPlugin(plugin.UrlPath)
                 End If
@@ -322,7 +322,7 @@ Public Class PluginManager
         Catch ex As System.Exception
             Dim pr As PluginResponse = New PluginResponse()
             pr.Message = ex.ToString()
-            pr.ResponseType = PluginResponseType.Fatal
+            pr.ResponseType = PluginResponseType.Fail
 
             If Not IsNothing(plugin) AndAlso Not String.IsNullOrEmpty(GetGUID(plugin)) Then
                 LogError(GetGUID(plugin), "PLUGIN_Err_Execute", pr.Message)
@@ -342,12 +342,12 @@ Public Class PluginManager
         Select Case pluginResponse.ResponseType
             Case PluginResponseType.Ok
                 result = True
-            Case PluginResponseType.Message
+            Case PluginResponseType.Info
                 MsgBox(pluginResponse.Message, vbOKOnly, plugin.DisplayName)
                 result = True
-            Case PluginResponseType.Error
+            Case PluginResponseType.Fail
                 result = False
-            Case PluginResponseType.Fatal
+            Case PluginResponseType.Fail
                 result = False
             Case Else
                 result = False
@@ -390,7 +390,7 @@ Public Class PluginManager
             Return treffer
         End If
 
-        If PluginType = PluginType.All Then
+        If PluginType = PluginType.AllOrUnknown Then
             Return Plugins
         End If
 

@@ -769,7 +769,7 @@ Module Program
 
     Private Sub OnUpdate(ByVal update As Boolean)
         If update Then
-            Dim upd As New FormUpdate()
+            Dim upd As New FormUpdateControlNew()
             upd.ShowDialog()
         End If
     End Sub

@@ -126,4 +126,32 @@ Module modUrlaubsmanager
 
     End Function
 
+    ''' <summary>
+    ''' Shows the log-on dialog; the logged-on user is then UM4.LoggedUser.
+    ''' </summary>
+    Public Sub Login()
+        Using flb As New FormLogonButtons
+            flb.ShowDialog()
+        End Using
+    End Sub
+
+    Public Sub LogErrorMessage(ByVal message As String, ByVal source As String)
+        log4net.LogManager.GetLogger(source).Error(message)
+    End Sub
+
+    Public Sub ErrMsg(ByVal message As String, ByVal owner As IWin32Window, ByVal ex As Exception)
+        MessageBox.Show(owner, message & crlf & ex.Message, ERRORTITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End Sub
+
+    ''' <summary>
+    ''' Offers the program update, as the Help menu does.
+    ''' </summary>
+    Public Sub UM4SoftwareUpdate()
+        Using fuct As New FormUpdateControlNew
+            fuct.ShowRestartWarning = False
+            fuct.ShowDialog()
+        End Using
+    End Sub
+
 End Module
+
