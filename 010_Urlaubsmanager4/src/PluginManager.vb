@@ -366,7 +366,7 @@ Public Class PluginManager
             End If
 
             WritePluginRegistryValue(pluginGUID, "Error", resourceKey)
-            Dim value As String = My.Resources.ResourceManager.GetString(resourceKey)
+            Dim value As String = My.Resources.Resources.ResourceManager.GetString(resourceKey)
 
             If IsNothing(value) Then
                 message = "Fehlende Resource"
