@@ -1,5 +1,6 @@
-// Stand-in for DevComponents DotNetBar: the tab controls. Both build on the Windows Forms tab
-// control: each tab item's panel is a tab page, so a click on a tab shows its panel.
+// Stand-in for DevComponents DotNetBar: the tab controls. TabControl builds on the Windows Forms
+// tab control (each tab item's panel is a tab page); SuperTabControl shows its tabs and other items
+// in a tool strip over the selected tab's panel. A click on a tab shows its panel.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -10,14 +11,13 @@ using System.Windows.Forms;
 
 namespace DevComponents.DotNetBar
 {
-    /// <summary>What the tab controls need of their tab items.</summary>
+    /// <summary>What the tab control needs of its tab items.</summary>
     internal interface ITabItem
     {
         string Text { get; }
         bool Visible { get; }
         Control AttachedControl { get; }
         void OnTabClick();
-        void OnTabSelected();
     }
 
     /// <summary>A Windows Forms tab control whose pages follow a list of tab items.</summary>
@@ -74,12 +74,6 @@ namespace DevComponents.DotNetBar
                 if (value >= 0 && value < TabItems.Count) SelectedItem = TabItems[value];
                 else _pendingIndex = value;
             }
-        }
-
-        protected override void OnSelected(TabControlEventArgs e)
-        {
-            base.OnSelected(e);
-            SelectedItem?.OnTabSelected();
         }
 
         protected override void OnMouseClick(MouseEventArgs e)
@@ -172,7 +166,6 @@ namespace DevComponents.DotNetBar
         public event EventHandler Click;
 
         void ITabItem.OnTabClick() { Click?.Invoke(this, EventArgs.Empty); }
-        void ITabItem.OnTabSelected() { }
     }
 
     /// <summary>The page of a TabControl tab.</summary>
@@ -190,42 +183,99 @@ namespace DevComponents.DotNetBar
         public BaseItem MenuBox { get; } = new BaseItem();
     }
 
-    public class SuperTabControl : ItemTabControl
+    /// <summary>A strip of tabs and other items (buttons, labels) over the panel of the selected tab.</summary>
+    public class SuperTabControl : Control, ISupportInitialize
     {
+        private readonly ToolStrip _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false };
+        private SuperTabItem _selected;
+        private int _pendingIndex = -1;
+        private bool _initializing;
+
         public SuperTabControl()
         {
             Tabs = new SubItemsCollection(this);
             Tabs.Changed += (s, e) =>
             {
                 foreach (var tab in Tabs.Items.OfType<SuperTabItem>()) tab.TabControl = this;
-                RefreshPages();
+                RecalcLayout();
             };
+            Controls.Add(_strip);
+            _strip.Height = _strip.PreferredSize.Height;
+        }
+
+        /// <summary>The area under the strip, where docked panels go.</summary>
+        public override Rectangle DisplayRectangle
+        {
+            get { return new Rectangle(0, _strip.Height, ClientSize.Width, Math.Max(0, ClientSize.Height - _strip.Height)); }
         }
 
         public SubItemsCollection Tabs { get; }
         public SuperTabControlBox ControlBox { get; } = new SuperTabControlBox();
         public bool ReorderTabsEnabled { get; set; }
 
-        internal override IList<ITabItem> TabItems { get { return Tabs.Items.OfType<ITabItem>().ToList(); } }
+        public void BeginInit() { _initializing = true; }
+        public void EndInit() { _initializing = false; RecalcLayout(); }
 
-        public new SuperTabItem SelectedTab
+        public SuperTabItem SelectedTab
         {
-            get { return (SuperTabItem)SelectedItem; }
-            set { SelectedItem = value; }
+            get { return _selected; }
+            set
+            {
+                if (value == null || !Tabs.Items.Contains(value)) return;
+                _selected = value;
+                ShowSelected();
+                value.OnSelected();
+            }
         }
 
-        public void RecalcLayout() { RefreshPages(); PerformLayout(); }
+        /// <summary>The index of the selected tab among the strip's items, or -1.</summary>
+        public int SelectedTabIndex
+        {
+            get { return _selected == null ? -1 : Tabs.Items.ToList().IndexOf(_selected); }
+            set
+            {
+                var items = Tabs.Items.ToList();
+                if (value >= 0 && value < items.Count && items[value] is SuperTabItem tab) SelectedTab = tab;
+                else _pendingIndex = value;
+            }
+        }
+
+        /// <summary>Builds the strip again from the tabs and items.</summary>
+        public void RecalcLayout()
+        {
+            if (_initializing) return;
+            _strip.SuspendLayout();
+            BaseItem.ClearViews(_strip.Items);
+            BaseItem.FillViews(_strip.Items, Tabs.Items, false);
+            _strip.ResumeLayout();
+            if (_pendingIndex >= 0) { int index = _pendingIndex; _pendingIndex = -1; SelectedTabIndex = index; }
+            if (_selected == null) SelectedTab = Tabs.Items.OfType<SuperTabItem>().FirstOrDefault(t => t.Visible);
+            ShowSelected();
+        }
+
+        private void ShowSelected()
+        {
+            foreach (var tab in Tabs.Items.OfType<SuperTabItem>())
+            {
+                tab.ShowChecked(tab == _selected);
+                if (tab.AttachedControl == null) continue;
+                if (tab.AttachedControl.Parent != this) Controls.Add(tab.AttachedControl);
+                tab.AttachedControl.Dock = DockStyle.Fill;
+                tab.AttachedControl.Visible = tab == _selected;
+            }
+        }
+
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            _strip.Bounds = new Rectangle(0, 0, Width, _strip.Height);
+        }
     }
 
     /// <summary>A tab of a SuperTabControl; its AttachedControl is the panel it shows.</summary>
-    public class SuperTabItem : BaseItem, ITabItem
+    public class SuperTabItem : BaseItem
     {
         private Control _attached;
-
-        public SuperTabItem()
-        {
-            TextChanged += (s, e) => { if (_attached is TabPage p) p.Text = Text; };
-        }
 
         internal SuperTabControl TabControl { get; set; }
         public Image Image { get; set; }
@@ -234,24 +284,41 @@ namespace DevComponents.DotNetBar
         public Control AttachedControl
         {
             get { return _attached; }
-            set { _attached = value; if (value is TabPage p) p.Text = Text; TabControl?.RefreshPages(); }
+            set { _attached = value; TabControl?.RecalcLayout(); }
         }
 
         public new bool Visible
         {
             get { return base.Visible; }
-            set { base.Visible = value; TabControl?.RefreshPages(); }
+            set { base.Visible = value; if (_attached != null && !value) _attached.Visible = false; }
         }
 
         public bool IsSelected { get { return TabControl != null && TabControl.SelectedTab == this; } }
 
         public event EventHandler GotFocus;
 
-        void ITabItem.OnTabClick() { RaiseClick(); }
-        void ITabItem.OnTabSelected() { GotFocus?.Invoke(this, EventArgs.Empty); }
+        internal void OnSelected() { GotFocus?.Invoke(this, EventArgs.Empty); }
+
+        internal void ShowChecked(bool selected)
+        {
+            foreach (var v in Views.OfType<ToolStripButton>()) v.Checked = selected;
+        }
+
+        protected override void OnClick(EventArgs e)
+        {
+            if (TabControl != null) TabControl.SelectedTab = this;
+            base.OnClick(e);
+        }
+
+        internal override ToolStripItem CreateView(bool inMenu)
+        {
+            var button = new ToolStripButton { Image = Image, Checked = IsSelected, DisplayStyle = ToolStripItemDisplayStyle.ImageAndText };
+            button.Click += (s, e) => RaiseClick();
+            return button;
+        }
     }
 
-    public class SuperTabControlPanel : TabPage
+    public class SuperTabControlPanel : Panel
     {
         public SuperTabItem TabItem { get; set; }
     }
