@@ -48,9 +48,7 @@ namespace SqlServerStandIn
                 case SqlKind.DateTime: case SqlKind.DateTime2: return ToDate(v, null);
                 case SqlKind.Date: return ToDate(v, null).Date;
                 case SqlKind.Time: return v is string ts && TimeSpan.TryParse(ts, Inv, out var span) ? span : ToDate(v, null).TimeOfDay;
-                case SqlKind.DateTimeOffset:
-                    if (v is string s && DateTimeOffset.TryParseExact(s, OffsetFormat, Inv, DateTimeStyles.None, out var o)) return o;
-                    return new DateTimeOffset(ToDate(v, null));
+                case SqlKind.DateTimeOffset: return ToOffset(v, null);
                 case SqlKind.UniqueIdentifier: return v is byte[] gb && gb.Length == 16 ? new Guid(gb) : Guid.Parse(ToText(v));
                 case SqlKind.VarBinary: return v is byte[] bb ? bb : Encoding.Unicode.GetBytes(ToText(v));
                 default: return ToText(v);
@@ -137,8 +135,8 @@ namespace SqlServerStandIn
                 s = s.Trim();
                 if (style == 103 && DateTime.TryParseExact(s, new[] { "dd/MM/yyyy", "d/M/yyyy" }, Inv, DateTimeStyles.None, out var d103)) return d103;
                 if (DateTime.TryParseExact(s, DateFormats, Inv, DateTimeStyles.AllowWhiteSpaces, out var d))
-                    return s.Length <= 16 && s.Contains(':') && !s.Contains('-') && !s.Contains('.') && !s.Contains('/') ? new DateTime(1900, 1, 1) + d.TimeOfDay : d;
-                if (DateTimeOffset.TryParseExact(s, OffsetFormat, Inv, DateTimeStyles.None, out var o)) return o.DateTime;
+                    return s.IndexOf(':') is 1 or 2 ? new DateTime(1900, 1, 1) + d.TimeOfDay : d;
+                if (HasOffset(s, out var o)) return o.DateTime;
                 if (DateTime.TryParse(s, Inv, DateTimeStyles.AllowWhiteSpaces, out d)) return d;
                 throw new TdsError(241, 16, "Conversion failed when converting date and/or time from character string.");
             }
@@ -146,6 +144,16 @@ namespace SqlServerStandIn
             if (v is double dd) return new DateTime(1900, 1, 1).AddDays(dd);
             throw new TdsError(529, 16, "Explicit conversion from data type varbinary to datetime is not allowed.");
         }
+
+        static bool HasOffset(string s, out DateTimeOffset o)
+        {
+            o = default;
+            return System.Text.RegularExpressions.Regex.IsMatch(s, @"(Z|[+-]\d{2}:\d{2})$") && DateTimeOffset.TryParse(s, Inv, DateTimeStyles.None, out o);
+        }
+
+        /// <summary>A datetimeoffset keeps the offset that its text names; a date without one is at +00:00.</summary>
+        public static DateTimeOffset ToOffset(object v, int? style) =>
+            v is string s && HasOffset(s.Trim(), out var o) ? o : new DateTimeOffset(DateTime.SpecifyKind(ToDate(v, style), DateTimeKind.Unspecified), TimeSpan.Zero);
 
         /// <summary>CONVERT(type, value, style) and CAST(value AS type), giving the stored form.</summary>
         public static object Convert_(SqlType t, object v, int? style)
@@ -172,9 +180,7 @@ namespace SqlServerStandIn
                 case SqlKind.DateTime: case SqlKind.DateTime2: return ToDate(v, style).ToString(DateFormat, Inv);
                 case SqlKind.Date: return ToDate(v, style).Date.ToString(DateFormat, Inv);
                 case SqlKind.Time: return ToDate(v, style).TimeOfDay.ToString(@"hh\:mm\:ss\.fffffff", Inv);
-                case SqlKind.DateTimeOffset:
-                    if (v is string so && DateTimeOffset.TryParseExact(so, OffsetFormat, Inv, DateTimeStyles.None, out var off)) return so;
-                    return new DateTimeOffset(ToDate(v, style)).ToString(OffsetFormat, Inv);
+                case SqlKind.DateTimeOffset: return ToOffset(v, style).ToString(OffsetFormat, Inv);
                 case SqlKind.UniqueIdentifier:
                     {
                         if (v is byte[] gb && gb.Length == 16) return new Guid(gb).ToString("D").ToUpperInvariant();

@@ -42,12 +42,13 @@ namespace Urlaubsmanager4.Tests.SqlServer
                 var cmd = new SqlCommand(@"INSERT INTO Entry (userID, approved, dayDate, days, comment, token)
                     VALUES (7, 1, '2024-03-01T08:30:00', 1.5, N'Urlaub', 'a1b2c3d4-0000-0000-0000-000000000001')
                     INSERT INTO Entry (userID, dayDate) VALUES (8, NULL)
-                    SELECT TOP 2 entryID, userID, approved, dayDate, days, comment, token, ISNULL(comment, 'none') + '!' AS note
+                    SELECT TOP 2 entryID, userID, approved, dayDate, days, comment, token, ISNULL(comment, 'none') + '!' AS note,
+                        DATEADD(day, 1, '20240229 08:30') AS nextDay
                     FROM [dbo].[Entry] ORDER BY entryID", cn);
                 using (var r = cmd.ExecuteReader())
                 {
                     Assert.True(r.Read());
-                    Assert.Equal(new[] { typeof(long), typeof(int), typeof(bool), typeof(DateTime), typeof(decimal), typeof(string), typeof(Guid), typeof(string) },
+                    Assert.Equal(new[] { typeof(long), typeof(int), typeof(bool), typeof(DateTime), typeof(decimal), typeof(string), typeof(Guid), typeof(string), typeof(DateTime) },
                         Enumerable.Range(0, r.FieldCount).Select(r.GetFieldType).ToArray());
                     Assert.Equal(7, r.GetInt32(1));
                     Assert.True(r.GetBoolean(2));
@@ -55,6 +56,7 @@ namespace Urlaubsmanager4.Tests.SqlServer
                     Assert.Equal(1.5m, r.GetDecimal(4));
                     Assert.Equal(new Guid("a1b2c3d4-0000-0000-0000-000000000001"), r.GetGuid(6));
                     Assert.Equal("Urlaub!", r.GetString(7));
+                    Assert.Equal(r.GetDateTime(3), r.GetDateTime(8));
                     Assert.True(r.Read());
                     Assert.False(r.GetBoolean(2));
                     Assert.True(r.IsDBNull(3));
