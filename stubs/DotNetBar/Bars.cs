@@ -21,7 +21,7 @@ namespace DevComponents.DotNetBar
         {
             Items = new SubItemsCollection(this);
             Items.Changed += (s, e) => Rebuild();
-            Strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, CanOverflow = true, Stretch = true };
+            Strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, CanOverflow = false, Stretch = true };
             Controls.Add(Strip);
         }
 
@@ -98,7 +98,7 @@ namespace DevComponents.DotNetBar
         protected override void SetVisibleCore(bool value) { base.SetVisibleCore(false); }
     }
 
-    /// <summary>A group of a ribbon panel: its items over a title.</summary>
+    /// <summary>A group of a ribbon panel: its items, in rows, over a title.</summary>
     public class RibbonBar : Bar
     {
         private const int TitleHeight = 18;
@@ -106,8 +106,8 @@ namespace DevComponents.DotNetBar
         public RibbonBar()
         {
             Strip.Dock = DockStyle.None;
-            Strip.AutoSize = true;
-            Strip.SizeChanged += (s, e) => ArrangeStrip();
+            Strip.AutoSize = false;
+            Strip.LayoutStyle = ToolStripLayoutStyle.Flow;
             SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer, true);
         }
 
@@ -117,11 +117,10 @@ namespace DevComponents.DotNetBar
             ArrangeStrip();
         }
 
-        /// <summary>Centres the items in the space over the title.</summary>
+        /// <summary>The items flow in rows over the title.</summary>
         private void ArrangeStrip()
         {
-            int space = Height - (TitleVisible ? TitleHeight : 0);
-            Strip.Location = new Point(0, Math.Max(0, (space - Strip.Height) / 2));
+            Strip.Bounds = new Rectangle(0, 2, Math.Max(0, Width - 2), Math.Max(0, Height - 2 - (TitleVisible ? TitleHeight : 0)));
         }
 
         public bool AlwaysDisplayKeyAccelerators { get; set; }
@@ -218,7 +217,7 @@ namespace DevComponents.DotNetBar
             QuickToolbarItems = new SubItemsCollection(this);
             Items.Changed += (s, e) => Rebuild();
             QuickToolbarItems.Changed += (s, e) => Rebuild();
-            _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = true };
+            _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = true, CanOverflow = false };
             Controls.Add(_strip);
         }
 

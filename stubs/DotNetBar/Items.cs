@@ -283,13 +283,13 @@ namespace DevComponents.DotNetBar
             if (inMenu)
             {
                 var m = new ToolStripMenuItem { Checked = Checked };
-                if (SubItems.Count > 0 && ShowSubItems) BindDropDown(m);
+                if (SubItems.Count > 0) BindDropDown(m);
                 view = m;
             }
-            else if (SubItems.Count > 0 && ShowSubItems)
+            else if (SubItems.Count > 0)
             {
                 ToolStripDropDownItem d;
-                if (AutoExpandOnClick) d = new ToolStripDropDownButton();
+                if (AutoExpandOnClick) d = new ToolStripDropDownButton { ShowDropDownArrow = ShowSubItems };
                 else
                 {
                     var split = new ToolStripSplitButton();
@@ -425,7 +425,7 @@ namespace DevComponents.DotNetBar
 
         internal override ToolStripItem CreateView(bool inMenu)
         {
-            var box = new ToolStripTextBox { Width = TextBoxWidth };
+            var box = new ToolStripTextBox { AutoSize = false, Width = TextBoxWidth };
             box.TextChanged += (s, e) => { if (box.Text != Text) SetTextFromView(box.Text); };
             box.KeyDown += (s, e) => KeyDown?.Invoke(this, e);
             box.KeyUp += (s, e) => KeyUp?.Invoke(this, e);

@@ -26,6 +26,8 @@ namespace DevComponents.DotNetBar
         private int _pendingIndex = -1;
         private bool _initializing;
 
+        protected ItemTabControl() { SetStyle(ControlStyles.SupportsTransparentBackColor, true); }
+
         internal abstract IList<ITabItem> TabItems { get; }
 
         public void BeginInit() { _initializing = true; }
@@ -186,13 +188,14 @@ namespace DevComponents.DotNetBar
     /// <summary>A strip of tabs and other items (buttons, labels) over the panel of the selected tab.</summary>
     public class SuperTabControl : Control, ISupportInitialize
     {
-        private readonly ToolStrip _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false };
+        private readonly ToolStrip _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false, CanOverflow = false };
         private SuperTabItem _selected;
         private int _pendingIndex = -1;
         private bool _initializing;
 
         public SuperTabControl()
         {
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             Tabs = new SubItemsCollection(this);
             Tabs.Changed += (s, e) =>
             {
