@@ -41,7 +41,7 @@ namespace EvroLor.Utils
             User = user;
             Caption = caption ?? string.Empty;
             Visible = visible;
-            Deputy = deputy;
+            Deputy = deputy ?? new AbsenceUser();
             _entryDayTime = entryDayTime ?? new CalendarEntryDayTime("ALL_DAY", string.Empty);
             OverTimeMinutes = overTimeMinutes;
             ChangeEntries = changeEntries ?? new List<CalendarEntryChange>();
