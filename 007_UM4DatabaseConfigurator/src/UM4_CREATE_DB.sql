@@ -1228,6 +1228,18 @@ GO
 ALTER TABLE [User] ADD syncOwnInPublic bit NOT NULL DEFAULT 0
 GO
 
+-- Approvals an entry of the user needs; userDefinedApproval: his own CalendarEntryApprovalSetting
+-- rows apply instead of the entry types' defaults; an absence longer than substitutionLimit days
+-- without deputy is, by substitutionLimitAction, let pass (0), warned of (1) or refused (2).
+ALTER TABLE [User] ADD entryApprovalCount int NOT NULL DEFAULT 1
+GO
+ALTER TABLE [User] ADD userDefinedApproval bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE [User] ADD substitutionLimit int NOT NULL DEFAULT 0
+GO
+ALTER TABLE [User] ADD substitutionLimitAction int NOT NULL DEFAULT 0
+GO
+
 -- deleted: gone from the recipient's inbox; deletedBySender: gone from the sender's outbox.
 ALTER TABLE Message ADD deletedBySender bit NOT NULL DEFAULT 0
 GO

@@ -163,11 +163,13 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// The setting that applies to an entry of the type for the user.
+        /// The setting that applies to an entry of the type for the user: his own where his
+        /// approval is user-defined, else the type's.
         /// </summary>
         private CalendarEntryTypeApprovalSetting ApprovalSettingFor(User user, CalendarEntryType type)
         {
-            return GetCalendarEntryApprovalSettingsOfUser(user).FirstOrDefault(s => s.CalEntryType.ID == type.ID)
+            return (user is AbsenceUser absenceUser && !absenceUser.UserDefinedApproval ? null
+                       : GetCalendarEntryApprovalSettingsOfUser(user).FirstOrDefault(s => s.CalEntryType.ID == type.ID))
                    ?? new CalendarEntryTypeApprovalSetting { CalEntryType = type, NeedsApproval = type.ApprovalRequired, MultipleApproval = type.MultipleApproval };
         }
     }

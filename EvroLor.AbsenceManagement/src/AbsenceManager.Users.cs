@@ -16,6 +16,7 @@ namespace EvroLor.AbsenceManagement
         private const string UserSelect =
             "SELECT u.userID, u.surname, u.firstname, u.middlename, u.birthday, u.loginName, u.loginPassword, u.ntsid, " +
             "u.exchangeAddress, u.visible, u.appVisible, u.entryDate, u.retirementDate, u.deputyID, u.deputyRequired, u.memo, " +
+            "u.entryApprovalCount, u.userDefinedApproval, u.substitutionLimit, u.substitutionLimitAction, " +
             "h.organisationalUnitID, h.unitUserLevelID, h.priority, h.isAlias, o.organisationalUnitName, " +
             "(SELECT v.value FROM User_has_UserAttribute v JOIN UserAttribute a ON a.userAttributeID = v.userAttributeID WHERE v.userID = u.userID AND a.userAttributeName = 'Email') AS email, " +
             "(SELECT v.value FROM User_has_UserAttribute v JOIN UserAttribute a ON a.userAttributeID = v.userAttributeID WHERE v.userID = u.userID AND a.userAttributeName = 'Gender') AS gender, " +
@@ -355,18 +356,23 @@ namespace EvroLor.AbsenceManagement
         {
             object retirement = user.RetirementDate >= NoRetirement || user.RetirementDate == DateTime.MinValue ? null : (object)user.RetirementDate;
             object deputy = user.DefaultDeputy == null || user.DefaultDeputy.ID == 0 ? null : (object)user.DefaultDeputy.ID;
+            AbsenceUser absenceUser = user as AbsenceUser;
             object[] values = { user.ID, user.SurName, user.FirstName, user.MiddleName, user.Birthday, user.NTSID, user.EntryDate, retirement,
-                                deputy, user.SubstitutionRequired, user.Memo, password };
+                                deputy, user.SubstitutionRequired, user.Memo, password, absenceUser?.EntryApprovalCount, absenceUser?.UserDefinedApproval,
+                                user.SubstitutionLimit, (int)user.SubstitutionLimitAction };
             if (user.ID == 0)
             {
                 ulong id = Convert.ToUInt64(Scalar(
-                    "INSERT INTO [User] (surname, firstname, middlename, birthday, ntsid, entryDate, retirementDate, deputyID, deputyRequired, memo, loginPassword) " +
-                    "VALUES (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11); SELECT CAST(SCOPE_IDENTITY() AS bigint)", values));
+                    "INSERT INTO [User] (surname, firstname, middlename, birthday, ntsid, entryDate, retirementDate, deputyID, deputyRequired, memo, loginPassword, " +
+                    "entryApprovalCount, userDefinedApproval, substitutionLimit, substitutionLimitAction) " +
+                    "VALUES (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, ISNULL(@p12, 1), ISNULL(@p13, 0), @p14, @p15); SELECT CAST(SCOPE_IDENTITY() AS bigint)", values));
                 Execute("INSERT INTO User_has_OrganisationalUnit (userID, organisationalUnitID) VALUES (@p0, @p1)", id, user.OrgUnit == null ? 0 : user.OrgUnit.ID);
                 return id;
             }
             Execute("UPDATE [User] SET surname = @p1, firstname = @p2, middlename = @p3, birthday = @p4, ntsid = @p5, entryDate = @p6, " +
-                    "retirementDate = @p7, deputyID = @p8, deputyRequired = @p9, memo = @p10, loginPassword = ISNULL(@p11, loginPassword), deleted = 0 " +
+                    "retirementDate = @p7, deputyID = @p8, deputyRequired = @p9, memo = @p10, loginPassword = ISNULL(@p11, loginPassword), deleted = 0, " +
+                    "entryApprovalCount = ISNULL(@p12, entryApprovalCount), userDefinedApproval = ISNULL(@p13, userDefinedApproval), " +
+                    "substitutionLimit = @p14, substitutionLimitAction = @p15 " +
                     "WHERE userID = @p0", values);
             return user.ID;
         }
@@ -566,6 +572,10 @@ namespace EvroLor.AbsenceManagement
             if (row["deputyID"] != DBNull.Value)
                 user.DefaultDeputy = new AbsenceUser { ID = Convert.ToUInt64(row["deputyID"]) };
             user.SubstitutionRequired = Flag(row["deputyRequired"]);
+            user.EntryApprovalCount = Convert.ToInt32(row["entryApprovalCount"]);
+            user.UserDefinedApproval = Flag(row["userDefinedApproval"]);
+            user.SubstitutionLimit = Convert.ToInt32(row["substitutionLimit"]);
+            user.SubstitutionLimitAction = (SubstitutionLimitActionType)Convert.ToInt32(row["substitutionLimitAction"]);
             user.Memo = Text(row["memo"]);
             user.IsActive = user.HasPassword || user.NTSID.Trim().Length > 0 || user.ExchangeID.Trim().Length > 0;
             user.Email = Text(row["email"]);

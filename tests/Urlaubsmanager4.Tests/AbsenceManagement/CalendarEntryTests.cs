@@ -62,8 +62,13 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
         string Status(CalendarEntry entry) => _manager.GetCalendarEntryByID(entry.ID).ActualStatus;
 
         [Fact]
-        public void AnApplicationIsApprovedByTheLeaderAndCancelledOnlyOnRequest()
+        public void AnApplicationIsApprovedByTwoLeadersAndCancelledOnlyOnRequest()
         {
+            AbsenceUser second = NewUser("Second", User.LVL_LEADER);
+            _member.EntryApprovalCount = 2;
+            _member.UserDefinedApproval = true;
+            _manager.SetUser(_member, _member.SurName);
+            _manager.SetCalendarEntryApprovalSettingOfUser(_member, Type("LEAVESUB_ABSENCE"), true, false, true);
             LogOn(_member);
             _manager.EnsureVacationYearForUser(_member, 2031);
             Assert.Equal(30, Year(_member, 2031).LeaveRemaining);
@@ -77,6 +82,11 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
 
             LogOn(_leader);
             Assert.True(_manager.GetUserMessagesByCalEntry(entry).Any(m => m.ToUser.ID == _leader.ID));
+            Assert.NotEqual(0UL, _manager.SetCalendarEntry(entry, "APPROVAL", false));
+            Assert.Equal("PARTIALAPPROVAL", Status(entry));
+            Assert.Equal(0, Year(_member, 2031).LeaveSubtractionsApproved);
+
+            LogOn(second);
             Assert.NotEqual(0UL, _manager.SetCalendarEntry(entry, "APPROVAL", false));
             Assert.Equal("APPROVAL", Status(entry));
             Assert.Equal(5, Year(_member, 2031).LeaveSubtractionsApproved);
@@ -147,6 +157,12 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
             Assert.Equal(EntryCreationWarningLevel.Warning, _manager.TestForDeputyCollisions(withDeputy, _leader));
             withDeputy.EntryStart = withDeputy.EntryEnd = new DateTime(2031, 3, 12);
             Assert.Equal(EntryCreationWarningLevel.None, _manager.TestForDeputyCollisions(withDeputy, _leader));
+
+            _leader.SubstitutionRequired = true;
+            _leader.SubstitutionLimitAction = SubstitutionLimitActionType.Fail;
+            _manager.SetUser(_leader, _leader.SurName);
+            withDeputy.Deputy = new AbsenceUser();
+            Assert.Equal(EntryCreationWarningLevel.Severe, _manager.TestForDeputyCollisions(withDeputy, _leader));
         }
 
         [Fact]
