@@ -435,19 +435,6 @@ CREATE TABLE VacationLimit (
 )
 GO
 
--- Overtime booked by hand (overtimeMinutes may be negative).
-CREATE TABLE ManualOvertime (
-    manualOvertimeID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    userID bigint NOT NULL,
-    bookDate datetime NOT NULL,
-    entryDate datetime NOT NULL DEFAULT GETDATE(),
-    creatorID bigint NOT NULL DEFAULT 0,
-    comment nvarchar(max) NULL,
-    overtimeType int NOT NULL DEFAULT 0,
-    overtimeMinutes int NOT NULL DEFAULT 0
-)
-GO
-
 -- Messages and skills ----------------------------------------------------------------------------
 
 CREATE TABLE Message (
@@ -461,17 +448,6 @@ CREATE TABLE Message (
     sentDate datetime NULL,
     calendarEntryID bigint NULL,
     deleted bit NOT NULL DEFAULT 0
-)
-GO
-
--- Who is told about which entries of which units.
-CREATE TABLE ExtendedNotification (
-    userID bigint NOT NULL,
-    organisationalUnitID int NOT NULL,
-    calendarEntryClassID nvarchar(20) NOT NULL,
-    calendarEntryChangeTypeID nvarchar(20) NOT NULL,
-    enabled bit NOT NULL DEFAULT 1,
-    PRIMARY KEY (userID, organisationalUnitID, calendarEntryClassID, calendarEntryChangeTypeID)
 )
 GO
 
