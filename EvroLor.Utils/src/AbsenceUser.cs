@@ -171,6 +171,16 @@ namespace EvroLor.Utils
     }
 
     /// <summary>
+    /// A unit of the organisational tree with its parent, its depth and its direct sub-units.
+    /// </summary>
+    public class TreeOrgUnit : OrganisationalUnit
+    {
+        public int TreeParentID { get; set; }
+        public int TreeLevel { get; set; }
+        public List<TreeOrgUnit> DirectSubUnits { get; } = new List<TreeOrgUnit>();
+    }
+
+    /// <summary>
     /// Rank of a user in an organisational unit, as User.LVL_STANDARD, LVL_ASSISTANT and
     /// LVL_LEADER count it.
     /// </summary>
