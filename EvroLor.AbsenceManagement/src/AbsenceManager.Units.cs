@@ -468,12 +468,12 @@ namespace EvroLor.AbsenceManagement
         /// Severe when the logged-on user may not create the entry for the user, or for one of
         /// the further users of a series.
         /// </summary>
-        public EntryCreationWarningLevel TestEntryCreateRights(CalendarEntry template, AbsenceUser entryUser, IEnumerable<AbsenceUser> seriesUsers)
+        public EntryCreationWarningLevel TestEntryCreateRights(CalendarEntry template, AbsenceUser entryUser, IEnumerable<User> seriesUsers)
         {
-            List<AbsenceUser> users = new List<AbsenceUser> { entryUser };
+            List<User> users = new List<User> { entryUser };
             if (seriesUsers != null)
                 users.AddRange(seriesUsers);
-            foreach (AbsenceUser user in users)
+            foreach (User user in users)
                 if (user != null && !MayViewEntriesOfUser(user))
                 {
                     InsertActionInfo(new ActionMessageEX
