@@ -1,5 +1,4 @@
 using System.Data.SqlClient;
-using EvroLor.Common.Exceptions;
 using EvroLor.CommonDatabase;
 using EvroLor.UserManagement;
 

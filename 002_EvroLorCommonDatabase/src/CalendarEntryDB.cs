@@ -9,8 +9,6 @@ using Evrolor.Zeiterfassung.Data;
 using EvroLor.Utils;
 using System.Data.SqlClient;
 using EvroLor.UserManagement;
-using EvroLor.Common.Localiser;
-using EvroLor.Common.Exceptions;
 using EvroLor.Common;
 using Evrolor.Zeiterfassung.Data.Exceptions;
 using System.Data;
@@ -19,6 +17,7 @@ using log4net;
 using System.Reflection;
 using System.Runtime.Remoting.Messaging;
 using SystemException = Evrolor.Zeiterfassung.Data.Exceptions.SystemException;
+using User = EvroLor.UserManagement.User;
 
 namespace EvroLor.CommonDatabase
 {

@@ -5,14 +5,11 @@ using System.IO;
 using Evrolor.Common.Core;
 using Evrolor.Common;
 using Evrolor.Zeiterfassung.Data.Exceptions;
-using Evrolor.Common.Core.Helper;
-using UMLib;
 using ICSharpCode.SharpZipLib.Zip;
 using ICSharpCode.SharpZipLib.Core;
 using System.Security.Cryptography.X509Certificates;
 
 
-using UserManagement;
 
 using Evrolor.CommonDatabase;
 // SQL

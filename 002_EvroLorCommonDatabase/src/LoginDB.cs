@@ -2,7 +2,6 @@ using System;
 using E = Evrolor.Zeiterfassung.Data;
 using System.Diagnostics;
 
-using UserManagement;
 using System.Security.Principal;
 using Evrolor.CommonDatabase;
 using Evrolor.Zeiterfassung.Data;

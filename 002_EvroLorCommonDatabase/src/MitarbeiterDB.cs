@@ -14,6 +14,8 @@ using Evrolor.Zeiterfassung.Data.Overtime;
 using ApplicationException = Evrolor.Zeiterfassung.Data.Exceptions.ApplicationException;
 using SystemException = Evrolor.Zeiterfassung.Data.Exceptions.SystemException;
 using Evrolor.CommonDatabase.Core;
+using Evrolor.Zeiterfassung.Database;
+using EvroLor.AbsenceManagement;
 using Evrolor.Common;
 using Evrolor.Common.Core;
 
@@ -595,7 +597,7 @@ namespace Evrolor.CommonDatabase
                 uID = tID.Value;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 
             return uID;
@@ -609,7 +611,7 @@ namespace Evrolor.CommonDatabase
                 user = EvroLor.Common.ObjektKonverter.BenutzerAusOldAbsenceUser(user1);
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 
             return user;
@@ -666,7 +668,7 @@ namespace Evrolor.CommonDatabase
                 return user;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -679,7 +681,7 @@ namespace Evrolor.CommonDatabase
                 return bundeslander;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -710,7 +712,7 @@ namespace Evrolor.CommonDatabase
                 return password;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -721,7 +723,7 @@ namespace Evrolor.CommonDatabase
                 return ntsid;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
         }
@@ -733,7 +735,7 @@ namespace Evrolor.CommonDatabase
                 return userList;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
         }
@@ -745,7 +747,7 @@ namespace Evrolor.CommonDatabase
                 return erg;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
 		
@@ -771,7 +773,7 @@ namespace Evrolor.CommonDatabase
                 return erg;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
         }
@@ -783,7 +785,7 @@ namespace Evrolor.CommonDatabase
                 return sc;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
         }
@@ -796,7 +798,7 @@ namespace Evrolor.CommonDatabase
                 return unitList;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -812,7 +814,7 @@ namespace Evrolor.CommonDatabase
                 return ul;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgGetUsersYearsList");
+                throw new UnknownUserException("MsgGetUsersYearsList");
             }
         }
 
@@ -832,7 +834,7 @@ namespace Evrolor.CommonDatabase
                 return stat;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -907,7 +909,7 @@ namespace Evrolor.CommonDatabase
                 return ret;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -945,7 +947,7 @@ namespace Evrolor.CommonDatabase
                 return deletedUsers;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
 		
         }
@@ -972,7 +974,7 @@ namespace Evrolor.CommonDatabase
                 return ret;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -989,7 +991,7 @@ namespace Evrolor.CommonDatabase
                 return ret;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 
@@ -1001,7 +1003,7 @@ namespace Evrolor.CommonDatabase
                 return ret;
             else
             {
-                throw new EvroLor.Common.Exceptions.UnknownUserException("MsgLoginFailUser");
+                throw new UnknownUserException("MsgLoginFailUser");
             }
         }
 

@@ -11,7 +11,7 @@ using Data = Evrolor.Zeiterfassung.Data;
 
 namespace Evrolor.CommonDatabase
 {
-    public class ProjektDB : BaseDB
+    public partial class ProjektDB : BaseDB
     {
         private static readonly ILog Log = LogManager.GetLogger(MethodBase.GetCurrentMethod().DeclaringType);
 

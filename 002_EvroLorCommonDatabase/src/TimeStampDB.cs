@@ -48,7 +48,7 @@ namespace EvroLor.CommonDatabase
                         z = new ZeiterfassungZeitstempel
                         {
                             Id = id,
-                            UserId = (ulong)dr["userID"],
+                            UserId = (ulong)(long)dr["userID"],
                             TimeTableTypeId = (int)dr["timeTableTypeID"],
                             TimeStamp = (DateTimeOffset)dr["timeStamp"],
                             Projekt = new TimeTableProject

@@ -1853,6 +1853,8 @@ namespace Evrolor.CommonDatabase
                 command.Parameters.Add("@GENEHMIGT_ABGELEHNT_KOMMENTAR", SqlDbType.NVarChar).Value = "";
 
                 command.Parameters.Add("@TEMP_KONTOSTAND", SqlDbType.BigInt).Value = antragsdaten.TempKontostand.Ticks;
+                command.Parameters.Add("@ZEITTYP", SqlDbType.Int).Value = (int)antragsdaten.Tageszeit;
+                command.Parameters.Add("@CAL_ENTRY_ID", SqlDbType.BigInt).Value = (object)antragsdaten.CalendarEntryId ?? DBNull.Value;
 
                 AddTrackingDataInsert(command);
 

@@ -6,6 +6,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Data.Common;
 using System.Data.SqlClient;
+using ApplicationException = Evrolor.Zeiterfassung.Data.Exceptions.ApplicationException;
 
 namespace Evrolor.CommonDatabase
 {
@@ -46,7 +47,7 @@ namespace Evrolor.CommonDatabase
         /// <param name="artikelId">ID des Artikels</param>
         /// <param name="locale">Lokalität für Sprachausgabe</param>
         /// <returns>der Zeittyp mit der angegebenen ID</returns>
-        public static Artikel ErmittleArtikel(int artikelId, string locale)
+        public static Artikel ErmittleArtikel(int artikelId, string locale = null)
         {
             // Stays null when no enabled row matches. Callers get null here, whereas
             // ErmittleZeittypMitId throws in that case.

@@ -370,7 +370,7 @@ namespace EvroLor.CommonDatabase
         }
 
 
-        private static void ErmittleZeitprofilAusReader(SqlDataReader reader, ref Zeitprofil zp)
+        internal static void ErmittleZeitprofilAusReader(SqlDataReader reader, ref Zeitprofil zp)
         {
             zp.Bezeichnung = (string)reader["bezeichnung"];
             zp.Kurzbezeichnung = (string)reader["kurzbezeichnung"];

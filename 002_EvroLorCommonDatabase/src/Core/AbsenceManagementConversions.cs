@@ -4,7 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Evrolor.CommonDatabase.Core
+namespace Evrolor.Zeiterfassung.Database
 {
     /// <summary>
     /// Extension methods that map absence-management objects to new time-tracking objects and back.
