@@ -1,6 +1,7 @@
 using System;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
+using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
 using Evrolor.Common;
@@ -94,8 +95,8 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
             Assert.Null(_facade.GetUeberstundeneintragMitCalEntry(4711));
         }
 
-        [Fact]
-        public void TheWorkTimeOnADayComesFromTheShiftOfTheEmployeesGroup()
+        /// <summary>The employee's group works the standard profile (8:00 to 16:30, half an hour's break) from 2024 on, Sundays free.</summary>
+        void AssignEarlyShift()
         {
             Zeitprofil profil = ZeitprofilDB.ErmittleStandardZeitprofil();
             profil.Bezeichnung = "Frueh";
@@ -105,6 +106,12 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
             var von = new DateTimeOffset(2024, 1, 1, 0, 0, 0, DateTimeOffset.Now.Offset);
             GruppenDB.MitarbeiterGruppeZuordnen(gruppe, new ObservableCollection<IKontext> { _employee }, von, null, true, null, null, 0, 0);
             SchichtDB.SchichtErstellen(gruppe, profil, von, null, true, null, null, 0, 0);
+        }
+
+        [Fact]
+        public void TheWorkTimeOnADayComesFromTheShiftOfTheEmployeesGroup()
+        {
+            AssignEarlyShift();
             var montag = new DateTime(2024, 7, 1);
 
             Assert.Null(_facade.GetWorkTimeOnDay(montag, _employee).Worktime);
@@ -114,6 +121,37 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
             Assert.True(_facade.IstSchichtbetriebAmTag(montag, _employee));
             Assert.Null(_facade.GetWorkTimeOnDay(montag.AddDays(6), _employee).Worktime);
             Assert.Null(_facade.GetWorkTimeOnDay(new DateTime(2023, 12, 29), _employee).Worktime);
+        }
+
+        [Fact]
+        public void ATimeAccountAbsenceTakesThePlannedHoursOfItsDaysHalfDaysHalved()
+        {
+            AssignEarlyShift();
+            _facade.UM4Manager.SetGlobalParameter("SHIFT_MODULE", "1");
+            var user = _facade.UM4Manager.GetUser(_employee.ID, false, false, false, false);
+            var entry = new CalendarEntry(new DateTime(2024, 7, 1), new DateTime(2024, 7, 2), 4711, new CalendarEntryType { CalClass = "ZE_MOD_ABSENCE_DAYS" },
+                user, "", true, null, null, 0, null, "") { StartNachmittag = true };
+
+            UeberstundenAntrag antrag = UMLib.EntryService.GetUeberstundenEntry(entry, true, _facade.UM4Manager, _facade, null);
+
+            Assert.Equal(TimeSpan.FromHours(12), antrag.Stunden);
+            Assert.Equal(EventTimeTypes.ALLDAY, antrag.Tageszeit);
+            Assert.Null(UMLib.EntryService.GetUeberstundenEntry(new CalendarEntry(), true, _facade.UM4Manager, _facade, null));
+        }
+
+        [Fact]
+        public void TheHistoricalWorkTimeOfADayIsTheOneOfTheWeekValidThen()
+        {
+            using (var cn = new SqlConnection(_facade.ConnectionString))
+            {
+                cn.Open();
+                new SqlCommand("INSERT INTO UserWorkDay (userID, weekDayID, workTime, validFrom) VALUES (@u, 1, 480, '20240101'), (@u, 1, 240, '20240601'), (@u, 2, 300, '20240601')", cn)
+                    { Parameters = { new SqlParameter("@u", (long)_employee.ID) } }.ExecuteNonQuery();
+            }
+
+            Assert.Equal(480m, _facade.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(_employee.ID, new DateTime(2024, 5, 27)).Minuten());
+            Assert.Equal(240m, _facade.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(_employee.ID, new DateTime(2024, 6, 3)).Minuten());
+            Assert.Equal(0m, _facade.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(_employee.ID, new DateTime(2023, 12, 25)).Minuten());
         }
     }
 }
