@@ -87,7 +87,7 @@ Public Class FormAvailability
     End Sub
 
     Private Sub SelectEmployee()
-        Dim fauu As New FormEvrolorUserSelection(Program.UM4, FormEvrolorUserSelection.modes.ShowOtherOrgUnits)
+        Dim fauu As New FormEvrolorUserSelection(Program.UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler fauu.Saved, AddressOf AddUserToEmployeeList
         fauu.ShowDialog()
     End Sub

@@ -459,7 +459,7 @@ Public Class FormEntryProperties
                                  MessageBoxButtons.YesNo, _
                                  MessageBoxIcon.Question)
         If ret = Windows.Forms.DialogResult.Yes Then
-            Dim Frm As New FormEvrolorUserSelection(Urlaubsmanager4.Program.UM4, FormEvrolorUserSelection.modes.SingleSelection)
+            Dim Frm As New FormEvrolorUserSelection(Urlaubsmanager4.Program.UM4, FormEvrolorUserSelection.modes.standard)
             ' The selection form runs in single-selection mode, so ReassignDeputy takes the
             ' first list element as the new deputy. A Nothing list changes nothing.
             AddHandler Frm.Saved, AddressOf ReassignDeputy

@@ -26,7 +26,7 @@ Public Class FormLogOn
     End Sub
     Private Sub SelectEmployee()
         'Opens the user selection form
-        Dim selectuser As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.SingleUser)
+        Dim selectuser As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.checkPassword)
         ' The Saved handler runs while the dialog is open, and it is the only place the employee
         ' name gets filled.
         AddHandler selectuser.Saved, AddressOf AddUserToLogon
@@ -95,7 +95,7 @@ Public Class FormLogOn
     End Sub
     Private Sub AddUserToLogon(users As List(Of EvroLor.Utils.AbsenceUser))
         'Loads the user selection form
-        Dim selectuser As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.SingleUser)
+        Dim selectuser As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.checkPassword)
         If users IsNot Nothing Then
             If users.Count > 0 Then
                 ' Only the first user is used, since the picker runs in SingleUser mode.

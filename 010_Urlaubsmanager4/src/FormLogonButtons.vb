@@ -280,7 +280,7 @@ Public Class FormLogonButtons
         ' This is a separate manager for the selection list, tied to SQL Server and set to
         ' HandlingOption.LogOnly.
         Dim mng As New AbsenceManager(DbEngine.SqlServer, connectionstring, New ErrorManager(HandlingOption.LogOnly))
-        Dim frmUserSelection As New EvroLor.Controls.FormEvrolorUserSelection(mng, EvroLor.Controls.FormEvrolorUserSelection.modes.logon)
+        Dim frmUserSelection As New EvroLor.Controls.FormEvrolorUserSelection(mng, EvroLor.Controls.FormEvrolorUserSelection.modes.checkPassword)
         ' The Saved event passes the chosen users to AddUserToLogon, which sets
         ' btnManualLogin.Tag.
         AddHandler frmUserSelection.Saved, New EvroLor.Controls.FormEvrolorUserSelection.SavedEventHandler(AddressOf AddUserToLogon)

@@ -359,7 +359,7 @@ Public Class FormMonthOverViewOptions
     End Sub
 
     Private Sub SelectEmployee()
-        Dim ss As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.MultiSelect)
+        Dim ss As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
 
         ' The selected users arrive through the Saved event, not through the dialog result.
         AddHandler ss.Saved, AddressOf AddUserToEmployeeList

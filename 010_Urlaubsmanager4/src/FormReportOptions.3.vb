@@ -249,7 +249,7 @@ Partial Class FormReportOptions
     End Function
 
     Private Sub SelectEmployee(Optional preselectedUsers As List(Of EvroLor.Utils.AbsenceUser) = Nothing)
-        Dim dlgUserSelect = New FormEvrolorUserSelection(Program.UM4, FormEvrolorUserSelection.modes.UserList)
+        Dim dlgUserSelect = New FormEvrolorUserSelection(Program.UM4, FormEvrolorUserSelection.modes.standard)
 
         ' Rows are filled through the Saved event, not the dialog result.
         AddHandler dlgUserSelect.Saved, AddressOf SetUserEmployeeList

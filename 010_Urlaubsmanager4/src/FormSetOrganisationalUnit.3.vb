@@ -494,7 +494,7 @@ Partial Public Class FormSetOrganisationalUnit
     End Sub
 
     Private Sub btnAddLeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLeader.Click
-        Dim add As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.Leader)
+        Dim add As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         ' Saved fires while the dialog is open. The selected users are added through the usual
         ' conflict checks.
         AddHandler add.Saved, AddressOf AddUsersToLeaders
@@ -570,7 +570,7 @@ Partial Public Class FormSetOrganisationalUnit
     End Property
 
     Private Sub btnAddAssistant_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAssistant.Click
-        Dim add As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.Leader)
+        Dim add As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         AddHandler add.Saved, AddressOf AddUsersToAssistants
         add.ShowDialog()
     End Sub

@@ -311,7 +311,7 @@ Partial Public Class FormSetOrganisationalUnit
     End Sub
 
     Private Sub btnAddExtendedNotification_Click(sender As Object, e As EventArgs) Handles btnAddExtendedNotification.Click
-        Dim myForm As New FormEvrolorUserSelection(Nothing, FormEvrolorUserSelection.modes.SingleUserSelection)
+        Dim myForm As New FormEvrolorUserSelection(Nothing, FormEvrolorUserSelection.modes.standard)
         myForm.Manager = Program.UM4
         myForm.ShowCheckBoxes = False
 

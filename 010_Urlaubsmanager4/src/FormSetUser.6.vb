@@ -289,7 +289,7 @@ Partial Public Class FormSetUser
     End Sub
 
     Private Sub btnSelectDeputy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectDeputy.Click
-        Dim frm As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.SingleSelect)
+        Dim frm As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         frm.ShowCheckBoxes = False
 
         AddHandler frm.Saved, AddressOf OnDeputySelected
@@ -319,7 +319,7 @@ Partial Public Class FormSetUser
     End Sub
 
     Private Sub btnAddExclusion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddExclusion.Click
-        Dim frm As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.SingleSelect)
+        Dim frm As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         AddHandler frm.Saved, AddressOf ExclusionSelected
         frm.ShowDialog()
         RefreshExclusionButtons()

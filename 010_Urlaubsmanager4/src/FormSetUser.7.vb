@@ -89,7 +89,7 @@ Partial Public Class FormSetUser
     End Sub
 
     Private Sub btnFromUser_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFromUser.Click
-        Dim fUserBrowser As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.userBrowser)
+        Dim fUserBrowser As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         fUserBrowser.ShowCheckBoxes = False
         AddHandler fUserBrowser.Saved, AddressOf OnAuthorizationUserSelected
         fUserBrowser.ShowDialog()
@@ -108,7 +108,7 @@ Partial Public Class FormSetUser
     End Sub
 
     Private Sub btnCopyFromUser_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyFromUser.Click
-        Dim fUserBrowser As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.userBrowser)
+        Dim fUserBrowser As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         fUserBrowser.ShowCheckBoxes = False
         AddHandler fUserBrowser.Saved, AddressOf OnCopyFromUserSelected
         fUserBrowser.ShowDialog()

@@ -551,7 +551,7 @@ Partial Public Class FormUrlaubsmanager
 
         ' Entfernt Nutzer welche aufgrund der geänderten Unit-Berechtigung nicht mehr angezeigt werden sollen
 
-        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrganisationalUnitId = unit.ID).Distinct(New UserIdEqualsComparer)
+        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrgUnit.ID = unit.ID).Distinct(New UserIdEqualsComparer)
 
             Me.timeLineMain.Users.Remove(u)
 
@@ -580,7 +580,7 @@ Partial Public Class FormUrlaubsmanager
 
         ' Entfernt Nutzer welche aufgrund der geänderten Unit-Berechtigung nicht mehr angezeigt werden sollen
 
-        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrganisationalUnitId = unit.ID).Distinct(New UserIdEqualsComparer).ToList
+        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrgUnit.ID = unit.ID).Distinct(New UserIdEqualsComparer).ToList
 
             Me.timeLineMain.Users.Remove(u)
 
@@ -631,7 +631,7 @@ Partial Public Class FormUrlaubsmanager
 
         Me.timeLineMain.removeOrgUnitRows(unit)
 
-        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrganisationalUnitId = unit.ID).Distinct(New UserIdEqualsComparer).ToList
+        For Each u As AbsenceUser In Me.timeLineMain.Users.FindAll(Function(r) r.OrgUnit.ID = unit.ID).Distinct(New UserIdEqualsComparer).ToList
 
             Me.timeLineMain.Users.Remove(u)
 

@@ -129,7 +129,7 @@ Partial Public Class FormUrlaubsmanager
     End Sub
 
     Private Sub timeLineMain_DeleteUserFromUnit(unit As OrganisationalUnit) Handles timeLineMain.DeleteUserFromUnit
-        Dim f As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.DEL)
+        Dim f As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler f.Saved, AddressOf DeleteEmployee
         f.FilterUnit = unit
         f.SingleUnit = True

@@ -282,7 +282,7 @@ Public Class PanelMessages
     End Sub
 
     Private Sub btnSendTo_Click(sender As Object, e As EventArgs) Handles btnSendTo.Click
-        Dim fauss As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.newMessage)
+        Dim fauss As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         AddHandler fauss.Saved, AddressOf SelectRecipients
         fauss.ShowDialog()
     End Sub

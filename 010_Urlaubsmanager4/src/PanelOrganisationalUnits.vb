@@ -1190,7 +1190,7 @@ Public Class PanelOrganisationalUnits
 
     Private Sub DeleteEmployeeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteEmployeeToolStripMenuItem.Click
         If Not trwOrganisation.SelectedNode Is Nothing Then
-            Dim usrSel = New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.UserDeletion)
+            Dim usrSel = New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
             AddHandler usrSel.Saved, AddressOf DeleteEmployee
             usrSel.FilterUnit = SelectedUnit
             usrSel.SingleUnit = True

@@ -131,7 +131,7 @@ Public Class PanelProjects
 
     Private Sub btnAddMembers_Click(sender As Object, e As EventArgs) Handles btnAddMembers.Click
         Dim D As FormEvrolorUserSelection
-        D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.multiselection)
+        D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler D.Saved, New FormEvrolorUserSelection.SavedEventHandler(AddressOf Me.OnMembersSelected)
         D.ShowDialog()
     End Sub
@@ -178,7 +178,7 @@ Public Class PanelProjects
     End Sub
 
     Private Sub btnSelectLeader_Click(sender As Object, e As EventArgs) Handles btnSelectLeader.Click
-        Dim D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.multiselection)
+        Dim D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler D.Saved, New FormEvrolorUserSelection.SavedEventHandler(AddressOf Me.OnUserSelected)
         D.ShowDialog()
     End Sub

@@ -1273,14 +1273,14 @@ Public Class PanelSetCalendarEntry
     End Property
 
     Private Sub btnUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUser.Click
-        Dim frmU As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.Abwesenheitseintragsnehmer)
+        Dim frmU As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
 
         AddHandler frmU.Saved, AddressOf UsersSelected
 
         frmU.ShowDialog()
     End Sub
     Private Sub btnRepresentative_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRepresentative.Click
-        Dim frmU As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.Stellvertreter)
+        Dim frmU As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.selectDeputy)
 
         AddHandler frmU.Saved, AddressOf DeputySelected
 
