@@ -163,7 +163,7 @@ Public Class FormEvrolorUserSelection
             End If
 
             For Each orgUnit As OrganisationalUnit In orgUnits
-                If _root.Nodes.Find(orgUnit.Name, True) Is Nothing Then
+                If _root.Nodes.Find(orgUnit.Name, True).Length = 0 Then
                     Log.Debug(orgUnit.Name + " noch nicht im Unit-Baum enthalten ... hinzufügen")
                     AddOrgUnitNode(_root, orgUnit)
                 Else

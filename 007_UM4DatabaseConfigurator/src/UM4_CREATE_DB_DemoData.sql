@@ -100,7 +100,7 @@ INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID) VALUES (DA
 INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID, vacationSubtractionValue) VALUES (DATEADD(year, YEAR(GETDATE()) - 1900, '19000915'), 'Trade fair', 3, 0)
 GO
 
-INSERT INTO User_has_DateList (userID, dateListID) SELECT userID, 2 FROM [User] WHERE userID > 0
+UPDATE [User] SET holidayDateListID = 2 WHERE userID > 0
 INSERT INTO User_has_DateList (userID, dateListID, isLeader) VALUES (2, 3, 1)
 INSERT INTO User_has_DateList (userID, dateListID) VALUES (3, 3)
 INSERT INTO OrganisationalUnit_has_DateList (organisationalUnitID, dateListID) VALUES (0, 2)

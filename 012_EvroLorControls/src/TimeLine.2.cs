@@ -343,7 +343,7 @@ namespace EvroLor.Controls
                 {
                     var user = (AbsenceUser)row.HeaderCell.Tag;
                     // Department-type rows are skipped, so they never reduce any unit's count.
-                    if (user.UserType != UnitUserType.Abteilung)
+                    if (user.UserType != UnitUserType.UAlias)
                     {
                         // The holiday list is fetched once per row. It can be replaced by an empty
                         // list on one day and then stays empty for the rest of that row's days.

@@ -328,7 +328,7 @@ namespace EvroLor.Controls
                     {
                         AbsenceUser selectedUser;
                         selectedUser = (AbsenceUser)cell.Tag;
-                        if (selectedUser.UserType == UnitUserType.USER)
+                        if (selectedUser.UserType == UnitUserType.Normal)
                             UserDoubleClick(selectedUser);
                     }
                     else if (cell.Tag is OrganisationalUnit){

@@ -13,6 +13,8 @@ using Evrolor.Zeiterfassung.Logic;
 using EvroLor.UserManagement;
 using EvroLor.AbsenceManagement;
 using EvroLor.Utils;
+using User = EvroLor.UserManagement.User;
+using OrganisationalUnit = EvroLor.UserManagement.OrganisationalUnit;
 
 namespace EvroLor.Controls
 {
@@ -203,7 +205,9 @@ namespace EvroLor.Controls
 				// Without availability display the cells become merged cells spanning i to i+1;
 				// with it, each cell carries the unit's user count in Tag.
 				if (!_showAvailability) {
-					statisticsRow.Cells[i] = new HMergedCell();
+					// Mono's cell indexer inserts instead of replacing, so the cell is swapped by hand.
+					statisticsRow.Cells.RemoveAt(i);
+					statisticsRow.Cells.Insert(i, new HMergedCell());
 					((HMergedCell) statisticsRow.Cells[i]).LeftColumn = i;
 					((HMergedCell) statisticsRow.Cells[i]).RightColumn = i + 1;
 				}
@@ -582,7 +586,7 @@ namespace EvroLor.Controls
                     // and always for VORGESETZTE users.
                     if (!users.Exists(
                         delegate(AbsenceUser user) { return user.ID == rowuser.ID && user.UserType == rowuser.UserType; })
-                        || rowuser.UserType == UserManagement.UnitUserType.VORGESETZTE)
+                        || rowuser.UserType == UserManagement.UnitUserType.Control)
                         removeList.Add(row);
                 }
             }

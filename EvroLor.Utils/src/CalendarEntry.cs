@@ -419,6 +419,27 @@ namespace EvroLor.Utils
             return Exists(ce => ce.ID == id);
         }
 
+        /// <summary>
+        /// Raised by Add and Remove, so that a view showing the list (the time line) shows the
+        /// entry or takes it away.
+        /// </summary>
+        public event Action<CalendarEntry> EintragHinzugefuegt;
+        public event Action<CalendarEntry> EintragEntfernt;
+
+        public new void Add(CalendarEntry entry)
+        {
+            base.Add(entry);
+            EintragHinzugefuegt?.Invoke(entry);
+        }
+
+        public new bool Remove(CalendarEntry entry)
+        {
+            bool removed = base.Remove(entry);
+            if (removed)
+                EintragEntfernt?.Invoke(entry);
+            return removed;
+        }
+
         private decimal OvertimeHours(string calClass)
         {
             return this.Where(ce => ce.Type != null && ce.Type.CalClass == calClass && !ce.IsDeleted && ce.ActualStatus != "DISAPPROVAL")

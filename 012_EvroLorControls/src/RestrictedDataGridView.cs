@@ -1,0 +1,125 @@
+using System;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace EvroLor.Controls
+{
+    /// <summary>
+    /// The time line's grid: while PreventScroll is set (a mouse button is down on a cell) it
+    /// keeps its first shown row, so a click does not scroll the rows. Its day columns are never
+    /// sorted by a header click: that click selects the day (SelectionMode ColumnHeaderSelect).
+    /// The first shown column and row are set through the scroll bars and read from what is
+    /// shown, as Mono's grid only scrolls through its bars.
+    /// </summary>
+    public class RestrictedDataGridView : DataGridView
+    {
+        private bool _preventScroll;
+        private int _keptRow;
+
+        public bool PreventScroll
+        {
+            get { return _preventScroll; }
+            set
+            {
+                if (value && !_preventScroll)
+                    _keptRow = FirstDisplayedScrollingRowIndex;
+                _preventScroll = value;
+            }
+        }
+
+        public new int FirstDisplayedScrollingColumnIndex
+        {
+            get
+            {
+                for (int i = 0; i < Columns.Count; i++)
+                    if (Columns[i].Visible && GetColumnDisplayRectangle(i, false).Width > 0)
+                        return i;
+                return base.FirstDisplayedScrollingColumnIndex;
+            }
+            set
+            {
+                base.FirstDisplayedScrollingColumnIndex = value;
+                int offset = 0;
+                for (int i = 0; i < value; i++)
+                    if (Columns[i].Visible)
+                        offset += Columns[i].Width;
+                ScrollTo(HorizontalScrollBar, offset, HorizontalScrollingOffset);
+            }
+        }
+
+        public new int FirstDisplayedScrollingRowIndex
+        {
+            get
+            {
+                for (int i = 0; i < Rows.Count; i++)
+                    if (Rows[i].Visible && GetRowDisplayRectangle(i, false).Height > 0)
+                        return i;
+                return base.FirstDisplayedScrollingRowIndex;
+            }
+            set
+            {
+                base.FirstDisplayedScrollingRowIndex = value;
+                int offset = 0;
+                for (int i = 0; i < value; i++)
+                    if (Rows[i].Visible)
+                        offset += Rows[i].Height;
+                ScrollTo(VerticalScrollBar, offset, VerticalScrollingOffset);
+            }
+        }
+
+        /// <summary>
+        /// Moves the bar to the offset where the grid did not go there itself; OnResize makes the
+        /// grid follow its bars. Mono sets its bars up when it paints.
+        /// </summary>
+        private void ScrollTo(ScrollBar bar, int offset, int current)
+        {
+            if (!bar.Visible && IsHandleCreated)
+                Refresh();
+            offset = Math.Max(bar.Minimum, Math.Min(offset, bar.Maximum - bar.LargeChange + 1));
+            if (current != offset && bar.Visible)
+            {
+                bar.Value = offset;
+                OnResize(EventArgs.Empty);
+            }
+        }
+
+        protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
+        {
+            if (e.Column.SortMode == DataGridViewColumnSortMode.Automatic)
+                e.Column.SortMode = DataGridViewColumnSortMode.Programmatic;
+            base.OnColumnAdded(e);
+        }
+
+        protected override void OnScroll(ScrollEventArgs e)
+        {
+            if (_preventScroll && e.ScrollOrientation == ScrollOrientation.VerticalScroll && _keptRow >= 0 && _keptRow < Rows.Count
+                && FirstDisplayedScrollingRowIndex != _keptRow)
+            {
+                FirstDisplayedScrollingRowIndex = _keptRow;
+                return;
+            }
+            base.OnScroll(e);
+        }
+    }
+
+    /// <summary>
+    /// A cell of a unit's row that joins with its neighbours from LeftColumn to RightColumn into
+    /// one band: it paints its background and the band's bottom line, no line between the days.
+    /// </summary>
+    public class HMergedCell : DataGridViewTextBoxCell
+    {
+        public int LeftColumn { get; set; }
+
+        public int RightColumn { get; set; }
+
+        protected override void Paint(Graphics graphics, Rectangle clipBounds, Rectangle cellBounds, int rowIndex, DataGridViewElementStates cellState,
+            object value, object formattedValue, string errorText, DataGridViewCellStyle cellStyle, DataGridViewAdvancedBorderStyle advancedBorderStyle,
+            DataGridViewPaintParts paintParts)
+        {
+            using (var back = new SolidBrush(cellStyle.BackColor))
+                graphics.FillRectangle(back, cellBounds);
+            using (var line = new Pen(DataGridView.GridColor))
+                graphics.DrawLine(line, cellBounds.Left, cellBounds.Bottom - 1, cellBounds.Right, cellBounds.Bottom - 1);
+        }
+    }
+}
