@@ -98,6 +98,7 @@ INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID) VALUES (DA
 INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID) VALUES (DATEADD(year, YEAR(GETDATE()) - 1900, '19000106'), 'Epiphany', 2)
 INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID) VALUES (DATEADD(year, YEAR(GETDATE()) - 1900, '19001101'), 'All Saints'' Day', 2)
 INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID, vacationSubtractionValue) VALUES (DATEADD(year, YEAR(GETDATE()) - 1900, '19000915'), 'Trade fair', 3, 0)
+UPDATE CalendarDate SET vacationSubtractionValue = 0 WHERE dateListID IN (1, 2)
 GO
 
 UPDATE [User] SET holidayDateListID = 2 WHERE userID > 0

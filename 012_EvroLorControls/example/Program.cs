@@ -1,6 +1,7 @@
 // Example: shows the TimeLine control in a window as 010's main window hosts it: the units and
 // employees of a UM4 database (e.g. the demo company) with their entries, working days and
-// holidays of the current year. usage: TimeLineExample.exe "<connection string>"
+// holidays of the current year.
+// usage: TimeLineExample.exe "<connection string>" [date to show, default today]
 using System;
 using System.Windows.Forms;
 using EvroLor.AbsenceManagement;
@@ -8,6 +9,7 @@ using EvroLor.Controls;
 using EvroLor.DataManagement;
 using EvroLor.ErrorManagement;
 using EvroLor.UserManagement;
+using Evrolor.Zeiterfassung.Logic;
 
 namespace TimeLineExample
 {
@@ -16,6 +18,7 @@ namespace TimeLineExample
         [STAThread]
         public static void Main(string[] args)
         {
+            SingletonBusinessFacade.Instance.ConnectionString = args[0];
             var manager = new AbsenceManager(DbEngine.SQLServer, args[0], new ErrorManager(HandlingOption.LogOnly));
             string message = "";
             manager.AuthenticateUser(0, "admin", ref message);

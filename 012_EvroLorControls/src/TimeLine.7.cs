@@ -3,7 +3,7 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
-using Zeiterfassung.Logic;
+using Evrolor.Zeiterfassung.Logic;
 using Address = EvroLor.Utils.Address;
 
 namespace EvroLor.Controls
