@@ -1,0 +1,138 @@
+using System;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using EvroLor.AbsenceManagement;
+using EvroLor.DataManagement;
+using EvroLor.ErrorManagement;
+using EvroLor.UserManagement;
+using EvroLor.Utils;
+using Evrolor.Zeiterfassung.Logic;
+using Urlaubsmanager4.Tests.SqlServer;
+using Xunit;
+using TimeLineControl = EvroLor.Controls.TimeLine;
+
+namespace Urlaubsmanager4.Tests.TimeLine
+{
+    /// <summary>
+    /// 012's time line on the demo company (units Sales and Development) of the current year,
+    /// filled as 010's main window fills it.
+    /// </summary>
+    public class TimeLineTests : IClassFixture<SqlServerFixture>
+    {
+        readonly AbsenceManager _manager;
+        readonly TimeLineControl _timeLine;
+        readonly int _year = DateTime.Today.Year;
+
+        public TimeLineTests(SqlServerFixture server)
+        {
+            string db = server.CreateDatabase();
+            string scripts = Path.Combine(SqlServerFixture.RepositoryRoot, "007_UM4DatabaseConfigurator", "src");
+            server.RunScript(db, Path.Combine(scripts, "UM4_CREATE_DB.sql"));
+            server.RunScript(db, Path.Combine(scripts, "UM4_CREATE_DB_DemoData.sql"));
+            SingletonBusinessFacade.Instance.ConnectionString = server.ConnectionStringFor(db);
+            _manager = new AbsenceManager(DbEngine.SQLServer, server.ConnectionStringFor(db), new ErrorManager(HandlingOption.LogOnly));
+            string message = "";
+            _manager.AuthenticateUser(0, "admin", ref message);
+            _timeLine = new TimeLineControl { Manager = _manager };
+            _timeLine.SelectedUserChanged += u => { };
+        }
+
+        void Load()
+        {
+            foreach (int unitID in new[] { 2, 3 })
+            {
+                AbsenceOrganisationalUnit unit = _manager.GetOrganisationalUnitByID(unitID);
+                _timeLine.OrgUnits.Add(unit);
+                foreach (AbsenceUser user in _manager.GetUserListLight(unit, 1, false))
+                {
+                    user.WorkDays = _manager.GetUserWorkDays(user);
+                    user.ActualRegionHolidays.AddRange(_manager.GetHolidayListOfUser(user));
+                    _timeLine.Users.Add(user);
+                }
+            }
+            _timeLine.CalEntries.AddRange(_manager.GetCalendarEntriesOfUsers(_timeLine.Users, _timeLine.StartDate, _timeLine.EndDate, false, true, true, false));
+            _timeLine.FullReload();
+        }
+
+        DataGridView Grid => (DataGridView)typeof(TimeLineControl).GetField("dgTimeLine", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_timeLine);
+
+        DataGridViewCell Cell(ulong userID, int month, int day)
+        {
+            DataGridViewRow row = Grid.Rows.Cast<DataGridViewRow>().Single(r => (r.HeaderCell.Tag as User)?.ID == userID);
+            return row.Cells[(new DateTime(_year, month, day) - _timeLine.StartDate).Days];
+        }
+
+        static bool Holds(DataGridViewCell cell, ulong entryID) => (cell.Tag as CalendarEntryList)?.IDExists(entryID) == true;
+
+        [Fact]
+        public void TheYearIsShownDayByDay()
+        {
+            _timeLine.YearsDate = new DateTime(2024, 6, 15);
+            _timeLine.FullReload();
+            Assert.Equal(new DateTime(2024, 1, 1), _timeLine.StartDate);
+            Assert.Equal(new DateTime(2024, 12, 31, 23, 59, 0), _timeLine.EndDate);
+            Assert.Equal(366, Grid.Columns.Count);
+            Assert.Equal(new DateTime(2024, 2, 29), Grid.Columns[59].HeaderCell.Tag);
+            Assert.Equal(new DateTime(2024, 12, 31), _timeLine.ColumnIndexToDate(365));
+
+            _timeLine.YearsDate = new DateTime(2023, 12, 31, 18, 0, 0);
+            _timeLine.FullReload();
+            Assert.Equal(365, Grid.Columns.Count);
+            Assert.Equal(new DateTime(2023, 3, 1), Grid.Columns[59].Tag);
+        }
+
+        [Fact]
+        public void AnEntryFillsItsDaysInTheRowsOfItsUserAndDeputy()
+        {
+            Load();
+            // Demo entry 8: Wagner (3), 8 to 12 December, deputy Schmidt (2), cancel applied for.
+            foreach (ulong user in new ulong[] { 3, 2 })
+            {
+                Assert.False(Holds(Cell(user, 12, 7), 8));
+                Assert.True(Enumerable.Range(8, 5).All(day => Holds(Cell(user, 12, day), 8)));
+                Assert.False(Holds(Cell(user, 12, 13), 8));
+            }
+            Assert.Contains("Christmas shopping (", Cell(3, 12, 10).ToolTipText);
+            int unitAbove = -1;
+            foreach (DataGridViewRow row in Grid.Rows)
+            {
+                if (row.HeaderCell.Tag is OrganisationalUnit)
+                    unitAbove = ((OrganisationalUnit)row.HeaderCell.Tag).ID;
+                else if (row.HeaderCell.Tag is User)
+                    Assert.Equal(unitAbove, ((User)row.HeaderCell.Tag).OrgUnit.ID);
+            }
+        }
+
+        [Fact]
+        public void DeputyAndDismissedEntriesAreShownOnlyWhenAskedFor()
+        {
+            Load();
+            // Demo entry 4: Schmidt (2), 20 to 24 October, deputy Wagner (3), dismissed.
+            Assert.True(Holds(Cell(2, 10, 21), 4) && Holds(Cell(3, 10, 21), 4));
+            Assert.DoesNotContain("Autumn holiday", Cell(2, 10, 21).ToolTipText);
+            Assert.DoesNotContain("Christmas shopping", Cell(2, 12, 10).ToolTipText);
+
+            _timeLine.ShowDismissed = true;
+            _timeLine.ShowSubstitutions = true;
+            _timeLine.RefreshCalendarEntries();
+            Assert.Contains("Autumn holiday", Cell(2, 10, 21).ToolTipText);
+            Assert.DoesNotContain("Schmidt", Cell(3, 10, 21).ToolTipText);
+            Assert.Contains("Wagner", Cell(2, 12, 10).ToolTipText);
+        }
+
+        [Fact]
+        public void WeekendsAndHolidaysAreFreeDays()
+        {
+            Load();
+            DateTime saturday = Enumerable.Range(1, 7).Select(d => new DateTime(_year, 3, d)).First(d => d.DayOfWeek == DayOfWeek.Saturday);
+            DateTime holiday = _manager.GetHolidayListOfUser(new User { ID = 4 }).Select(cd => cd.GetHolidayValue(_year))
+                                       .First(d => d.DayOfWeek != DayOfWeek.Saturday && d.DayOfWeek != DayOfWeek.Sunday);
+            Assert.Equal(_timeLine.FreeDayColor, Cell(4, saturday.Month, saturday.Day).Style.BackColor);
+            Assert.Equal(_timeLine.WorkDayColor, Cell(4, saturday.Month, saturday.Day + 2).Style.BackColor);
+            Assert.Equal(_timeLine.FreeDayColor, Cell(4, holiday.Month, holiday.Day).Style.BackColor);
+        }
+    }
+}
