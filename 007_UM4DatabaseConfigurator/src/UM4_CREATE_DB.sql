@@ -1299,3 +1299,74 @@ INSERT INTO CalendarEntryType (calendarEntryTypeID, calendarEntryType, calendarE
 VALUES (1001, 'Overtime taken (manual)', 'Überstunden abgebaut (manuell)', 'Ü-', 'OVERTIME_TAKEN', 'OFF', 'EVERY_DAY', 0, 0, 0, 0, 0, 1001)
 SET IDENTITY_INSERT CalendarEntryType OFF
 GO
+
+-- Import tool (008) ------------------------------------------------------------------------------
+
+-- A user's notes on a span of time, taken over from an UrlaubsManager 3 export.
+CREATE TABLE UserNote (
+    userNoteID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    userID bigint NOT NULL,
+    caption nvarchar(max) NULL,
+    dateTimeBegin datetime NOT NULL,
+    dateTimeEnd datetime NOT NULL,
+    fixedDate bit NOT NULL DEFAULT 0,
+    showImage bit NOT NULL DEFAULT 0,
+    foreColor int NOT NULL DEFAULT 0,
+    backColor int NOT NULL DEFAULT 0,
+    lastChange datetime NULL,
+    noteType nvarchar(20) NOT NULL DEFAULT 'NORMAL'
+)
+GO
+
+-- A project (type 4) or date bar (type 2) of the export under its own ID: @userIDs its members,
+-- @dates its days (yyyy-MM-ddTHH:mm:ss), @dateNames the name of each day ('' for the list's name),
+-- each list separated by ';'.
+CREATE PROCEDURE ImportDateList
+    @dateListID int,
+    @dateListName nvarchar(255),
+    @dateListTypeID int,
+    @foreColor int,
+    @backColor int,
+    @userIDs nvarchar(max),
+    @dates nvarchar(max),
+    @usage nvarchar(max),
+    @hours nvarchar(max),
+    @dateNames nvarchar(max)
+AS
+BEGIN
+    DECLARE @item nvarchar(max)
+    DECLARE @name nvarchar(max)
+    DECLARE @pos int
+    SET IDENTITY_INSERT DateList ON
+    INSERT INTO DateList (dateListID, dateListName, dateListTypeID, parentDatelistID, foreColor, backColor, usage, hours)
+    VALUES (@dateListID, @dateListName, @dateListTypeID, 0, @foreColor, @backColor, @usage, @hours)
+    SET IDENTITY_INSERT DateList OFF
+    SET @userIDs = @userIDs + ';'
+    WHILE LEN(@userIDs) > 0
+    BEGIN
+        SET @pos = CHARINDEX(';', @userIDs)
+        SET @item = LEFT(@userIDs, @pos - 1)
+        SET @userIDs = SUBSTRING(@userIDs, @pos + 1, LEN(@userIDs))
+        IF LEN(@item) > 0
+            INSERT INTO User_has_DateList (userID, dateListID, isLeader) VALUES (CAST(@item AS bigint), @dateListID, 0)
+    END
+    SET @dates = @dates + ';'
+    SET @dateNames = @dateNames + ';'
+    WHILE LEN(@dates) > 0
+    BEGIN
+        SET @pos = CHARINDEX(';', @dates)
+        SET @item = LEFT(@dates, @pos - 1)
+        SET @dates = SUBSTRING(@dates, @pos + 1, LEN(@dates))
+        SET @name = ''
+        SET @pos = CHARINDEX(';', @dateNames)
+        IF @pos > 0
+        BEGIN
+            SET @name = LEFT(@dateNames, @pos - 1)
+            SET @dateNames = SUBSTRING(@dateNames, @pos + 1, LEN(@dateNames))
+        END
+        IF LEN(@item) > 0
+            INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID, calendarDateTypeID)
+            VALUES (CAST(@item AS datetime), CASE WHEN LEN(@name) > 0 THEN @name ELSE @dateListName END, @dateListID, 'FIXED_DATE')
+    END
+END
+GO

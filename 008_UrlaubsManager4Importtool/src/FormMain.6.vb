@@ -516,8 +516,10 @@ Partial Public Class FormMain
     ''' <summary>
     ''' Links an imported calendar entry ID to whether it carried overtime.
     ''' </summary>
-    Class ImportedEntryInfo
+    Friend Class ImportedEntryInfo
+        Inherits Global.UrlaubsManager4_Importtool.ImportedEntryInfo
         Public Sub New(calEntryId As ULong, containsOvertime As Boolean)
+            MyBase.New(calEntryId, containsOvertime)
             Me.CalEntryID = calEntryId
             Me.ContainsOvertime = containsOvertime
         End Sub

@@ -334,7 +334,7 @@ Partial Public Class FormMain
 
             ' A calculation row is imported only when its entry type is available and its entry
             ' was imported as a non-overtime entry.
-            If availableAbsences.Contains(absID) AndAlso nonOvertimeEntries.Any(Function(en) en.ID = dataId) Then
+            If availableAbsences.Contains(absID) AndAlso nonOvertimeEntries.Any(Function(en) en.CalendarEntryID = dataId) Then
                 Dim day As Object
                 Dim subValue As Decimal
                 day = row.Item("DayValueD")
