@@ -16,6 +16,7 @@ Public Class ImportToolFixture
     Public ReadOnly Sql As New SqlServerStandIn()
     Public ReadOnly ConnectionString As String
     Public ReadOnly Manager As AbsenceManager
+    Private ReadOnly _form As Form
     Private ReadOnly _appData As String = Path.Combine(Path.GetTempPath(), "importtool-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -47,7 +48,8 @@ Public Class ImportToolFixture
             Next
         End Using
 
-        Dim form As Form = New UrlaubsManager4_Importtool.FormMain()
+        _form = New UrlaubsManager4_Importtool.FormMain()
+        Dim form As Form = _form
         form.Show()
         ' What "Load AMB file" does once its file dialog has answered.
         Dim import As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\tempUM4\Import\"
@@ -82,6 +84,7 @@ Public Class ImportToolFixture
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        _form.Dispose()
         Sql.Dispose()
         Try
             Directory.Delete(_appData, True)
