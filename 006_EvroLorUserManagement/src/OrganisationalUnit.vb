@@ -158,7 +158,7 @@ Public Class OrganisationalUnitList
 
     Public Function IDExists(ByVal id As Integer) As Boolean
         For Each itm As OrganisationalUnit In Me
-            If itm.ID = id Then
+            If itm IsNot Nothing AndAlso itm.ID = id Then
                 Return True
             End If
         Next

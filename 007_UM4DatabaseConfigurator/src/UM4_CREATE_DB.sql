@@ -972,6 +972,14 @@ VALUES (0, 'Administrator', '', 'Administrator', 'admin', 0, 0, '19000101')
 SET IDENTITY_INSERT [User] OFF
 GO
 
+-- The calendar colours that 010's main window and local settings read for the logged-on user.
+INSERT INTO UserSetting (userID, setting, value) VALUES (0, 'UM4_ColorWorkDays', '-1')
+INSERT INTO UserSetting (userID, setting, value) VALUES (0, 'UM4_ColorFreeDays', '-2894893')
+INSERT INTO UserSetting (userID, setting, value) VALUES (0, 'UM4_ColorLine', '-5592406')
+INSERT INTO UserSetting (userID, setting, value) VALUES (0, 'UM4_ColorSelectionLine', '-16776961')
+GO
+
+
 SET IDENTITY_INSERT OrganisationalUnit ON
 INSERT INTO OrganisationalUnit (organisationalUnitID, organisationalUnitName, parentID) VALUES (0, 'Company', NULL)
 SET IDENTITY_INSERT OrganisationalUnit OFF

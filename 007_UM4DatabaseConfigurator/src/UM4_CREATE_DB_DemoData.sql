@@ -20,6 +20,10 @@ INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPasswo
 SET IDENTITY_INSERT [User] OFF
 GO
 
+INSERT INTO UserSetting (userID, setting, value) SELECT u.userID, s.setting, s.value FROM [User] u, UserSetting s WHERE u.userID > 0 AND s.userID = 0 AND s.setting LIKE 'UM4_Color%'
+GO
+
+
 -- Levels: 2 leader, 1 assistant, 0 standard.
 INSERT INTO User_has_OrganisationalUnit (userID, organisationalUnitID, unitUserLevelID, priority) VALUES (1, 1, 2, 1)
 INSERT INTO User_has_OrganisationalUnit (userID, organisationalUnitID, unitUserLevelID, priority) VALUES (2, 2, 2, 1)

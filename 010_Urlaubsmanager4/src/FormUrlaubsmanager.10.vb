@@ -472,7 +472,7 @@ Partial Public Class FormUrlaubsmanager
     ''' The first visible cell is saved on minimise and restored on every other resize, including
     ''' restore and maximise.
     ''' </summary>
-    Private Sub FormUrlaubsmanager_Resize(sender As Object, e As EventArgs)
+    Private Sub FormUrlaubsmanager_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         If Me.WindowState = FormWindowState.Minimized Then
             Me.timeLineMain.SaveFirstDisplayedCell()
         Else

@@ -11,7 +11,7 @@ Partial Public Class FormUrlaubsmanager
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
 #Region "Application Init"
-    Private Sub FormUrlaubsmanager_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub FormUrlaubsmanager_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' When this flag is set the application exits before any user data is read or the tree is
         ' built.
         If _closeImmediately Then

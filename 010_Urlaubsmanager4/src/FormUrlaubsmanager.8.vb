@@ -498,7 +498,7 @@ Partial Public Class FormUrlaubsmanager
 
 #Region "Form OnClose Event"
 
-    Private Sub FormUrlaubsmanager_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FormUrlaubsmanager_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         SaveSettings()
         SaveCheckedUnits()

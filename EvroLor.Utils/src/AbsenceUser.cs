@@ -18,6 +18,7 @@ namespace EvroLor.Utils
             DefaultAnnualLeave = -1;
             DefaultVacationExpiryDate = new DateTime(2200, 1, 1);
             WorkDays = new WorkDayList();
+            DefaultHolidayDateList = new Datelist();
             ExclusionUsers = new List<AbsenceUser>();
             ActualCalendarEntries = new CalendarEntryList();
             ActualRegionHolidays = new CalendarDateList();
