@@ -38,7 +38,7 @@ namespace EvroLor.Utils
             _entryEnd = entryEnd;
             ID = id;
             Type = type;
-            User = user;
+            User = user ?? new AbsenceUser();
             Caption = caption ?? string.Empty;
             Visible = visible;
             Deputy = deputy ?? new AbsenceUser();
