@@ -132,7 +132,12 @@ Public Class FormUpdateControlNew
 
     Private Sub AddShieldIcon(ByVal btn As DevComponents.DotNetBar.ButtonX)
         Dim shieldSize As Drawing.Size = SystemInformation.SmallIconSize
-        Dim shieldIcon = LoadImage(IntPtr.Zero, "#106", &H1, shieldSize.Width, shieldSize.Height, 0)
+        Dim shieldIcon As IntPtr = IntPtr.Zero
+        Try
+            shieldIcon = LoadImage(IntPtr.Zero, "#106", &H1, shieldSize.Width, shieldSize.Height, 0)
+        Catch ex As TypeLoadException
+            ' Without Windows' user32 (EntryPointNotFound, DllNotFound) the button has no shield.
+        End Try
         If shieldIcon <> IntPtr.Zero Then
             Dim bmp As New Bitmap(shieldSize.Width, shieldSize.Height)
             Dim graphic As Graphics = Graphics.FromImage(bmp)

@@ -531,7 +531,7 @@ Partial Public Class FormUrlaubsmanager
             Dim lastCheckedUnits As OrganisationalUnitList = pnlOrganisationTreeview.CheckedUnits
 
             pnlOrganisationTreeview.ReloadOrganisationalUnits()
-            pnlOrganisationTreeview.CheckUnitsWithoutAutoRefresh((From ou In lastCheckedUnits Select ou.ID).ToList())
+            pnlOrganisationTreeview.CheckUnitsWithoutAutoRefresh((From ou In lastCheckedUnits Where ou IsNot Nothing Select ou.ID).ToList())
 
             UpdateTimeLine(timeLineMain.StartDate, timeLineMain.EndDate, False, True)
         End If

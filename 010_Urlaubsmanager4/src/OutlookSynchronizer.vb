@@ -195,9 +195,8 @@ Public Class OutlookSynchronizer
 
     Public Sub SyncUserMessage(ByVal calFolder As Redemption.RDOFolder, ByVal mail As EvroLor.Utils.UserMessage)
 
-        ' The base folder is found by stripping the exe name; if the exe has another name, Replace
-        ' changes nothing and the template paths point inside the exe path.
-        Dim resourcePath As String = Reflection.Assembly.GetExecutingAssembly().Location.Replace("\Urlaubsmanager4.exe", String.Empty)
+        ' The templates lie in the program's folder.
+        Dim resourcePath As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         Dim imgFileName As String = resourcePath & "\Templates\img\logo.png"
         Dim MessageBodyStr As String = File.ReadAllText(resourcePath & "\Templates\HTMLMailTemplate.htm")
 

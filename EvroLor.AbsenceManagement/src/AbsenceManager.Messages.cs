@@ -73,11 +73,16 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// The user's messages that still have to be mailed.
+        /// The user's messages that still have to be mailed, each with its entry as it stands (an
+        /// empty one where it has none), whose status decides the links of the mail.
         /// </summary>
-        public List<UserMessage> GetUnsentMessagesOfUser(ulong userID)
+        public UserMessageList GetUnsentMessagesOfUser(ulong userID)
         {
-            return ReadMessages(MessageSelect + "WHERE senderID = @p0 AND sentDate IS NULL ORDER BY messageID", userID);
+            UserMessageList list = new UserMessageList();
+            list.AddRange(ReadMessages(MessageSelect + "WHERE senderID = @p0 AND sentDate IS NULL ORDER BY messageID", userID));
+            foreach (UserMessage message in list)
+                message.CalEntry = message.CalEntry == null ? new CalendarEntry() : GetCalendarEntryByID(message.CalEntry.ID) ?? message.CalEntry;
+            return list;
         }
 
         public UserMessageList GetUserInboxMessagesLight(AbsenceUser user, DateTime since)
