@@ -966,9 +966,10 @@ GO
 
 -- Start rows -------------------------------------------------------------------------------------
 
+-- Passwords are stored encrypted (EvroLor.Common.Cryptor); the administrator's is 'admin'.
 SET IDENTITY_INSERT [User] ON
 INSERT INTO [User] (userID, surname, firstname, loginName, loginPassword, visible, appVisible, entryDate)
-VALUES (0, 'Administrator', '', 'Administrator', 'admin', 0, 0, '19000101')
+VALUES (0, 'Administrator', '', 'Administrator', 'oppJTHHsNM1CNmyyML1+vScDah33eGAH7sXYw4C1ZnU=', 0, 0, '19000101')
 SET IDENTITY_INSERT [User] OFF
 GO
 

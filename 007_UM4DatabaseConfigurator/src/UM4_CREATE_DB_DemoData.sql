@@ -10,13 +10,14 @@ INSERT INTO OrganisationalUnit (organisationalUnitID, organisationalUnitName, pa
 SET IDENTITY_INSERT OrganisationalUnit OFF
 GO
 
+-- The employees' password 'demo', encrypted as the program stores passwords.
 SET IDENTITY_INSERT [User] ON
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (1, 'Becker', 'Anna', '19720314', 'abecker', 'demo', '20050101', 2)
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (2, 'Schmidt', 'Thomas', '19780622', 'tschmidt', 'demo', '20080401', 3)
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (3, 'Wagner', 'Julia', '19890905', 'jwagner', 'demo', '20150301', 2)
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (4, 'Fischer', 'Michael', '19811127', 'mfischer', 'demo', '20100701', 5)
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (5, 'Weber', 'Laura', '19930218', 'lweber', 'demo', '20180115', 6)
-INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (6, 'Hoffmann', 'Stefan', '19860710', 'shoffmann', 'demo', '20120901', 5)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (1, 'Becker', 'Anna', '19720314', 'abecker', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20050101', 2)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (2, 'Schmidt', 'Thomas', '19780622', 'tschmidt', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20080401', 3)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (3, 'Wagner', 'Julia', '19890905', 'jwagner', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20150301', 2)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (4, 'Fischer', 'Michael', '19811127', 'mfischer', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20100701', 5)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (5, 'Weber', 'Laura', '19930218', 'lweber', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20180115', 6)
+INSERT INTO [User] (userID, surname, firstname, birthday, loginName, loginPassword, entryDate, deputyID) VALUES (6, 'Hoffmann', 'Stefan', '19860710', 'shoffmann', '2iiEm4gvEVc3MOWMmYBAb3vdIoYXjkO6Yd9HESq0TFc=', '20120901', 5)
 SET IDENTITY_INSERT [User] OFF
 GO
 

@@ -55,7 +55,7 @@ Partial Public Class FormSetUser
         Next
 
         With _user
-            numAnnualLeave.Value = .DefaultAnnualLeave
+            If .DefaultAnnualLeave >= 0 Then numAnnualLeave.Value = .DefaultAnnualLeave
             If .DefaultVacationExpiryDate = New DateTime(2200, 1, 1) Then
                 dtiVacationExpiryDate.Value = DateTime.MinValue
             ElseIf .DefaultVacationExpiryDate >= New DateTime(1900, 1, 1) Then

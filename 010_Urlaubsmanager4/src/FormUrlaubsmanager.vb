@@ -22,6 +22,11 @@ Partial Public Class FormUrlaubsmanager
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' The update timers are not in components; a disposed window no longer polls.
+            If disposing Then
+                tmrUpdate.Dispose()
+                tmrSyncCheck.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

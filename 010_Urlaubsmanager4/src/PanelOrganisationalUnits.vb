@@ -189,6 +189,8 @@ Public Class PanelOrganisationalUnits
 
         'Clean object
         trwOrganisation.Nodes.Clear()
+        ' A tag-less root is kept from load to load; its old unit nodes go with the old units.
+        _rootNode.Nodes.Clear()
 
         'Suspends updates of the control until endupdate has been called
         trwOrganisation.BeginUpdate()
@@ -435,9 +437,9 @@ Public Class PanelOrganisationalUnits
                 If Not e.Label Is Nothing AndAlso (Not e.Label.Trim = String.Empty And Not e.Label = ou.Name) Then
                     ou.Name = e.Label
 
-                    ' A unit with ID 0 that sits below another node is also added to the parent
-                    ' unit's OrganisationalUnits list before UnitEdited is raised.
-                    If ou.ID = 0 AndAlso Not e.Node.Parent Is Nothing Then
+                    ' A new unit (ID Integer.MaxValue, as AddNewOrgUnitNode makes it) is also added
+                    ' to the parent unit's OrganisationalUnits list before UnitEdited is raised.
+                    If ou.ID = Integer.MaxValue AndAlso Not e.Node.Parent Is Nothing Then
                         Dim parent As OrganisationalUnit = DirectCast(e.Node.Parent.Tag, OrganisationalUnit)
                         ou.Parent = DirectCast(e.Node.Parent.Tag, OrganisationalUnit)
                         parent.OrganisationalUnits.Add(ou)

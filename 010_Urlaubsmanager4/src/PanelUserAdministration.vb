@@ -19,6 +19,8 @@ Public Class PanelUserAdministration
     Private WithEvents btnClose As New DevComponents.DotNetBar.ButtonX With {.Text = "X", .Size = New Size(24, 24)}
     Private WithEvents btnPopUpOut As New DevComponents.DotNetBar.ButtonX With {.Text = "^", .Size = New Size(24, 24)}
     Private WithEvents btnPopUpIn As New DevComponents.DotNetBar.ButtonX With {.Text = "v", .Size = New Size(24, 24)}
+    Private WithEvents btnRestoreUser As New DevComponents.DotNetBar.ButtonX With {.AutoSize = True,
+        .Text = New System.ComponentModel.ComponentResourceManager(GetType(FormRestoreUser)).GetString("$this.Text")}
 
     Private _updatedUsers As New UserList
     Private _updatedOrgUnits As New OrganisationalUnitList
@@ -27,11 +29,11 @@ Public Class PanelUserAdministration
 
     Public Sub New()
         Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 30, .FlowDirection = FlowDirection.RightToLeft}
-        buttons.Controls.AddRange(New Control() {btnClose, btnPopUpOut, btnPopUpIn})
+        buttons.Controls.AddRange(New Control() {btnClose, btnPopUpOut, btnPopUpIn, btnRestoreUser})
         btnPopUpIn.Visible = _poppedupvalue
         btnPopUpOut.Visible = Not _poppedupvalue
 
-        Dim split As New SplitContainer With {.Dock = DockStyle.Fill, .SplitterDistance = 260}
+        Dim split As New SplitContainer With {.Size = New Size(900, 600), .SplitterDistance = 260, .FixedPanel = FixedPanel.Panel1, .Dock = DockStyle.Fill}
         tvOrganisation.Dock = DockStyle.Fill
         tvOrganisation.Checkboxes = False
         tvOrganisation.CanAdministrate = True
@@ -86,8 +88,81 @@ Public Class PanelUserAdministration
         End If
     End Sub
 
-    Private Sub tvOrganisation_UnitChanged(ByVal unit As OrganisationalUnit) Handles tvOrganisation.UnitEdited, tvOrganisation.UnitAdded, tvOrganisation.UnitDeleted
-        _updatedOrgUnits.Add(unit)
+    ''' <summary>
+    ''' A unit renamed in the tree, or saved in its properties, is stored; one added in the tree
+    ''' (ID Integer.MaxValue) is stored as a new unit with the working week it took over.
+    ''' </summary>
+    Private Sub tvOrganisation_UnitEdited(ByVal unit As OrganisationalUnit) Handles tvOrganisation.UnitEdited
+        Dim ou As AbsenceOrganisationalUnit = DirectCast(unit, AbsenceOrganisationalUnit)
+        Dim isNew As Boolean = ou.ID = Integer.MaxValue
+        If isNew Then ou.ID = 0
+        ou.ID = Program.UM4.SetOrganisationalUnit(ou)
+        If isNew Then Program.UM4.SetOrgUnitWorkDays(ou)
+        _updatedOrgUnits.Add(ou)
+    End Sub
+
+    Private Sub tvOrganisation_UnitAdded(ByVal unit As OrganisationalUnit) Handles tvOrganisation.UnitAdded
+        tvOrganisation.AddNewOrgUnitNode()
+    End Sub
+
+    Private Sub tvOrganisation_UnitDeleted(ByVal unit As OrganisationalUnit) Handles tvOrganisation.UnitDeleted
+        If Program.UM4.DeleteOrganisationalUnit(unit) Then
+            _updatedOrgUnits.Add(unit)
+            ReloadUnits()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Employees dropped on a unit move there; with their level, as FormSetUser keeps it.
+    ''' </summary>
+    Private Sub tvOrganisation_AddedUserToUnit(ByVal users As IEnumerable(Of AbsenceUser), ByVal unit As OrganisationalUnit) Handles tvOrganisation.AddedUserToUnit
+        If unit Is Nothing Then Return
+        For Each u As AbsenceUser In users
+            Program.UM4.SetUserOrganisationalUnit(u, unit)
+            _updatedUsers.Add(u)
+        Next
+        tvOrganisation_SelectedUnitChanged(tvOrganisation.SelectedUnit)
+    End Sub
+
+    ''' <summary>
+    ''' A unit dropped on another becomes its sub-unit; not on itself or below itself.
+    ''' </summary>
+    Private Sub tvOrganisation_AddedSubunitToUnit(ByVal unit As OrganisationalUnit, ByVal subUnit As OrganisationalUnit) Handles tvOrganisation.AddedSubunitToUnit
+        If unit Is Nothing OrElse tvOrganisation.GetAllSubUnits(subUnit).Exists(Function(o) o.ID = unit.ID) Then Return
+        subUnit.Parent = unit
+        Program.UM4.SetOrganisationalUnit(DirectCast(subUnit, AbsenceOrganisationalUnit))
+        _updatedOrgUnits.Add(subUnit)
+        ReloadUnits()
+    End Sub
+
+    Private Sub tvOrganisation_AddedNewUserToUnit(ByVal u As AbsenceUser, ByVal unit As OrganisationalUnit) Handles tvOrganisation.AddedNewUserToUnit
+        _updatedUsers.Add(u)
+        tvOrganisation_SelectedUnitChanged(tvOrganisation.SelectedUnit)
+    End Sub
+
+    Private Sub tvOrganisation_UserDeleted(ByVal u As User) Handles tvOrganisation.UserDeleted
+        _updatedUsers.Add(u)
+        lstUsers.RemoveUser(u)
+    End Sub
+
+    Private Sub ReloadUnits()
+        Program.UM4.LoadAuthOrgUnits()
+        tvOrganisation.OrgUnits = Program.UM4.AuthOrgUnits
+        tvOrganisation.ReloadOrganisationalUnits()
+    End Sub
+
+    ''' <summary>
+    ''' Deleted employees are restored in FormRestoreUser; the list and, on closing, the calendar
+    ''' show them again.
+    ''' </summary>
+    Private Sub btnRestoreUser_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRestoreUser.Click
+        Using f As New FormRestoreUser
+            AddHandler f.ReloadEmployees, Sub()
+                                              _updatedUsers.AddRange(Program.UM4.GetUserListLight(New OrganisationalUnit(), 2, False))
+                                              tvOrganisation_SelectedUnitChanged(tvOrganisation.SelectedUnit)
+                                          End Sub
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub tvOrganisation_OpenGlobalSettings() Handles tvOrganisation.OpenGlobalSettings

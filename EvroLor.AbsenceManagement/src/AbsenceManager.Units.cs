@@ -105,7 +105,8 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// The user's home unit and the units he further stands in.
+        /// The user's home unit and the units he further stands in, each with his level in it
+        /// (OrgUnitLevelOfLoggedUser), as FormSetUser lists his ranks.
         /// </summary>
         public OrganisationalUnitList GetOrganisationalUnitListOfUser(User user)
         {
@@ -114,7 +115,7 @@ namespace EvroLor.AbsenceManagement
                                           "ON o.organisationalUnitID = h.organisationalUnitID WHERE h.userID = @p0 ORDER BY h.isAlias", user.ID).Rows)
             {
                 AbsenceOrganisationalUnit unit = ReadUnit(row);
-                unit.OrgUnitLevelOfLoggedUser = user.ID == LoggedUser.ID ? Convert.ToInt32(row["unitUserLevelID"]) : 0;
+                unit.OrgUnitLevelOfLoggedUser = Convert.ToInt32(row["unitUserLevelID"]);
                 units.Add(unit);
             }
             return units;
@@ -133,6 +134,22 @@ namespace EvroLor.AbsenceManagement
             Execute("UPDATE OrganisationalUnit SET organisationalUnitName = @p1, parentID = @p2, foreColor = @p3, backColor = @p4, " +
                     "minOccupancy = @p5, maxAbsence = @p6, exchangeFolderID = @p7 WHERE organisationalUnitID = @p0", values);
             return unit.ID;
+        }
+
+        /// <summary>
+        /// Deletes a unit that has no sub-units and no employees of its own, with its settings and
+        /// the roles others held in it; false for the company and any other unit.
+        /// </summary>
+        public bool DeleteOrganisationalUnit(OrganisationalUnit unit)
+        {
+            if (unit.ID == 0 || Scalar("SELECT organisationalUnitID FROM OrganisationalUnit WHERE parentID = @p0", unit.ID) != null ||
+                Scalar("SELECT h.userID FROM User_has_OrganisationalUnit h JOIN [User] u ON u.userID = h.userID WHERE h.organisationalUnitID = @p0 " +
+                       "AND h.isAlias = 0 AND u.deleted = 0", unit.ID) != null)
+                return false;
+            foreach (string table in new[] { "OrganisationalUnitWorkDay", "OrganisationalUnit_has_Authorisation", "OrganisationalUnit_has_DateList",
+                                             "UserExtendedNotification", "User_has_OrganisationalUnit" })
+                Execute("DELETE FROM " + table + " WHERE organisationalUnitID = @p0", unit.ID);
+            return Execute("DELETE FROM OrganisationalUnit WHERE organisationalUnitID = @p0", unit.ID) > 0;
         }
 
         /// <summary>
@@ -532,7 +549,23 @@ namespace EvroLor.AbsenceManagement
             foreach (DataRow row in Query("SELECT organisationalUnitID, weekDayID, workTime FROM OrganisationalUnitWorkDay").Rows)
                 if (units.ContainsKey(Convert.ToInt32(row[0])))
                     units[Convert.ToInt32(row[0])].WorkDays.Add(ReadWorkDay(row));
+            if (units.ContainsKey(0))
+                InheritWorkDays(units[0]);
             return units;
+        }
+
+        /// <summary>
+        /// A unit without a working week of its own works that of the unit above, as
+        /// GetOrgUnitWorkDays reads it.
+        /// </summary>
+        private static void InheritWorkDays(AbsenceOrganisationalUnit unit)
+        {
+            foreach (AbsenceOrganisationalUnit sub in unit.OrganisationalUnits)
+            {
+                if (sub.WorkDays.Count == 0)
+                    sub.WorkDays.AddRange(unit.WorkDays);
+                InheritWorkDays(sub);
+            }
         }
 
         private List<int> GetSubUnitIDs(int unitID)

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using System.Security.Principal;
+using EvroLor.Common;
 using EvroLor.UserManagement;
 using EvroLor.Utils;
 
@@ -44,7 +45,7 @@ namespace EvroLor.AbsenceManagement
                 message = German ? "Der Benutzer ist unbekannt." : "The user is unknown.";
                 return false;
             }
-            string stored = Text(table.Rows[0][0]);
+            string stored = Reveal(table.Rows[0][0]);
             if (stored.Length == 0)
             {
                 message = German ? "Der Benutzer hat kein Kennwort." : "The user has no password.";
@@ -128,12 +129,12 @@ namespace EvroLor.AbsenceManagement
 
         public string GetAdminPassword()
         {
-            return Text(Scalar("SELECT loginPassword FROM [User] WHERE userID = 0"));
+            return Reveal(Scalar("SELECT loginPassword FROM [User] WHERE userID = 0"));
         }
 
         public void SetAdminPassword(string password)
         {
-            Execute("UPDATE [User] SET loginPassword = @p0 WHERE userID = 0", password);
+            Execute("UPDATE [User] SET loginPassword = @p0 WHERE userID = 0", Hide(password));
         }
 
         public bool UserHasPasswordLogin(ulong userID)
@@ -143,12 +144,12 @@ namespace EvroLor.AbsenceManagement
 
         public string GetUserPassword(User user)
         {
-            return Text(Scalar("SELECT loginPassword FROM [User] WHERE userID = @p0", user.ID));
+            return Reveal(Scalar("SELECT loginPassword FROM [User] WHERE userID = @p0", user.ID));
         }
 
         public string GetUserNTSID(User user)
         {
-            return Text(Scalar("SELECT ntsid FROM [User] WHERE userID = @p0", user.ID));
+            return Reveal(Scalar("SELECT ntsid FROM [User] WHERE userID = @p0", user.ID));
         }
 
         /// <summary>
@@ -156,7 +157,21 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         public AbsenceUser GetUserByNTSID(string sid)
         {
-            return FirstUser("WHERE u.ntsid = @p0 AND u.deleted = 0 AND u.userID <> 0", sid);
+            return ReadUsers(UserSelect + "WHERE u.ntsid <> '' AND u.deleted = 0 AND u.userID <> 0").Find(u => u.NTSID == sid) ?? new AbsenceUser();
+        }
+
+        /// <summary>
+        /// Passwords and Windows security IDs are stored encrypted (Cryptor), as the import tool
+        /// writes them too.
+        /// </summary>
+        private static string Hide(string text)
+        {
+            return new Cryptor().Encrypt(text);
+        }
+
+        private static string Reveal(object stored)
+        {
+            return new Cryptor().Decrypt(Text(stored));
         }
 
         public AbsenceUser GetUserByExchangeID(string exchangeAddress)
@@ -357,8 +372,8 @@ namespace EvroLor.AbsenceManagement
             object retirement = user.RetirementDate >= NoRetirement || user.RetirementDate == DateTime.MinValue ? null : (object)user.RetirementDate;
             object deputy = user.DefaultDeputy == null || user.DefaultDeputy.ID == 0 ? null : (object)user.DefaultDeputy.ID;
             AbsenceUser absenceUser = user as AbsenceUser;
-            object[] values = { user.ID, user.SurName, user.FirstName, user.MiddleName, user.Birthday, user.NTSID, user.EntryDate, retirement,
-                                deputy, user.SubstitutionRequired, user.Memo, password, absenceUser?.EntryApprovalCount, absenceUser?.UserDefinedApproval,
+            object[] values = { user.ID, user.SurName, user.FirstName, user.MiddleName, user.Birthday, Hide(user.NTSID), user.EntryDate, retirement,
+                                deputy, user.SubstitutionRequired, user.Memo, password == null ? null : Hide(password), absenceUser?.EntryApprovalCount, absenceUser?.UserDefinedApproval,
                                 user.SubstitutionLimit, (int)user.SubstitutionLimitAction };
             if (user.ID == 0)
             {
@@ -563,7 +578,7 @@ namespace EvroLor.AbsenceManagement
             user.Birthday = Date(row["birthday"], new DateTime(1900, 1, 1));
             user.LoginName = Text(row["loginName"]);
             user.HasPassword = Text(row["loginPassword"]).Length > 0;
-            user.NTSID = Text(row["ntsid"]);
+            user.NTSID = Reveal(row["ntsid"]);
             user.ExchangeID = Text(row["exchangeAddress"]);
             user.Visible = Flag(row["visible"]);
             user.AppVisible = Flag(row["appVisible"]);

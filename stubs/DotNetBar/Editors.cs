@@ -62,6 +62,7 @@ namespace DevComponents.Editors.DateTimeAdv
         private bool _empty = true;
         private bool _allowEmptyState = true;
         private bool _internal;
+        private DateTime _minDate = MinimumDateTime, _maxDate = MaximumDateTime;
         private bool _raising;
         private eDateTimePickerFormat _format = eDateTimePickerFormat.Short;
 
@@ -133,8 +134,7 @@ namespace DevComponents.Editors.DateTimeAdv
                 }
                 bool wasEmpty = _empty;
                 _empty = false;
-                if (value < MinDate) value = MinDate;
-                if (value > MaxDate) value = MaxDate;
+                FitRange(value);
                 ShowFormat();
                 if (base.Value != value) base.Value = value;
                 else if (wasEmpty) RaiseValueChanged();
@@ -161,16 +161,31 @@ namespace DevComponents.Editors.DateTimeAdv
             set { Value = value == null ? DateTime.MinValue : Convert.ToDateTime(value); }
         }
 
+        /// <summary>The first date the user may pick; a date that the program sets before it stays.</summary>
         public new DateTime MinDate
         {
-            get { return base.MinDate; }
-            set { _internal = true; try { base.MinDate = value; } finally { _internal = false; } }
+            get { return _minDate; }
+            set { _minDate = value; FitRange(_empty ? value : base.Value); }
         }
 
+        /// <summary>The last date the user may pick; a date that the program sets after it stays.</summary>
         public new DateTime MaxDate
         {
-            get { return base.MaxDate; }
-            set { _internal = true; try { base.MaxDate = value; } finally { _internal = false; } }
+            get { return _maxDate; }
+            set { _maxDate = value; FitRange(_empty ? value : base.Value); }
+        }
+
+        /// <summary>The picker's range: MinDate to MaxDate, widened to hold the value.</summary>
+        private void FitRange(DateTime value)
+        {
+            DateTime min = value < _minDate ? value : _minDate, max = value > _maxDate ? value : _maxDate;
+            _internal = true;
+            try
+            {
+                if (min > base.MaxDate) { base.MaxDate = max; base.MinDate = min; }
+                else { base.MinDate = min; base.MaxDate = max; }
+            }
+            finally { _internal = false; }
         }
 
         public new eDateTimePickerFormat Format

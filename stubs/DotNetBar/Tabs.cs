@@ -293,7 +293,13 @@ namespace DevComponents.DotNetBar
         public new bool Visible
         {
             get { return base.Visible; }
-            set { base.Visible = value; if (_attached != null && !value) _attached.Visible = false; }
+            set
+            {
+                base.Visible = value;
+                if (_attached != null && !value) _attached.Visible = false;
+                // hiding the selected tab selects the first visible one
+                if (!value && IsSelected) TabControl.SelectedTab = TabControl.Tabs.Items.OfType<SuperTabItem>().FirstOrDefault(t => t.Visible);
+            }
         }
 
         public bool IsSelected { get { return TabControl != null && TabControl.SelectedTab == this; } }
