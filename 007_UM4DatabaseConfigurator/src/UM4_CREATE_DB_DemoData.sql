@@ -109,7 +109,7 @@ GO
 UPDATE [User] SET holidayDateListID = 2 WHERE userID > 0
 INSERT INTO User_has_DateList (userID, dateListID, isLeader) VALUES (2, 3, 1)
 INSERT INTO User_has_DateList (userID, dateListID) VALUES (3, 3)
-INSERT INTO OrganisationalUnit_has_DateList (organisationalUnitID, dateListID) VALUES (0, 2)
+INSERT INTO OrganisationalUnit_has_DateList (organisationalUnitID, dateListID) VALUES (0, 3)
 UPDATE GlobalParameter SET value = '2' WHERE parameter = 'DEFAULT_EMPLOYEE_REGION'
 GO
 

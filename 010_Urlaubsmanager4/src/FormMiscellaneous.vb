@@ -495,25 +495,25 @@ Public Class FormMiscellaneous
         End If
     End Sub
 
-    Private Sub chkSortSurname_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs)
+    Private Sub chkSortSurname_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs) Handles chkSortSurname.CheckedChanged
         If firstLoad = False Then
             sortChanged = True
         End If
     End Sub
 
-    Private Sub chkSortName_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs)
+    Private Sub chkSortName_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs) Handles chkSortName.CheckedChanged
         If firstLoad = False Then
             sortChanged = True
         End If
     End Sub
 
-    Private Sub chkSortPersNr_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs)
+    Private Sub chkSortPersNr_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs) Handles chkSortPersNr.CheckedChanged
         If firstLoad = False Then
             sortChanged = True
         End If
     End Sub
 
-    Private Sub chkSortPosition_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs)
+    Private Sub chkSortPosition_CheckedChanged(sender As System.Object, e As CheckBoxChangeEventArgs) Handles chkSortPosition.CheckedChanged
         If firstLoad = False Then
             sortChanged = True
         End If

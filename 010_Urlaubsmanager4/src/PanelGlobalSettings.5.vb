@@ -263,7 +263,7 @@ Partial Public Class PanelGlobalSettings
                     LoadAttributes()
                 End If
                 '   SET SELECTED NODE
-                Dim nodeTemp As Node = tvGSUserFieldsInformations.Nodes.Find("nCustom", False)(0).Nodes.Find(ua.Name, False)(0)
+                Dim nodeTemp As Node = tvGSUserFieldsInformations.Nodes.Find("nCustom", False)(0).Nodes.Find(ua.Name.Replace(" ", ""), False)(0)
                 tvGSUserFieldsInformations.SelectedNode = nodeTemp
                 tvGSUserFieldsInformations.Focus()
             End If

@@ -6,7 +6,7 @@ Public Class TaggedTimeSpan
     Public Property EndDate As DateTime
     Public Property Tag As String
     ''' <summary>
-    ''' Optional link, Nothing unless set.
+    ''' Optional link, empty unless set.
     ''' </summary>
-    Public Property Url As String
+    Public Property Url As String = String.Empty
 End Class

@@ -922,13 +922,12 @@ namespace EvroLor.Controls
             {
                 object tagv = r.HeaderCell.Tag;
 
-                // Every user row is renamed here and every org unit row gets the root name,
-                // whatever its ID.
-                if (tagv is User)
+                // The rows of the root and of its users take the root name.
+                if (tagv is User && ((User)tagv).OrgUnit.ID == 0)
                 {
                     ((User)tagv).OrgUnit.Name = newRootName;
                 }
-                else if (tagv is OrganisationalUnit)
+                else if (tagv is OrganisationalUnit && ((OrganisationalUnit)tagv).ID == 0)
                 {
                     ((OrganisationalUnit)tagv).Name = newRootName;
                     r.HeaderCell.Value = newRootName;

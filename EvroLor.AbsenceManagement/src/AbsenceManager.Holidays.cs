@@ -80,7 +80,7 @@ namespace EvroLor.AbsenceManagement
                 date.DateValue == DateTime.MinValue ? new DateTime(1900, 1, 1) : date.DateValue, date.Name ?? string.Empty, regionID,
                 string.IsNullOrEmpty(date.CalendarDateType) ? "FIXED_DATE" : date.CalendarDateType, date.OffsetDays, date.SwitchWeekDay1,
                 date.OffsetDaysSWD1, date.SwitchWeekDay2, date.OffsetDaysSWD2, date.CalendarWeekOffset, date.ComplexMonth,
-                date.RelatedCalendarDate == null ? 0 : (long)date.RelatedCalendarDate.ID, (double)date.VacationSubtractionValue, date.ID
+                (long)date.RelatedCalendarDate.ID, (double)date.VacationSubtractionValue, date.ID
             };
             if (date.ID > 0 && Execute("UPDATE CalendarDate SET calendarDate = @p0, calendarDateName = @p1, dateListID = @p2, calendarDateTypeID = @p3, offsetDays = @p4, " +
                                        "switchWeekDay1 = @p5, offsetDaysSWD1 = @p6, switchWeekDay2 = @p7, offsetDaysSWD2 = @p8, calendarWeekOffset = @p9, " +
@@ -123,6 +123,23 @@ namespace EvroLor.AbsenceManagement
         {
             return ReadDateLists("dateListTypeID NOT IN (@p0, @p1) AND dateListID IN (SELECT dateListID FROM OrganisationalUnit_has_DateList WHERE organisationalUnitID = @p2)",
                                  (int)DateListType.RegionCalendar, (int)DateListType.Project, unit.ID);
+        }
+
+        /// <summary>
+        /// Gives each unit the date bars that it shows, as GetUserDefinedDateListsOfOrganisationalUnit
+        /// reads them.
+        /// </summary>
+        private Dictionary<int, AbsenceOrganisationalUnit> WithDateLists(Dictionary<int, AbsenceOrganisationalUnit> units)
+        {
+            Dictionary<int, Datelist> lists = GetUserDefinedDateLists().ToDictionary(dl => dl.DateListID);
+            foreach (DataRow row in Query("SELECT organisationalUnitID, dateListID FROM OrganisationalUnit_has_DateList").Rows)
+            {
+                AbsenceOrganisationalUnit unit;
+                Datelist dl;
+                if (units.TryGetValue(Convert.ToInt32(row[0]), out unit) && lists.TryGetValue(Convert.ToInt32(row[1]), out dl))
+                    unit.Datelists.Add(dl);
+            }
+            return units;
         }
 
         public void ClearOrganisationalUnitDateLists(OrganisationalUnit unit)

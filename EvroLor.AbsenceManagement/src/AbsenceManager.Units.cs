@@ -27,7 +27,7 @@ namespace EvroLor.AbsenceManagement
             OrganisationalUnitList units = new OrganisationalUnitList();
             if (LoggedUser.Authenticated)
             {
-                Dictionary<int, AbsenceOrganisationalUnit> tree = LoadUnitTree();
+                Dictionary<int, AbsenceOrganisationalUnit> tree = WithDateLists(LoadUnitTree());
                 if (LoggedUser.ID == 0)
                 {
                     foreach (OrganisationalUnit unit in tree[0].OrganisationalUnits)
@@ -77,7 +77,7 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         public OrganisationalUnitList GetOrganisationalUnitList(OrganisationalUnit root)
         {
-            Dictionary<int, AbsenceOrganisationalUnit> tree = LoadUnitTree();
+            Dictionary<int, AbsenceOrganisationalUnit> tree = WithDateLists(LoadUnitTree());
             OrganisationalUnitList units = new OrganisationalUnitList();
             if (root.ID < 0)
                 units.Add(tree[0]);
@@ -91,7 +91,7 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         public AbsenceOrganisationalUnit GetOrganisationalUnitByID(int id)
         {
-            Dictionary<int, AbsenceOrganisationalUnit> tree = LoadUnitTree();
+            Dictionary<int, AbsenceOrganisationalUnit> tree = WithDateLists(LoadUnitTree());
             return tree.ContainsKey(id) ? tree[id] : null;
         }
 

@@ -323,7 +323,12 @@ namespace EvroLor.Utils
         public int ID { get; set; }
         public string Name { get; set; }
         public SkillCategory Category { get; set; }
-        public bool Active { get; set; }
+
+        /// <summary>
+        /// Whether the skill is in use; a new one is, as the schema's default has it.
+        /// </summary>
+        public bool Active { get; set; } = true;
+
         public int Availability { get; set; }
         public int Percent { get; set; }
     }

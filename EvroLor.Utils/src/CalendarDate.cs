@@ -31,7 +31,18 @@ namespace EvroLor.Utils
         public int OffsetDaysSWD2 { get; set; }
         public int CalendarWeekOffset { get; set; }
         public int ComplexMonth { get; set; }
-        public CalendarDate RelatedCalendarDate { get; set; }
+
+        /// <summary>
+        /// The holiday that the date is counted from; an empty one (ID 0) where there is none, as
+        /// the dates that the absence manager loads hold.
+        /// </summary>
+        public CalendarDate RelatedCalendarDate
+        {
+            get { return related ?? new CalendarDate(); }
+            set { related = value; }
+        }
+
+        private CalendarDate related;
 
         /// <summary>
         /// Leave that a working day on this date costs: 1 (no holiday), 0.5 (half holiday) or 0
@@ -69,7 +80,7 @@ namespace EvroLor.Utils
                 case "RELATED_TO_EASTER":
                     return EasterSunday(year).AddDays(OffsetDays);
                 case "RELATED_TO_OTHER_HOLIDAY":
-                    return RelatedCalendarDate == null ? InYear(year) : RelatedCalendarDate.GetHolidayValue(year).AddDays(OffsetDays);
+                    return related == null ? InYear(year) : related.GetHolidayValue(year).AddDays(OffsetDays);
                 case "ROTATION":
                     DateTime d = InYear(year);
                     if (OffsetDaysSWD1 != 0 && (int)d.DayOfWeek == SwitchWeekDay1)
@@ -102,7 +113,7 @@ namespace EvroLor.Utils
                 DateTime last = new DateTime(year, ComplexMonth, DateTime.DaysInMonth(year, ComplexMonth));
                 return last.AddDays(-(((int)last.DayOfWeek - (int)wd + 7) % 7) + 7 * (n + 1));
             }
-            DateTime anchor = RelatedCalendarDate == null ? InYear(year) : RelatedCalendarDate.GetHolidayValue(year);
+            DateTime anchor = related == null ? InYear(year) : related.GetHolidayValue(year);
             if (n > 0)
                 return anchor.AddDays(((int)wd - (int)anchor.DayOfWeek + 6) % 7 + 1 + 7 * (n - 1));
             return anchor.AddDays(-(((int)anchor.DayOfWeek - (int)wd + 6) % 7 + 1) + 7 * (n + 1));
@@ -183,6 +194,9 @@ namespace EvroLor.Utils
             Dates = new CalendarDateList();
             Children = new DateListCollection();
             UserList = new UserList();
+            // black on white, as the schema gives a new list
+            ForeColor = System.Drawing.Color.Black.ToArgb();
+            BackColor = System.Drawing.Color.White.ToArgb();
         }
 
         public Datelist(int dateListID, string dateListName) : this()

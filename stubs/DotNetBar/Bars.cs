@@ -117,6 +117,13 @@ namespace DevComponents.DotNetBar
             ArrangeStrip();
         }
 
+        /// <summary>A control that the bar hosts shows over its item strip.</summary>
+        protected override void OnControlAdded(ControlEventArgs e)
+        {
+            base.OnControlAdded(e);
+            if (e.Control != Strip) e.Control.BringToFront();
+        }
+
         /// <summary>The items flow in rows over the title.</summary>
         private void ArrangeStrip()
         {

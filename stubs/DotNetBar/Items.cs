@@ -380,6 +380,7 @@ namespace DevComponents.DotNetBar
             }
             box.AutoSize = true;
             box.Text = Text;
+            box.Size = box.GetPreferredSize(Size.Empty);
             return new ToolStripControlHost(box);
         }
     }
