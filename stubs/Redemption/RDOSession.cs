@@ -101,7 +101,7 @@ namespace Redemption
         public RDOFolder GetFolderFromID(string EntryIDFolder, object EntryIDStore = null)
         {
             var folder = new RDOFolder(FromEntryId(EntryIDFolder));
-            if (!Directory.Exists(folder.FullPath))
+            if (EntryIDFolder == "" || !Directory.Exists(folder.FullPath))
                 throw new DirectoryNotFoundException("No folder with the entry ID " + EntryIDFolder);
             return folder;
         }
@@ -142,7 +142,11 @@ namespace Redemption
                 form.Controls.Add(buttons);
                 form.AcceptButton = ok;
                 form.CancelButton = cancel;
-                return form.ShowDialog() == DialogResult.OK ? selection() : null;
+                // Taken while the list still shows: Mono's lists forget their selection once the form closes.
+                T picked = null;
+                form.FormClosing += (sender, e) => picked = form.DialogResult == DialogResult.OK ? selection() : null;
+                form.ShowDialog();
+                return picked;
             }
         }
     }

@@ -92,6 +92,34 @@ Public Class ExchangeTests
     End Sub
 
     ''' <summary>
+    ''' Without the global synchronisation a unit without calendar opens quietly, and the calendar
+    ''' picked for it in Outlook is stored with its store.
+    ''' </summary>
+    <Fact>
+    Public Sub UnitCalendar_PickedInOutlook_IsStoredWithItsStore()
+        UM4.SetGlobalParameter("GLOBAL_SYNCHRONIZATION", "0")
+        Query("UPDATE OrganisationalUnit SET exchangeFolderID = NULL, exchangeStoreID = NULL WHERE organisationalUnitID = 2")
+        Using answerer As New Answerer(DialogResult.OK, GetType(Form)) With {.Inspect = Sub(picker)
+                                                                                          Dim folders = picker.Controls.OfType(Of TreeView)().Single()
+                                                                                          folders.SelectedNode = folders.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Public Folders").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Sales")
+                                                                                          picker.DialogResult = DialogResult.OK
+                                                                                      End Sub},
+              unit As New Urlaubsmanager4.FormSetOrganisationalUnit With {.OrgUnit = UM4.GetOrganisationalUnitByIDLight(2)}
+            unit.Show()
+            Press(unit, "btnMapiCalendar_Click")
+            Assert.Equal("Public Folders\Sales", CType(Member(unit, "txtMapiCalendar"), Control).Text)
+            Press(unit, "btnSave_Click")
+            Assert.Empty(answerer.Messages)
+        End Using
+        Dim session = RedemptionLoader.new_RDOSession()
+        session.Logon()
+        Dim sales = UM4.GetOrganisationalUnitByIDLight(2)
+        Dim calendar = session.GetFolderFromID(sales.ExchangeCalendar)
+        Assert.Equal("Sales", calendar.Name)
+        Assert.Equal(calendar.StoreID, UM4.GetOrgUnitExStoreID(sales))
+    End Sub
+
+    ''' <summary>
     ''' With the global synchronisation and the Exchange server set, the unit dialog offers the
     ''' public calendars that the main window read from the server; the one chosen for Development
     ''' gets the approved entries of its members when they synchronise.
