@@ -67,12 +67,11 @@ FROM [User] u CROSS JOIN WeekDay w WHERE u.userID > 0
 GO
 
 -- Leave of the current year and the user defaults (year 1900): 30 days, leave of the previous
--- year expiring on 31 March.
+-- year expiring on 31 March; the leave carried into the first year is set by hand.
 INSERT INTO VacationLimit (userID, vacationYear, annualLeave, carriedLeave, vacationExpiry)
 SELECT userID, 1900, 30, 0, '19000331' FROM [User] WHERE userID > 0
-INSERT INTO VacationLimit (userID, vacationYear, annualLeave, carriedLeave, vacationExpiry)
-SELECT userID, YEAR(GETDATE()), 30, userID % 3 + 2, DATEADD(month, 2, DATEADD(day, 30, DATEADD(year, YEAR(GETDATE()) - 1900, '19000101')))
-FROM [User] WHERE userID > 0
+INSERT INTO VacationLimit (userID, vacationYear, annualLeave, carriedLeave, carriedLeaveIsModified)
+SELECT userID, YEAR(GETDATE()), 30, userID % 3 + 2, 1 FROM [User] WHERE userID > 0
 GO
 
 -- Leaders: all rights of the administration pages; the assistant may create applications.

@@ -309,6 +309,24 @@ namespace EvroLor.AbsenceManagement
             return true;
         }
 
+        /// <summary>
+        /// Sets each user's default annual leave and expiry day from his defaults year, where he has one.
+        /// </summary>
+        private List<AbsenceUser> ReadLeaveDefaults(List<AbsenceUser> users)
+        {
+            Dictionary<ulong, DataRow> defaults = Query("SELECT userID, annualLeave, vacationExpiry FROM VacationLimit WHERE vacationYear = @p0", DefaultsYear)
+                .Rows.Cast<DataRow>().ToDictionary(r => Convert.ToUInt64(r["userID"]));
+            foreach (AbsenceUser user in users)
+            {
+                DataRow row;
+                if (!defaults.TryGetValue(user.ID, out row))
+                    continue;
+                user.DefaultAnnualLeave = Convert.ToDecimal(row["annualLeave"]);
+                user.DefaultVacationExpiryDate = Date(row["vacationExpiry"], user.DefaultVacationExpiryDate);
+            }
+            return users;
+        }
+
         private DataRow VacationRow(ulong userID, int year)
         {
             DataTable table = Query("SELECT * FROM VacationLimit WHERE userID = @p0 AND vacationYear = @p1", userID, year == 0 ? DefaultsYear : year);

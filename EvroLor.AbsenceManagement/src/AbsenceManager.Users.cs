@@ -262,9 +262,12 @@ namespace EvroLor.AbsenceManagement
             return GetUserList(new OrganisationalUnit(), visible);
         }
 
+        /// <summary>
+        /// The members of a unit as GetUserListLight gives them, with their leave defaults.
+        /// </summary>
         public List<AbsenceUser> GetUserList(OrganisationalUnit unit, int visible)
         {
-            return GetUserListLight(unit, visible, false);
+            return ReadLeaveDefaults(GetUserListLight(unit, visible, false));
         }
 
         /// <summary>
