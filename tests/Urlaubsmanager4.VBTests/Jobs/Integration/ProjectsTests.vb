@@ -18,7 +18,8 @@ Public Class ProjectsTests
     ''' <summary>
     ''' The administrator makes a project in the Projects panel of the main window (leader, members,
     ''' three days) and closes it: the members have it on each of its days. Time tracking is off
-    ''' until the main window has taken the module from the licence, and before its start day.
+    ''' until the main window has taken the module from the licence, and before its start day;
+    ''' while on, the employee information shows the balance of the time-tracking account.
     ''' </summary>
     <Fact>
     Public Sub Project_MadeInThePanel_IsTheMembersProjectOnEachOfItsDays()
@@ -27,12 +28,22 @@ Public Class ProjectsTests
               values:={start, DateTimeOffset.Now.AddDays(-1)})
         Assert.False(TimeTrackingIsOn)
 
+        UM4.SetGlobalParameter("OVERTIME_MODULE", "0")
+        Dim month As New Date(Date.Today.Year, Date.Today.Month, 1)
+        Query("INSERT INTO TimeUeberstunden (userID, zeitraumVon, zeitraumBis, kontostand, aktiv, kommentar) VALUES (5, @p0, @p1, @p2, 1, '')",
+              values:={month.AddMonths(-1), month, TimeSpan.FromHours(12.5).Ticks})
+
         Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
             Assert.True(TimeTrackingIsOn)
+            main.Show()
+            Dim info = CType(Member(main, "pnlEmployeeInformation"), Urlaubsmanager4.PanelEmployeeInformation)
+            info.SelectedUser = UM4.GetUserLight(5)
+            info.RefreshInformation()
+            Assert.Contains(CType(Member(info, "dgxEmployeeInformations"), DataGridView).Rows.Cast(Of DataGridViewRow)(),
+                            Function(r) CStr(r.Cells(1).Value) = "Accumulated overtime" AndAlso CStr(r.Cells(2).Value) = "+12:30 Hours")
             Query("UPDATE TimeSetting SET value = @p0", values:={Date.Today.AddDays(1).ToString("yyyy-MM-dd HH:mm:ss") & "Z"})
             Assert.False(TimeTrackingIsOn)
 
-            main.Show()
             Press(main, "btnProjects_Click")
             Dim panel = CType(Member(main, "eProjects"), Urlaubsmanager4.PanelProjects)
             CType(Member(panel, "txtProjectName"), Control).Text = "Migration"
