@@ -170,12 +170,13 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// The user's skills; Percent is his knowledge.
+        /// Every skill with the user's knowledge of it as Percent (0 where he has none), as
+        /// FormSetUser offers them to be set.
         /// </summary>
         public SkillList GetUserSkills(User user)
         {
-            return ReadSkills("SELECT s.skillID, s.skill, s.enabled, s.minAvailable, s.skillCategoryID, c.skillCategory, h.knowledge FROM User_has_Skill h " +
-                              "JOIN Skill s ON s.skillID = h.skillID LEFT JOIN SkillCategory c ON c.skillCategoryID = s.skillCategoryID WHERE h.userID = @p0 ORDER BY s.skill", user.ID);
+            return ReadSkills("SELECT s.skillID, s.skill, s.enabled, s.minAvailable, s.skillCategoryID, c.skillCategory, ISNULL(h.knowledge, 0) AS knowledge FROM Skill s " +
+                              "LEFT JOIN User_has_Skill h ON h.skillID = s.skillID AND h.userID = @p0 LEFT JOIN SkillCategory c ON c.skillCategoryID = s.skillCategoryID ORDER BY s.skill", user.ID);
         }
 
         public SkillCategoryList GetSkillCategories()

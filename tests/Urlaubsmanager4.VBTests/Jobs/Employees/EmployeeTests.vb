@@ -68,18 +68,21 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
-    ''' Opening and saving an employee keeps his password and his default expiry day (31 March,
-    ''' before the current year that the date field offers); passwords are stored encrypted, and an
-    ''' employee without one cannot log on with a password.
+    ''' Saving an employee who is given a skill that he had not yet keeps his password and his
+    ''' default expiry day (31 March, before the current year that the date field offers);
+    ''' passwords are stored encrypted, and an employee without one cannot log on with a password.
     ''' </summary>
     <Fact>
-    Public Sub ExistingEmployee_SavedUnchanged_KeepsPasswordAndExpiry_AndOneWithoutPasswordIsRefused()
+    Public Sub ExistingEmployee_SavedWithANewSkill_KeepsPasswordAndExpiry_AndOneWithoutPasswordIsRefused()
         Using f As New FormSetUser(UM4.GetUserLight(5UL)), answer As New DemoCompany.Answerer(DialogResult.No, Sub(d) d.Close())
             f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
             f.Show()
             Assert.Equal("demo", Ctl(f, "txtPassword").Text)
+            Dim french = CType(DemoCompany.Member(f, "tvSkillCheck"), DevComponents.AdvTree.AdvTree).Nodes.Find("French", True)(0)
+            CType(french.Cells(1).HostedControl, NumericUpDown).Value = 50
             DemoCompany.Press(f, "btnSave_Click")
         End Using
+        Assert.Equal(50, CInt(_db.Query("SELECT knowledge FROM User_has_Skill WHERE userID = 5 AND skillID = 2")))
 
         Assert.Equal(New Date(1900, 3, 31), UM4.GetUser(5UL, False, False, False, False).DefaultVacationExpiryDate)
         Assert.NotEqual("demo", _db.Query("SELECT loginPassword FROM [User] WHERE userID = 5"))
