@@ -84,6 +84,8 @@ INSERT INTO User_has_Authorisation (userID, authorisationID) VALUES (1, 'UM_ORG_
 INSERT INTO User_has_Authorisation (userID, authorisationID) VALUES (2, 'UM_REPORTS')
 INSERT INTO User_has_Authorisation (userID, authorisationID) VALUES (4, 'UM_REPORTS')
 INSERT INTO User_has_Authorisation (userID, authorisationID) VALUES (6, 'UM_TA_CAN_CREATE_APPLICATIONS')
+-- The members of Development see their own unit.
+INSERT INTO OrganisationalUnit_has_Authorisation (organisationalUnitID, unitUserLevelID, authorisationID) VALUES (3, 0, 'UM_OWN_ORGUNIT_VISIBLE')
 GO
 
 -- Region holidays: Germany with its state Bavaria, the holidays of the current year.

@@ -61,7 +61,7 @@ Public Class FormDBConnection
                         cboMSSQLServer.SelectedIndex = 0
                     End If
 
-                    If connstr.StartsWith("User Id=") Then
+                    If connstr.StartsWith("User Id=", StringComparison.OrdinalIgnoreCase) Then
                         Dim user As String = connstr.Substring(8)
                         txtUsername.Text = user
                     End If

@@ -351,6 +351,11 @@ Partial Public Class FormUrlaubsmanager
 #Region "Office 2007 Navigations Bar"
 
     Private Sub btnSwitchUser_Click(sender As System.Object, e As System.EventArgs) Handles btnSwitchUser.Click
+        ' The window is closed only after the next user has logged on, so its settings are stored
+        ' for its own user now.
+        SaveSettings()
+        SaveCheckedUnits()
+        SaveExpandedUnits()
         RaiseEvent SwitchUser()
     End Sub
 
@@ -498,7 +503,13 @@ Partial Public Class FormUrlaubsmanager
 
 #Region "Form OnClose Event"
 
+    Private ReadOnly _windowUserID As ULong = UM4.LoggedUser.ID
+
     Private Sub FormUrlaubsmanager_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' A closed window updates itself no more, also where the next user's window follows it.
+        tmrUpdate.Stop()
+        tmrSyncCheck.Stop()
+        If UM4.LoggedUser.ID <> _windowUserID Then Return
 
         SaveSettings()
         SaveCheckedUnits()

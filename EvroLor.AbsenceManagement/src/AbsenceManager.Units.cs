@@ -19,6 +19,9 @@ namespace EvroLor.AbsenceManagement
         /// The units (with their sub-units when the logged-on user holds UM_CAN_VIEW_SUB_GROUPS)
         /// in which he is assistant or leader, or, with DEPUTY_PERMISSION_INHERITANCE, in which
         /// someone is whose approved absence he covers today; all units for the administrator.
+        /// Then, each alone and with level 0, the units he may only view: every unit with
+        /// UM_ORG_SHOW_ALL_ORG_ON, his home unit with UM_OWN_ORGUNIT_VISIBLE, and it with the
+        /// units above it with UM_ORG_VIEWING_TO_ROOT_FOLDER_ALLOWED.
         /// </summary>
         public OrganisationalUnitList AuthOrgUnits { get; private set; }
 
@@ -48,6 +51,15 @@ namespace EvroLor.AbsenceManagement
                         if (tree.ContainsKey(id) && !units.IDExistsInTrees(id))
                             units.Add(WithLevel(tree[id], Convert.ToInt32(row[1]), subUnits));
                     }
+                    bool toRoot = LoggedUser.HasAuthorisation("UM_ORG_VIEWING_TO_ROOT_FOLDER_ALLOWED");
+                    List<int> viewed = LoggedUser.HasAuthorisation("UM_ORG_SHOW_ALL_ORG_ON") ? tree.Keys.ToList() : new List<int>();
+                    if (toRoot || LoggedUser.HasAuthorisation("UM_OWN_ORGUNIT_VISIBLE"))
+                        viewed.Add(LoggedUser.OrgUnit.ID);
+                    for (OrganisationalUnit unit = tree.ContainsKey(LoggedUser.OrgUnit.ID) ? tree[LoggedUser.OrgUnit.ID].Parent : null; toRoot && unit != null; unit = unit.Parent)
+                        viewed.Add(unit.ID);
+                    foreach (int id in viewed)
+                        if (id != 0 && tree.ContainsKey(id) && !units.IDExistsInTrees(id))
+                            units.Add(WithLevel(tree[id], User.LVL_STANDARD, false));
                 }
             }
             AuthOrgUnits = units;

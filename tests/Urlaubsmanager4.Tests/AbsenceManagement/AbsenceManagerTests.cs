@@ -94,6 +94,36 @@ namespace Urlaubsmanager4.Tests.AbsenceManagement
         }
     
         [Fact]
+        public void ViewRightsShowTheOwnUnitTheUnitsAboveOrAllWithoutLeadingThem()
+        {
+            var sales = new AbsenceOrganisationalUnit { Name = "Sales", Parent = new OrganisationalUnit(0, "") };
+            sales.ID = _manager.SetOrganisationalUnit(sales);
+            var team = new AbsenceOrganisationalUnit { Name = "Team", Parent = sales };
+            team.ID = _manager.SetOrganisationalUnit(team);
+            var other = new AbsenceOrganisationalUnit { Name = "Other", Parent = new OrganisationalUnit(0, "") };
+            other.ID = _manager.SetOrganisationalUnit(other);
+            AbsenceUser member = NewUser("Member", "m", team, User.LVL_STANDARD);
+            AbsenceUser teamMate = NewUser("TeamMate", "t", team, User.LVL_STANDARD);
+            string message = "";
+            System.Func<int[]> viewed = () => { _manager.AuthenticateUser(member.ID, "m", ref message); return _manager.AuthOrgUnits.FlattenTree(true).Select(u => u.ID).OrderBy(id => id).ToArray(); };
+
+            Assert.Empty(viewed());
+            Assert.False(_manager.MayViewEntriesOfUser(teamMate));
+
+            _manager.SetUserAuthorisation(member, new Authorisation("UM_OWN_ORGUNIT_VISIBLE", ""), true);
+            Assert.Equal(new[] { team.ID }, viewed());
+            Assert.True(_manager.MayViewEntriesOfUser(teamMate));
+            Assert.Equal(User.LVL_STANDARD, ((AbsenceOrganisationalUnit)_manager.AuthOrgUnits[0]).OrgUnitLevelOfLoggedUser);
+
+            _manager.SetUserAuthorisation(member, new Authorisation("UM_OWN_ORGUNIT_VISIBLE", ""), false);
+            _manager.SetUserAuthorisation(member, new Authorisation("UM_ORG_VIEWING_TO_ROOT_FOLDER_ALLOWED", ""), true);
+            Assert.Equal(new[] { sales.ID, team.ID }, viewed());
+
+            _manager.SetUserAuthorisation(member, new Authorisation("UM_ORG_SHOW_ALL_ORG_ON", ""), true);
+            Assert.Equal(new[] { sales.ID, team.ID, other.ID }, viewed());
+        }
+
+        [Fact]
         public void UpdateDatabaseCountsTheDaysOfEntriesWrittenByOtherProgramsAndStopsAtNewerDatabases()
         {
             ulong id = NewUser("Meier", "m", new AbsenceOrganisationalUnit { ID = 0 }, User.LVL_STANDARD).ID;

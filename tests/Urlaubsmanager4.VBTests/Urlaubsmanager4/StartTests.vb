@@ -134,6 +134,50 @@ Public Class StartTests
         Assert.False(tester.TestDatabaseAccess())
     End Sub
 
+    ''' <summary>The connection dialog shows the stored connection, whatever the case of its keys.</summary>
+    <Fact>
+    Public Sub ConnectionDialog_ShowsTheStoredConnection()
+        Using form As New Urlaubsmanager4.FormDBConnection With {.PredefinedConnectionString = "Data Source=127.0.0.1,1433;Initial Catalog=UM4;User ID=sa;Password=x"}
+            form.Show()
+
+            Assert.Equal("sa", CType(Member(form, "txtUsername"), Control).Text)
+            Assert.Equal("UM4", CType(Member(form, "cboDatabase"), Control).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An employee stored as FormSetUser stores a new one logs on with his saved log-on, and the
+    ''' main window opens with the calendar in the colours that he starts with.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_OpensForANewEmployee()
+        Dim user As New EvroLor.Utils.AbsenceUser With {.SurName = "Neumann", .FirstName = "Nina", .OrgUnit = UM4.GetOrganisationalUnitByID(3)}
+        user.ID = UM4.SetUser(user, "neu")
+        UM4.SetUserOrganisationalUnit(user, user.OrgUnit)
+        UM4.SetUserSettings(user.ID, "UM4_Language", "en-GB")
+        Dim settings As Object = Member(GetType(Urlaubsmanager4.FormLogonButtons).Assembly.GetType("Urlaubsmanager4.My.MySettings"), "Default")
+        CallByName(settings, "UM4_LoginMode", CallType.Let, "NETWORK")
+        CallByName(settings, "UM4_LoginID", CallType.Let, user.ID.ToString())
+        CallByName(settings, "UM4_LoginPassword", CallType.Let, New EvroLor.Common.Cryptor().Encrypt("neu"))
+        Dim config = Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.None)
+        config.ConnectionStrings.ConnectionStrings.Remove("Urlaubsmanager4.My.MySettings.UM4_DataConnectionString")
+        config.ConnectionStrings.ConnectionStrings.Add(New Configuration.ConnectionStringSettings("Urlaubsmanager4.My.MySettings.UM4_DataConnectionString", Um4Connection))
+        config.Save()
+        SetField(ProgramModule, "cnnStr", Um4Connection)
+        SetField(ProgramModule, "urlString", String.Empty)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture, uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
+
+        Dim answerer As New DialogAnswerer(DialogResult.OK, GetType(Urlaubsmanager4.FormUrlaubsmanager))
+        Invoke(ProgramModule, "LaunchUM4")
+        answerer.Dispose()
+        Threading.Thread.CurrentThread.CurrentCulture = culture
+        Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
+
+        Assert.Equal(user.ID, UM4.LoggedUser.ID)
+        Assert.Empty(answerer.Messages)
+        Assert.Equal(Drawing.Color.FromArgb(-5592406), Member(Member(Member(ProgramModule, "FormUrlaubsManager"), "timeLineMain"), "LineColor"))
+    End Sub
+
     ''' <summary>The employee chosen in the log-on dialog logs on with his password, and only with it.</summary>
     <Fact>
     Public Sub LogOn_DemoEmployee_RightPasswordOnly()
