@@ -550,7 +550,7 @@ Public Class FormOvertimeDetails
         If lstOvertimeTaken.SelectedItems.Count = 0 Then
             Return
         End If
-        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), Nothing, True)
+        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
     End Sub
 
@@ -655,7 +655,7 @@ Public Class FormOvertimeDetails
     Private Sub cbtnTakenEdit_Click(sender As Object, e As EventArgs) Handles cbtnTakenEdit.Click
         ' There is no selection check here. The context menu only opens when the list has a
         ' selection (see lstOvertimeTaken_MouseClick).
-        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), Nothing, True)
+        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
     End Sub
 
@@ -691,7 +691,7 @@ Public Class FormOvertimeDetails
         If lstOvertimeMade.SelectedItems.Count = 0 Then
             Return
         End If
-        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), Nothing, True)
+        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
     End Sub
 
@@ -699,7 +699,7 @@ Public Class FormOvertimeDetails
     ''' Like cbtnTakenEdit_Click, this relies on the context menu only opening with a selection.
     ''' </summary>
     Private Sub cbtnMadeEdit_Click(sender As Object, e As EventArgs) Handles cbtnMadeEdit.Click
-        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), Nothing, True)
+        Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
     End Sub
 

@@ -183,7 +183,7 @@ Partial Public Class PanelOvertime
         ' Only entries still awaiting approval can be edited. For any other status the click does
         ' nothing.
         If calentry.ActualStatus = "APPROVAL" Then
-            Dim frm As New FormSetCalendarEntry(calentry, Nothing, True)
+            Dim frm As New FormSetCalendarEntry(calentry, New List(Of AbsenceUser) From {calentry.User}, True)
             ' A save refreshes the overtime lists through this handler.
             AddHandler frm.SaveClicked, AddressOf UpdateOverTimeEntryLists
             frm.ShowDialog()
@@ -193,7 +193,7 @@ Partial Public Class PanelOvertime
     Private Sub btnOverTimeMadeEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOverTimeMadeEdit.Click
         Dim calentry As CalendarEntry = CType(lstOvertimeMade.SelectedItems.Item(0).Tag, CalendarEntry)
         If calentry.ActualStatus = "APPROVAL" Then
-            Dim frm As New FormSetCalendarEntry(calentry, Nothing, True)
+            Dim frm As New FormSetCalendarEntry(calentry, New List(Of AbsenceUser) From {calentry.User}, True)
             AddHandler frm.SaveClicked, AddressOf UpdateOverTimeEntryLists
             frm.ShowDialog()
         End If

@@ -81,6 +81,9 @@ namespace DevComponents.Editors.DateTimeAdv
             };
             ContextMenuStrip = menu;
             ShowFormat();
+            // Mono's picker closes its month calendar without CloseUp: a date picked there fills the empty input
+            var calendar = typeof(DateTimePicker).GetField("month_calendar", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)?.GetValue(this) as System.Windows.Forms.MonthCalendar;
+            if (calendar != null) calendar.DateSelected += (s, e) => { if (_empty) Value = base.Value; };
         }
 
         /// <summary>Whether the input may be empty; a new input starts empty while this is set.</summary>

@@ -37,17 +37,27 @@ Public Class OvertimeTests
 
     ''' <summary>
     ''' In the overtime panel Laura's hours are booked by hand, changed into hours taken and
-    ''' removed again; her year's total follows each step.
+    ''' removed again; her year's total follows each step. Her overtime made opens for editing
+    ''' as hers.
     ''' </summary>
     <Fact>
     Public Sub OvertimePanel_ManualBookingAddedChangedAndRemoved()
-        Using host As New Form(), panel As New PanelOvertime(), answer As New DemoCompany.Answerer(DialogResult.Yes)
+        Dim who As String = Nothing
+        Using host As New Form(), panel As New PanelOvertime(),
+              answer As New DemoCompany.Answerer(DialogResult.Yes, Sub(d)
+                                                                       who = DemoCompany.Member(DemoCompany.Member(d, "pnlSetCalendarEntry"), "txtWho").Text
+                                                                       d.Close()
+                                                                   End Sub)
             host.Controls.Add(panel)
             host.Show()
             panel.FirstLoad()
             Items(panel, "lstOvertimeUser").Single(Function(i) CType(i.Tag, AbsenceUser).ID = 5UL).Selected = True
             Dim total = Function() Items(panel, "lstYearOverView")(3).SubItems(1).Text
             Assert.Equal((-5D).ToString("0.00"), total())
+            Items(panel, "lstOvertimeMade").Single().Selected = True
+            DemoCompany.Press(panel, "btnOverTimeMadeEdit_Click")
+            Assert.Equal("Laura Weber", who)
+
 
             DemoCompany.Press(panel, "btnAddOvertime_Click")
             CType(DemoCompany.Member(panel, "numOverTimeHours"), NumericUpDown).Value = 2.5D
