@@ -506,9 +506,6 @@ Partial Public Class FormUrlaubsmanager
     Private ReadOnly _windowUserID As ULong = UM4.LoggedUser.ID
 
     Private Sub FormUrlaubsmanager_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' A closed window updates itself no more, also where the next user's window follows it.
-        tmrUpdate.Stop()
-        tmrSyncCheck.Stop()
         If UM4.LoggedUser.ID <> _windowUserID Then Return
 
         SaveSettings()

@@ -175,7 +175,9 @@ Public Class StartTests
 
         Assert.Equal(user.ID, UM4.LoggedUser.ID)
         Assert.Empty(answerer.Messages)
-        Assert.Equal(Drawing.Color.FromArgb(-5592406), Member(Member(Member(ProgramModule, "FormUrlaubsManager"), "timeLineMain"), "LineColor"))
+        Using window As Form = CType(Member(ProgramModule, "FormUrlaubsManager"), Form)
+            Assert.Equal(Drawing.Color.FromArgb(-5592406), Member(Member(window, "timeLineMain"), "LineColor"))
+        End Using
     End Sub
 
     ''' <summary>The employee chosen in the log-on dialog logs on with his password, and only with it.</summary>
