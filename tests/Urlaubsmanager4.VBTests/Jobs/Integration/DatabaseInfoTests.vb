@@ -39,11 +39,12 @@ Public Class DatabaseInfoTests
 
     ''' <summary>
     ''' The update check, with its address on this machine where nothing answers, ends in its
-    ''' failure message; at the start the administrator is shown the
+    ''' failure message; the administrator releases the setup of the network path's version after
+    ''' the licence agreement; at the start the administrator is shown the
     ''' employees whose program is older than the newest one that logged on.
     ''' </summary>
     <Fact>
-    Public Sub UpdateCheckFailure_AndOutdatedClients()
+    Public Sub UpdateCheckFailure_NetworkRelease_AndOutdatedClients()
         Dim closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         closed.Start()
         Dim port As Integer = CType(closed.LocalEndpoint, Net.IPEndPoint).Port
@@ -53,6 +54,19 @@ Public Class DatabaseInfoTests
             update.Show()
             Assert.Equal("The search for an update failed.", Shown(update, "lblStatus"))
         End Using
+
+        Dim network As String = Path.Combine(Path.GetTempPath(), "network-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(network)
+        File.Copy(GetType(Urlaubsmanager4.FormNetworkUpdate).Assembly.Location, Path.Combine(network, "UM4Setup.exe"))
+        UM4.SetGlobalParameter("UM_NETWORK_UPDATE_PATH", network)
+        Using answerer As New Answerer(DialogResult.OK, GetType(Urlaubsmanager4.FormNetworkUpdate)) With {.Inspect = Sub(f) Press(f, "btnRelease_Click")},
+              settings As New Urlaubsmanager4.PanelGlobalSettings(), host As New Form()
+            host.Controls.Add(settings)
+            host.Show()
+            CType(Member(settings, "sbtnVersionReleased"), DevComponents.DotNetBar.Controls.SwitchButton).Value = True
+        End Using
+        Directory.Delete(network, True)
+        Assert.Equal("4.0.158.0.0", UM4.GetGlobalParameter("UM_NETWORK_UPDATE_VERSION"))
 
         UM4.SetUserSettings(2UL, "UM4_ClientVersion", "4.0.100.0")
         UM4.SetUserSettings(2UL, "UM4_HostName", "sales-pc")
