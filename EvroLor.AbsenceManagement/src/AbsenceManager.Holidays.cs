@@ -61,13 +61,16 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// Stores a country or region (under its Parent) and answers its ID, which the list
-        /// then carries.
+        /// Stores a country or region (under its Parent) with its holidays and answers its ID,
+        /// which the list then carries.
         /// </summary>
         public int SetRegionDateList(Datelist dl)
         {
             dl.DateListType = DateListType.RegionCalendar;
-            return StoreDateList(dl);
+            int id = StoreDateList(dl);
+            foreach (CalendarDate date in dl.Dates)
+                SetRegionHoliday(date, id);
+            return id;
         }
 
         /// <summary>

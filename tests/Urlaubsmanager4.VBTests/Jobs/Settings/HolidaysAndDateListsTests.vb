@@ -83,6 +83,19 @@ Namespace Jobs.Settings
         End Sub
 
         ''' <summary>
+        ''' A region stored when it is named keeps the days it holds, as the panel's calendar import
+        ''' hands it over only then.
+        ''' </summary>
+        <Fact>
+        Public Sub Holidays_RegionStoredWhenNamed_KeepsItsDays()
+            Dim imported As New Datelist(0, "Saarland")
+            imported.Dates.Add(New CalendarDate With {.Name = "Assumption Day", .DateValue = New Date(2026, 8, 15)})
+            UM4.SetRegionDateList(imported)
+
+            Assert.Equal({"Assumption Day"}, UM4.GetHolidays().Single(Function(l) l.DateListName = "Saarland").Dates.Select(Function(d) d.Name))
+        End Sub
+
+        ''' <summary>
         ''' The trade fair bar given to Sales, then in another session to Development: each unit keeps
         ''' the bars that it had, and the timeline's loading finds them.
         ''' </summary>
