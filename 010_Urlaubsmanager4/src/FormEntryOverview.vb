@@ -171,7 +171,7 @@ Public Class FormEntryOverview
           lstCurrent.Items.Add(lstItem)
 
           'Alle Einträge
-          Dim lstClone As ListViewItem = lstItem.Clone
+          Dim lstClone As ListViewItem = CopyOf(lstItem)
           lstClone.ForeColor = Color.Gray
           For Each subitem As ListViewItem.ListViewSubItem In lstClone.SubItems
             subitem.ForeColor = Color.Gray
@@ -216,7 +216,7 @@ Public Class FormEntryOverview
           lstCurrent.Items.Add(lstItem)
 
           'Alle Einträge
-          lstItem = lstItem.Clone
+          lstItem = CopyOf(lstItem)
           lstItem.ForeColor = Color.Gray
           For Each subitem As ListViewItem.ListViewSubItem In lstItem.SubItems
             subitem.ForeColor = Color.Gray
@@ -228,7 +228,7 @@ Public Class FormEntryOverview
           lstCurrent.Items.Add(lstItem)
 
           'Alle Einträge
-          Dim lstClone As ListViewItem = lstItem.Clone
+          Dim lstClone As ListViewItem = CopyOf(lstItem)
           lstClone.ForeColor = Color.Gray
           For Each subitem As ListViewItem.ListViewSubItem In lstClone.SubItems
             subitem.ForeColor = Color.Gray
@@ -249,6 +249,16 @@ Public Class FormEntryOverview
     ' This processes queued window messages, including user input, before the caller continues.
     Application.DoEvents()
   End Sub
+
+  ''' <summary>
+  ''' A copy of a list row with the same texts and entry. Mono's ListViewItem.Clone leaves the copied
+  ''' cells with the original row, which draws them in the other list's places.
+  ''' </summary>
+  Private Shared Function CopyOf(ByVal item As ListViewItem) As ListViewItem
+    Dim copy As New ListViewItem((From subItem As ListViewItem.ListViewSubItem In item.SubItems Select subItem.Text).ToArray())
+    copy.Tag = item.Tag
+    Return copy
+  End Function
 
   ''' <summary>
   ''' Shows only approved or cancel-requested entries of one type in the entries list and leaves

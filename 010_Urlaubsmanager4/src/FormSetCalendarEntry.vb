@@ -89,6 +89,8 @@ Public Class FormSetCalendarEntry
         End If
 
         Me.Controls.Add(_eSerials)
+        ' Mono lays out a panel added to a shown form only when asked.
+        _eSerials.PerformLayout()
 
     End Sub
 

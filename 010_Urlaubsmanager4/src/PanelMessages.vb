@@ -618,4 +618,24 @@ Public Class PanelMessages
         LoadInboxMessages()
 
     End Sub
+
+    Private Sub btnDismiss_Click(sender As Object, e As EventArgs) Handles btnDismiss.Click
+        If lstInBox.SelectedItems.Count = 0 Then
+            Return
+        End If
+
+        Dim sErg As String = ""
+        Program.UM4.SetCalendarEntry(DirectCast(lstInBox.SelectedItems(0).Tag, UserMessage).CalEntry, "DISAPPROVAL", True, sErg, False, "", Nothing, False)
+        LoadInboxMessages()
+    End Sub
+
+    Private Sub btnPropertiesOfEntry_Click(sender As Object, e As EventArgs) Handles btnPropertiesOfEntry.Click
+        If lstInBox.SelectedItems.Count = 0 Then
+            Return
+        End If
+
+        Dim f As New FormEntryProperties
+        f.Entry = DirectCast(lstInBox.SelectedItems(0).Tag, UserMessage).CalEntry
+        f.ShowDialog()
+    End Sub
 End Class

@@ -210,7 +210,9 @@ namespace EvroLor.AbsenceManagement
         public ulong SetSerialCalendarEntry(CalendarEntrySerial serial)
         {
             string dates = string.Join(";", serial.Dates.Select(d => d.ToString("yyyy-MM-dd")));
-            object[] values = { serial.StartDate, serial.EndDate, serial.EntryLength, serial.Repeats, serial.EveryWorkDay, dates,
+            // A series that ends after a number of entries has no end date of its own: it ends on its last day.
+            DateTime end = serial.EndDate != DateTime.MinValue ? serial.EndDate : serial.Dates.DefaultIfEmpty(serial.StartDate).Max();
+            object[] values = { serial.StartDate, end, serial.EntryLength, serial.Repeats, serial.EveryWorkDay, dates,
                                 serial.IgnoresDeputyEntries, serial.IgnoresExclusions, serial.NoNotificationMail, serial.SkipsCollisions, serial.ID };
             if (serial.ID > 0 && Execute("UPDATE CalendarEntrySerial SET startDate = @p0, endDate = @p1, entryLength = @p2, repeats = @p3, everyWorkDay = @p4, " +
                                          "dates = @p5, ignoresDeputyEntries = @p6, ignoresExclusions = @p7, noNotificationMail = @p8, skipsCollisions = @p9 " +

@@ -19,9 +19,14 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         internal readonly List<ActionMessageEX> actionMessages = new List<ActionMessageEX>();
 
+        /// <summary>
+        /// What was reported since the last call: each display shows the findings and steps once.
+        /// </summary>
         public List<ActionMessageEX> GetLastActionInfo()
         {
-            return new List<ActionMessageEX>(actionMessages);
+            List<ActionMessageEX> last = new List<ActionMessageEX>(actionMessages);
+            actionMessages.Clear();
+            return last;
         }
 
         public void InsertActionInfo(ActionMessageEX action)

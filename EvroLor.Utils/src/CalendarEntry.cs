@@ -37,7 +37,7 @@ namespace EvroLor.Utils
             _entryStart = entryStart;
             _entryEnd = entryEnd;
             ID = id;
-            Type = type;
+            Type = type ?? new CalendarEntryType();
             User = user ?? new AbsenceUser();
             Caption = caption ?? string.Empty;
             Visible = visible;

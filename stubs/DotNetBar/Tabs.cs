@@ -188,7 +188,7 @@ namespace DevComponents.DotNetBar
     /// <summary>A strip of tabs and other items (buttons, labels) over the panel of the selected tab.</summary>
     public class SuperTabControl : Control, ISupportInitialize
     {
-        private readonly ToolStrip _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false, CanOverflow = false };
+        private readonly ToolStrip _strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false };
         private SuperTabItem _selected;
         private int _pendingIndex = -1;
         private bool _initializing;
