@@ -235,7 +235,8 @@ Partial Public Class FormUrlaubsmanager
             Application.DoEvents()
         End If
 
-        tmrUpdate.Start()
+        ' A window closed while DoEvents ran stays stopped.
+        If Visible Then tmrUpdate.Start()
 
         updateSyncRunning = False
     End Sub
