@@ -120,6 +120,10 @@ namespace EvroLor.AbsenceManagement
 
         private bool LogOn(ulong userID)
         {
+            // The calendar colours that 010's main window reads: a user without them (new, or
+            // written by the import tool) starts with the administrator's.
+            Execute("INSERT INTO UserSetting (userID, setting, value) SELECT @p0, s.setting, s.value FROM UserSetting s WHERE s.userID = 0 " +
+                    "AND s.setting LIKE 'UM4_Color%' AND NOT EXISTS (SELECT 1 FROM UserSetting x WHERE x.userID = @p0 AND x.setting = s.setting)", userID);
             AbsenceUser user = GetUser(userID, true, false, true, true);
             user.Authenticated = true;
             LoggedUser = user;
@@ -385,8 +389,6 @@ namespace EvroLor.AbsenceManagement
                     "entryApprovalCount, userDefinedApproval, substitutionLimit, substitutionLimitAction) " +
                     "VALUES (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, ISNULL(@p12, 1), ISNULL(@p13, 0), @p14, @p15); SELECT CAST(SCOPE_IDENTITY() AS bigint)", values));
                 Execute("INSERT INTO User_has_OrganisationalUnit (userID, organisationalUnitID) VALUES (@p0, @p1)", id, user.OrgUnit == null ? 0 : user.OrgUnit.ID);
-                // The calendar colours that 010's main window reads for every user, as the administrator's.
-                Execute("INSERT INTO UserSetting (userID, setting, value) SELECT @p0, setting, value FROM UserSetting WHERE userID = 0 AND setting LIKE 'UM4_Color%'", id);
                 return id;
             }
             Execute("UPDATE [User] SET surname = @p1, firstname = @p2, middlename = @p3, birthday = @p4, ntsid = @p5, entryDate = @p6, " +
