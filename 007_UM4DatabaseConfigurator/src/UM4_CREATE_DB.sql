@@ -99,7 +99,7 @@ CREATE TABLE UserAttribute (
     userAttributeName nvarchar(255) NOT NULL,
     userAttribute nvarchar(255) NOT NULL,
     userAttribute_DE nvarchar(255) NOT NULL,
-    dataType nvarchar(50) NOT NULL DEFAULT 'STRING',
+    dataType nvarchar(50) NOT NULL DEFAULT 'string',
     locked bit NOT NULL DEFAULT 0,
     visible bit NOT NULL DEFAULT 1,
     sortOrder int NOT NULL DEFAULT 0
@@ -506,8 +506,8 @@ BEGIN
 END
 GO
 
--- UM4_GetUserList.GetUserList: the members of a unit (all units when @organisationalUnitID is
--- NULL), one row per user; origUnit is the user's home unit.
+-- UM4_GetUserList.GetUserList: the members of a unit (every employee in his home unit when
+-- @organisationalUnitID is NULL or the root unit 0), one row per user; origUnit is the home unit.
 CREATE PROCEDURE GetUserList
     @language nvarchar(10),
     @organisationalUnitID int = NULL,
@@ -536,7 +536,7 @@ BEGIN
         LEFT JOIN User_has_UserAttribute fv ON fv.userID = u.userID AND fv.userAttributeID = 6
         LEFT JOIN UserAttributePredefinedValue fp ON fp.userAttributeID = 6 AND fp.value = fv.value
     WHERE u.userID > 0 AND u.deleted = 0
-        AND ((@organisationalUnitID IS NULL AND uo.isAlias = 0) OR uo.organisationalUnitID = @organisationalUnitID)
+        AND ((ISNULL(@organisationalUnitID, 0) = 0 AND uo.isAlias = 0) OR uo.organisationalUnitID = @organisationalUnitID)
         AND (@userID IS NULL OR u.userID = @userID)
         AND (@visible IS NULL OR u.visible = @visible)
     ORDER BY u.surname, u.firstname
@@ -1011,17 +1011,17 @@ INSERT INTO OrganisationalUnitWorkDay (organisationalUnitID, weekDayID, workTime
 GO
 
 SET IDENTITY_INSERT UserAttribute ON
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (1, 'Gender', 'Gender', 'Geschlecht', 'LIST', 1, 1)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (2, 'Email', 'Email', 'E-Mail', 'STRING', 1, 2)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (3, 'Position', 'Position', 'Position', 'STRING', 1, 3)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (4, 'Company', 'Company', 'Firma', 'STRING', 1, 4)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (5, 'Personal number', 'Personal number', 'Personalnummer', 'STRING', 1, 5)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (6, 'Family status', 'Family status', 'Familienstand', 'LIST', 1, 6)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (7, 'Telephone', 'Telephone', 'Telefon', 'STRING', 1, 7)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (8, 'Children', 'Children', 'Kinder', 'NUMBER', 1, 8)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (9, 'Info', 'Info', 'Info', 'STRING', 1, 9)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (32, 'Full time', 'Full time', 'Vollzeit', 'BOOLEAN', 1, 32)
-INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (33, 'External', 'External', 'Extern', 'BOOLEAN', 1, 33)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (1, 'Gender', 'Gender', 'Geschlecht', 'string', 1, 1)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (2, 'Email', 'Email', 'E-Mail', 'string', 1, 2)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (3, 'Position', 'Position', 'Position', 'string', 1, 3)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (4, 'Company', 'Company', 'Firma', 'string', 1, 4)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (5, 'Personal number', 'Personal number', 'Personalnummer', 'string', 1, 5)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (6, 'Family status', 'Family status', 'Familienstand', 'string', 1, 6)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (7, 'Telephone', 'Telephone', 'Telefon', 'string', 1, 7)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (8, 'Children', 'Children', 'Kinder', 'string', 1, 8)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (9, 'Info', 'Info', 'Info', 'string', 1, 9)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (32, 'Full time', 'Full time', 'Vollzeit', 'string', 1, 32)
+INSERT INTO UserAttribute (userAttributeID, userAttributeName, userAttribute, userAttribute_DE, dataType, locked, sortOrder) VALUES (33, 'External', 'External', 'Extern', 'string', 1, 33)
 SET IDENTITY_INSERT UserAttribute OFF
 GO
 

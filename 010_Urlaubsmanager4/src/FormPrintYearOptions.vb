@@ -18,7 +18,7 @@ Public Class FormPrintYearOptions
     End Sub
 
     Private Sub FormPrintYearOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        For Each year As Integer In UM4.GetUsersYearsList(_timeLineSelectedUser, False)
+        For Each year As Integer In UM4.GetUsersYearsList(If(_timeLineSelectedUser.ID = 0, UM4.LoggedUser, _timeLineSelectedUser), False)
             cboYear.Items.Add(year)
         Next
 

@@ -320,14 +320,23 @@ Partial Public Class FormReportOptions
     End Function
 
     Private Function IsOfficeInstalled(ByVal officeApplication As String) As Boolean
-        ' Try getting the program's type by ProgID.
-        If IsNothing(Type.GetTypeFromProgID(officeApplication & ".Application")) Then
-            ' We could not create the object. This
-            ' means the program is not installed.
-            Return False
-        Else
-            Return True
-        End If
+        Try
+            ' Try getting the program's type by ProgID.
+            If IsNothing(Type.GetTypeFromProgID(officeApplication & ".Application")) Then
+                ' We could not create the object. This
+                ' means the program is not installed.
+                Return False
+            Else
+                Return True
+            End If
+        Catch ex As NotImplementedException
+            ' Mono activates no COM types by ProgID; VB's CreateObject makes the class whose ProgId fits.
+            Try
+                Return CreateObject(officeApplication & ".Application") IsNot Nothing
+            Catch
+                Return False
+            End Try
+        End Try
     End Function
 #End Region
 End Class

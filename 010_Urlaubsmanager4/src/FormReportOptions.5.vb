@@ -383,7 +383,7 @@ End Sub
 
 Private Sub dtiUntil_ValueChanged(sender As System.Object, e As System.EventArgs) Handles dtiUntil.ValueChanged
 	' Makes the end date inclusive. Picking 31.12. gives 31.12. 23:59:59.
-	_endDate = dtiUntil.Value.AddDays(1).AddSeconds(-1)
+	_endDate = dtiUntil.Value.Date.AddDays(1).AddSeconds(-1)
 End Sub
 
 Private Sub dtiSelectionFrom_ValueChanged(sender As System.Object, e As System.EventArgs) Handles dtiSelectionFrom.ValueChanged
@@ -458,7 +458,7 @@ Private Sub lstEmployees_ColumnClick(sender As System.Object, e As System.Window
 
 	If Not IsNothing(cmp) Then
 		' Only columns 0 and 1 get a new comparer. Other columns re-sort with the previous sorter.
-		cmp.Order = lstEmployees.Columns(e.Column).ListView.Sorting
+		cmp.Order = If(lstEmployees.Sorting = SortOrder.Ascending, Microsoft.Reporting.WinForms.SortOrder.Ascending, Microsoft.Reporting.WinForms.SortOrder.Descending)
 	End If
 
 	Call lstEmployees.Sort()

@@ -99,7 +99,7 @@ namespace EvroLor.AbsenceManagement
         /// </summary>
         public bool SetCustomAttribute(UserAttribute attribute)
         {
-            object[] values = { attribute.ID, attribute.Name, attribute.Label, attribute.DataType ?? "STRING", attribute.Visible };
+            object[] values = { attribute.ID, attribute.Name, attribute.Label, attribute.DataType ?? "string", attribute.Visible };
             if (attribute.ID == 0)
                 attribute.ID = Convert.ToInt32(Scalar("INSERT INTO UserAttribute (userAttributeName, userAttribute, userAttribute_DE, dataType, locked, visible, sortOrder) " +
                                                       "VALUES (@p1, @p2, @p2, @p3, 0, @p4, 1000); SELECT CAST(SCOPE_IDENTITY() AS int)", values));

@@ -3,9 +3,11 @@
 // Making the application visible shows the active workbook's sheets in a window.
 using System.Collections.Generic;
 using System.Linq;
+using System.Runtime.InteropServices;
 
 namespace Microsoft.Office.Interop.Excel
 {
+    [ProgId("Excel.Application")]
     public class Application
     {
         private ExcelWindow window;
