@@ -28,6 +28,9 @@ Public MustInherit Class ReportJob
             Next
         End If
         Evrolor.Zeiterfassung.Logic.SingletonBusinessFacade.Instance.ConnectionString = Um4Connection
+        ' The program's own manager is the first one made in its process; here each test class has
+        ' its own database, so the facade's current manager takes that place.
+        GetType(EvroLor.AbsenceManagement.AbsenceManager).GetProperty("Instance").GetSetMethod(True).Invoke(Nothing, {UM4})
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en-GB")
         UM4.Language = "en"
@@ -89,9 +92,9 @@ Public MustInherit Class ReportJob
     End Function
 
     ''' <summary>
-    ''' While it lives, answers the message boxes (keeping their texts) and hands each other shown
-    ''' form of the given types to the handler, which closes it or presses its buttons, until the
-    ''' handler returns True for it.
+    ''' While it lives, answers the message boxes (keeping their texts) and, while none is open, hands
+    ''' each shown form of the given types to the handler, which closes it or presses its buttons,
+    ''' until the handler returns True for it.
     ''' </summary>
     Protected Class DialogAnswerer
         Implements IDisposable
@@ -101,13 +104,15 @@ Public MustInherit Class ReportJob
 
         Public Sub New(answer As DialogResult, handler As Func(Of Form, Boolean), ParamArray forms As Type())
             AddHandler _timer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.GetType().Name = "MessageBoxForm" Then
-                                                Messages.Add(CStr(Member(f, "msgbox_text")))
-                                                f.DialogResult = answer
-                                            ElseIf forms.Contains(f.GetType()) AndAlso f.Visible AndAlso Not _handled.Contains(f) Then
-                                                If handler(f) Then _handled.Add(f)
-                                            End If
+                                        Dim open = Application.OpenForms.Cast(Of Form)().ToList()
+                                        Dim boxes = open.Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                        For Each f In boxes
+                                            Messages.Add(CStr(Member(f, "msgbox_text")))
+                                            f.DialogResult = answer
+                                        Next
+                                        If boxes.Count > 0 Then Return
+                                        For Each f In open.Where(Function(o) forms.Contains(o.GetType()) AndAlso o.Visible AndAlso Not _handled.Contains(o))
+                                            If handler(f) Then _handled.Add(f)
                                         Next
                                     End Sub
             _timer.Start()

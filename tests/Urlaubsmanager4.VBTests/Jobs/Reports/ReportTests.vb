@@ -119,12 +119,15 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
-    ''' The monthly report of the previous month: a header row with the month and the columns (the
-    ''' employees' attributes among them), then one row per employee; no row of the current month.
+    ''' The monthly report of November, as its pickers are set (to its last second): a header row
+    ''' with the month and the columns (the employees' attributes among them), then one row per
+    ''' employee; no row of December.
     ''' </summary>
     <Fact>
-    Public Sub DynamicReport_ThePreviousMonthPerEmployee()
+    Public Sub DynamicReport_OneMonthPerEmployee()
         Using options = OpenReport("DynamicReport.rdlc", 5UL, 3UL)
+            CType(Member(options, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 1)
+            CType(Member(options, "dtiUntil"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 30, 23, 59, 59)
             Dim viewer As ReportViewer = Nothing
             Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
                                                                       If TypeOf f Is FormDynamicReports Then
@@ -140,7 +143,7 @@ Public Class ReportTests
                 Assert.Empty(answerer.Messages)
             End Using
             Dim table = CType(viewer.LocalReport.DataSources.Single().Value, DataTable)
-            Assert.Equal({Date.Today.AddMonths(-1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
+            Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
             Assert.Equal("Telephone", table.Rows(0)("Telephone"))
         End Using
     End Sub
@@ -158,7 +161,7 @@ Public Class ReportTests
         End Using
         Dim excel = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Text = "Excel")
         Dim grid = Descendants(excel).OfType(Of DataGridView)().Single()
-        Assert.Equal({"Michael Fischer", "3"}, {CStr(grid.Rows(1).Cells(0).Value), CStr(grid.Rows(1).Cells(1).Value)})
+        Assert.Equal({"Michael Fischer", CStr(Math.Abs(UM4.GetCalendarEntryByID(5UL).TotalLengthInWorkDays))}, {CStr(grid.Rows(1).Cells(0).Value), CStr(grid.Rows(1).Cells(1).Value)})
         Assert.Equal(2, grid.Rows.Count)
         excel.Close()
     End Sub
