@@ -25,6 +25,15 @@ Public Class FormSingleProgress
         End Set
     End Property
 
+    ''' <summary>
+    ''' Closes and releases the window. Mono leaves a window open that is closed while another one is shown
+    ''' modally, as the entry dialog is when it saves.
+    ''' </summary>
+    Public Shadows Sub Close()
+        MyBase.Close()
+        Dispose()
+    End Sub
+
     Public Property Value As Integer
         Get
             Return Me.pbProgress.Value
