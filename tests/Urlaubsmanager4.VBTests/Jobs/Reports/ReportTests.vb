@@ -166,6 +166,22 @@ Public Class ReportTests
         excel.Close()
     End Sub
 
+    ''' <summary>
+    ''' The overtime report as the overtime panel hands the viewer its fields: the employee's
+    ''' overtime entries of the range, read by the table adapter from GetOvertimeEntriesOfUser.
+    ''' </summary>
+    <Fact>
+    Public Sub TotalOvertimeReport_TheEmployeesOvertimeEntriesOfTheRange()
+        Dim year = Date.Today.Year
+        Dim report As LocalReport
+        Using viewer As New FormReportViewer With {.ReportResource = "Urlaubsmanager4.TotalOvertimeReport.rdlc",
+            .Parameters = String.Join(";", "en", 5, New Date(year, 1, 1).ToString("s"), New Date(year, 12, 31, 23, 59, 59).ToString("s"), 0, 0, 0, 0, 0)}
+            viewer.Show()
+            report = CType(Member(viewer, "ReportViewer"), ReportViewer).LocalReport
+        End Using
+        Assert.Equal({"Overtime made", "Overtime taken"}, Rows(report, "TotalOvertime").Cast(Of DataRow)().Select(Function(r) CStr(r("calendarEntryType"))))
+    End Sub
+
     Private Shared Function Descendants(control As Control) As IEnumerable(Of Control)
         Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
