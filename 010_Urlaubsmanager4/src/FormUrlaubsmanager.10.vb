@@ -412,8 +412,9 @@ Partial Public Class FormUrlaubsmanager
 
         Dim pp As New FormPanelPopUp
         pp.Size = CType(pPanel, UserControl).Size
-        pp.Controls.Add(CType(pPanel, Control))
+        ' Shown before the panel moves in, so that the panel's existing window moves with it.
         pp.Show()
+        pp.Controls.Add(CType(pPanel, Control))
 
         CType(pPanel, UserControl).Visible = True
 

@@ -490,8 +490,8 @@ Partial Public Class FormUrlaubsmanager
                 ' The pop-up window is sized to the panel before the panel is added, because the
                 ' panel later fills it.
                 nForm.Size = eGlobalSettings.Size
-                nForm.Controls.Add(eGlobalSettings)
                 nForm.Show()
+                nForm.Controls.Add(eGlobalSettings)
             End If
         Else
             tlpCalendarControl.Controls.Add(eGlobalSettings)

@@ -210,8 +210,8 @@ Partial Public Class FormUrlaubsmanager
                 eHolidays.Opened = True
                 Dim oPopUpForm As New FormPanelPopUp ' Sonderbehandlung (daher nicht zentrale popoutlogik)
                 oPopUpForm.Size = eHolidays.Size
-                oPopUpForm.Controls.Add(eHolidays)
                 oPopUpForm.Show()
+                oPopUpForm.Controls.Add(eHolidays)
             End If
         Else
             tlpCalendarControl.Controls.Add(eHolidays)
