@@ -1,5 +1,6 @@
 using System;
 using System.Drawing;
+using System.Reflection;
 using System.Windows.Forms;
 
 namespace EvroLor.Controls
@@ -88,6 +89,55 @@ namespace EvroLor.Controls
             if (e.Column.SortMode == DataGridViewColumnSortMode.Automatic)
                 e.Column.SortMode = DataGridViewColumnSortMode.Programmatic;
             base.OnColumnAdded(e);
+        }
+
+        /// <summary>
+        /// Mono's grid raises its cell mouse events for the day cells only, and its OnCell...
+        /// methods take no header cell; Windows Forms raises them for the header cells too
+        /// (column -1 on a name, row -1 on a day), and the time line's row and day menus and the
+        /// double click on a name rest on them. Under Mono the grid hands them on itself.
+        /// </summary>
+        private static readonly bool HeaderCellEventsMissing = Type.GetType("Mono.Runtime") != null;
+
+        private HitTestInfo HeaderHit(int x, int y)
+        {
+            HitTestInfo hit = HitTest(x, y);
+            return HeaderCellEventsMissing && (hit.Type == DataGridViewHitTestType.RowHeader || hit.Type == DataGridViewHitTestType.ColumnHeader) ? hit : null;
+        }
+
+        private void Raise(string eventKey, HitTestInfo hit, MouseEventArgs e)
+        {
+            Delegate handler = Events[typeof(DataGridView).GetField(eventKey, BindingFlags.NonPublic | BindingFlags.Static).GetValue(null)];
+            if (handler is DataGridViewCellMouseEventHandler)
+                ((DataGridViewCellMouseEventHandler)handler)(this, new DataGridViewCellMouseEventArgs(hit.ColumnIndex, hit.RowIndex, e.X - hit.ColumnX, e.Y - hit.RowY, e));
+            else if (handler is DataGridViewCellEventHandler)
+                ((DataGridViewCellEventHandler)handler)(this, new DataGridViewCellEventArgs(hit.ColumnIndex, hit.RowIndex));
+        }
+
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            HitTestInfo hit = HeaderHit(e.X, e.Y);
+            if (hit != null)
+                Raise("CellMouseDownEvent", hit, e);
+            base.OnMouseDown(e);
+        }
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            HitTestInfo hit = HeaderHit(e.X, e.Y);
+            if (hit == null)
+                return;
+            Raise("CellMouseUpEvent", hit, e);
+            Raise("CellClickEvent", hit, e);
+        }
+
+        protected override void OnMouseDoubleClick(MouseEventArgs e)
+        {
+            base.OnMouseDoubleClick(e);
+            HitTestInfo hit = HeaderHit(e.X, e.Y);
+            if (hit != null)
+                Raise("CellDoubleClickEvent", hit, e);
         }
 
         protected override void OnScroll(ScrollEventArgs e)

@@ -67,6 +67,55 @@ namespace Urlaubsmanager4.Tests.TimeLine
 
         static bool Holds(DataGridViewCell cell, ulong entryID) => (cell.Tag as CalendarEntryList)?.IDExists(entryID) == true;
 
+        object Field(string name) => typeof(TimeLineControl).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_timeLine);
+
+        /// <summary>Hands the grid the mouse messages that a click on a row's name sends it.</summary>
+        void Click(int rowIndex, params int[] messages)
+        {
+            Rectangle row = Grid.GetRowDisplayRectangle(rowIndex, false);
+            var at = (IntPtr)(((row.Top + row.Height / 2) << 16) | (Grid.RowHeadersWidth / 2));
+            foreach (int message in messages)
+                typeof(Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance)
+                               .Invoke(Grid, new object[] { Message.Create(Grid.Handle, message, (IntPtr)(message < 0x204 ? 1 : 2), at) });
+            Application.DoEvents();
+        }
+
+        [Fact]
+        public void ANameOrAUnitIsOpenedByADoubleClickOrItsMenu()
+        {
+            const int LeftDown = 0x201, LeftUp = 0x202, LeftDouble = 0x203, RightDown = 0x204, RightUp = 0x205;
+            using (var form = new Form { Size = new Size(900, 600) })
+            {
+                _timeLine.Dock = DockStyle.Fill;
+                form.Controls.Add(_timeLine);
+                form.Show();
+                Load();
+                Application.DoEvents();
+                AbsenceUser user = null;
+                OrganisationalUnit unit = null;
+                _timeLine.UserDoubleClick += u => user = u;
+                _timeLine.ShowUnitProperties += u => unit = u;
+                int userRow = Grid.Rows.Cast<DataGridViewRow>().First(r => (r.HeaderCell.Tag as User)?.ID == 4).Index;
+                int unitRow = Grid.Rows.Cast<DataGridViewRow>().First(r => r.HeaderCell.Tag is OrganisationalUnit).Index;
+
+                Click(userRow, LeftDown, LeftUp, LeftDouble, LeftUp);
+                Assert.Equal(4UL, user?.ID);
+                Click(unitRow, LeftDown, LeftUp, LeftDouble, LeftUp);
+                Assert.Equal(((OrganisationalUnit)Grid.Rows[unitRow].HeaderCell.Tag).ID, unit?.ID);
+
+                user = null;
+                unit = null;
+                Click(userRow, RightDown, RightUp);
+                Assert.True(((ContextMenuStrip)Field("cmsUserHeader")).Visible);
+                ((ToolStripItem)Field("userPropertiesToolStripMenuItem")).PerformClick();
+                Assert.Equal(4UL, user?.ID);
+                Click(unitRow, RightDown, RightUp);
+                Assert.True(((ContextMenuStrip)Field("cmsOrgUnitHeader")).Visible);
+                ((ToolStripItem)Field("unitPropertiesToolStripMenuItem")).PerformClick();
+                Assert.Equal(((OrganisationalUnit)Grid.Rows[unitRow].HeaderCell.Tag).ID, unit?.ID);
+            }
+        }
+
         [Fact]
         public void TheYearIsShownDayByDay()
         {
