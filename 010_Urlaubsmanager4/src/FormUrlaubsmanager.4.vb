@@ -438,8 +438,8 @@ Partial Public Class FormUrlaubsmanager
             If Not eUser.Opened Then
                 eUser.Opened = True
                 Dim nForm As Control = New FormPanelPopUp
-                nForm.Controls.Add(eUser)
                 nForm.Show()
+                nForm.Controls.Add(eUser)
             End If
         Else
             tlpCalendarControl.Controls.Add(eUser)

@@ -62,8 +62,8 @@ Partial Public Class FormUrlaubsmanager
                 ' The window takes the panel's current size before the panel is docked, so the
                 ' panel keeps its size inside the popup.
                 oPopUpForm.Size = eAbsences.Size
-                oPopUpForm.Controls.Add(eAbsences)
                 oPopUpForm.Show()
+                oPopUpForm.Controls.Add(eAbsences)
             End If
         Else
             tlpCalendarControl.Controls.Add(eAbsences)
@@ -110,8 +110,8 @@ Partial Public Class FormUrlaubsmanager
                 eProjects.Opened = True
                 Dim oPopUpForm As New FormPanelPopUp ' Sonderbehandlung (daher nicht zentrale popoutlogik)
                 oPopUpForm.Size = eProjects.Size
-                oPopUpForm.Controls.Add(eProjects)
                 oPopUpForm.Show()
+                oPopUpForm.Controls.Add(eProjects)
             End If
         Else
             tlpCalendarControl.Controls.Add(eProjects)
@@ -156,8 +156,8 @@ Partial Public Class FormUrlaubsmanager
                 eOvertime.Opened = True
                 Dim oPopUpForm As New FormPanelPopUp ' Sonderbehandlung (daher nicht zentrale popoutlogik)
                 oPopUpForm.Size = eOvertime.Size
-                oPopUpForm.Controls.Add(eOvertime)
                 oPopUpForm.Show()
+                oPopUpForm.Controls.Add(eOvertime)
             End If
         Else
             tlpCalendarControl.Controls.Add(eOvertime)
@@ -273,8 +273,8 @@ Partial Public Class FormUrlaubsmanager
                 eMessages.Opened = True
                 Dim oPopUpForm As New FormPanelPopUp ' Sonderbehandlung (daher nicht zentrale popoutlogik)
                 oPopUpForm.Size = eMessages.Size
-                oPopUpForm.Controls.Add(eMessages)
                 oPopUpForm.Show()
+                oPopUpForm.Controls.Add(eMessages)
             End If
         Else
             tlpCalendarControl.Controls.Add(eMessages)

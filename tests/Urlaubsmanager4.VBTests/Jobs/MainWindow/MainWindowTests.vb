@@ -1,0 +1,43 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+
+' Job 4: the main window's panels, which it docks in its calendar area or shows in their own window.
+Public Class MainWindowTests
+    Inherits IntegrationJob
+
+    Public Sub New(sql As SqlServerStandIn)
+        MyBase.New(sql)
+    End Sub
+
+    ''' <summary>The panel stands in its own window on the screen, not only in its list of controls.</summary>
+    Private Shared Sub AssertShownInItsWindow(panel As Control)
+        Application.DoEvents()
+        Dim window As Form = panel.FindForm()
+        Assert.IsType(Of Urlaubsmanager4.FormPanelPopUp)(window)
+        Assert.True(panel.Visible)
+        Assert.Equal(window.PointToScreen(Point.Empty), panel.PointToScreen(Point.Empty))
+    End Sub
+
+    ''' <summary>
+    ''' The entry types popped out of the main window show in their own window, and there again when
+    ''' they are opened after that window was closed.
+    ''' </summary>
+    <Fact>
+    Public Sub APanelPoppedOut_ShowsInItsOwnWindow()
+        Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
+            main.Show()
+            Press(main, "btnAbsences_Click")
+            Dim panel = CType(Member(main, "eAbsences"), Control)
+            Try
+                Press(panel, "btnPopUpOut_Click")
+                AssertShownInItsWindow(panel)
+                panel.FindForm().Close()
+                Press(main, "btnAbsences_Click")
+                AssertShownInItsWindow(panel)
+            Finally
+                Press(panel, "btnPopUpIn_Click")
+            End Try
+            Assert.Same(main, panel.FindForm())
+        End Using
+    End Sub
+End Class
