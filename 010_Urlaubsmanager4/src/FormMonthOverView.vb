@@ -93,8 +93,11 @@ Public Class FormMonthOverView
     Private Sub myPrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles myPrintDocument.PrintPage
         ' Taking the larger side as width and the smaller as height gives landscape measures,
         ' whichever way round the printable area is reported.
-        Dim Seitenbreite As Single = Math.Max(myPrintDocument.DefaultPageSettings.PrintableArea.Height, myPrintDocument.DefaultPageSettings.PrintableArea.Width)
-        Dim Seitenhoehe As Single = Math.Min(myPrintDocument.DefaultPageSettings.PrintableArea.Height, myPrintDocument.DefaultPageSettings.PrintableArea.Width)
+        Dim printableArea As RectangleF = myPrintDocument.DefaultPageSettings.PrintableArea
+        ' Mono reports no printable area: the page's bounds stand for it there.
+        If printableArea.IsEmpty Then printableArea = e.PageBounds
+        Dim Seitenbreite As Single = Math.Max(printableArea.Height, printableArea.Width)
+        Dim Seitenhoehe As Single = Math.Min(printableArea.Height, printableArea.Width)
         ' The wait cursor and DoEvents let the cursor change show while the page is drawn. It is
         ' reset at the end of the page.
         Me.Cursor = Cursors.WaitCursor

@@ -197,8 +197,11 @@ Public Class FormPrintYear
         ' vs is always the longer and hs the shorter side of the printable area, whatever the
         ' orientation flag says. The layout below assumes 31 day columns along vs and 12 month
         ' rows along hs.
-        Dim vs As Single = Math.Max(myPrintDocument.DefaultPageSettings.PrintableArea.Height, myPrintDocument.DefaultPageSettings.PrintableArea.Width)
-        Dim hs As Single = Math.Min(myPrintDocument.DefaultPageSettings.PrintableArea.Height, myPrintDocument.DefaultPageSettings.PrintableArea.Width)
+        Dim printableArea As RectangleF = myPrintDocument.DefaultPageSettings.PrintableArea
+        ' Mono reports no printable area: the page's bounds stand for it there.
+        If printableArea.IsEmpty Then printableArea = e.PageBounds
+        Dim vs As Single = Math.Max(printableArea.Height, printableArea.Width)
+        Dim hs As Single = Math.Min(printableArea.Height, printableArea.Width)
         ' This default instance only supplies the edge values for the size calculation. It is
         ' replaced below by the instance sized to the page.
         Dim yearLayout As New YearCalendarLayoutValues

@@ -11,7 +11,7 @@ namespace EvroLor.Utils
     /// RELATED_TO_EASTER, RELATED_TO_OTHER_HOLIDAY or COMPLEX.
     /// </summary>
     [Serializable]
-    public class CalendarDate
+    public class CalendarDate : IComparable<CalendarDate>
     {
         public CalendarDate()
         {
@@ -117,6 +117,15 @@ namespace EvroLor.Utils
             if (n > 0)
                 return anchor.AddDays(((int)wd - (int)anchor.DayOfWeek + 6) % 7 + 1 + 7 * (n - 1));
             return anchor.AddDays(-(((int)anchor.DayOfWeek - (int)wd + 6) % 7 + 1) + 7 * (n + 1));
+        }
+
+        /// <summary>
+        /// Dates sort by their day (the year print sorts a region's holidays and the vacation
+        /// periods so).
+        /// </summary>
+        public int CompareTo(CalendarDate other)
+        {
+            return DateValue.CompareTo(other.DateValue);
         }
 
         private DateTime InYear(int year)

@@ -1,9 +1,14 @@
+Imports System.Drawing
+Imports System.Drawing.Printing
 Imports System.Windows.Forms
 Imports EvroLor.Utils
 Imports Urlaubsmanager4
 
-' Job 15, printing: the month overview and the year print as their options forms hand them on. The
-' pages themselves need a printer: without one, Mono's preview answers "No printers are installed."
+' Job 15, printing: the month overview and the year print as their options forms hand them on, and
+' the pages that their previews draw. The pages are laid out on a printer's paper: without a printer
+' Mono's preview answers "No printers are installed." (README, Prerequisites: CUPS with its PDF
+' printer). Mono's preview draws each page in the paper's upright size (A4 here, 827 x 1169), so the
+' positions below lie in the left part of the landscape page.
 Public Class PrintTests
     Inherits ReportJob
 
@@ -75,5 +80,111 @@ Public Class PrintTests
         End Using
         Assert.Equal(5UL, print.User.ID)
         Assert.Equal(New Date(Date.Today.Year, 1, 1), print.StartDate)
+    End Sub
+
+    ''' <summary>
+    ''' The pages that the form's preview shows once the form opens the preview through its own
+    ''' DialogDarstellen (Mono's PrintPreviewControl keeps them in its field page_infos).
+    ''' </summary>
+    Private Shared Function PreviewPages(form As Form, dialogDarstellen As Action) As List(Of Bitmap)
+        Assert.True(New PrinterSettings().IsValid, "No printer is installed: the preview lays its pages out on a printer's paper (README, Prerequisites: CUPS with its PDF printer).")
+        Dim pages As List(Of Bitmap) = Nothing
+        Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
+                                                                  Dim preview = CType(Member(f, "PrintPreviewControl"), PrintPreviewControl)
+                                                                  preview.Refresh()
+                                                                  pages = CType(Member(preview, "page_infos"), PreviewPageInfo()).Select(Function(p) CType(p.Image, Bitmap)).ToList()
+                                                                  f.Close()
+                                                                  Return True
+                                                              End Function, form.GetType())
+            dialogDarstellen()
+            Assert.Empty(answerer.Messages)
+        End Using
+        Return pages
+    End Function
+
+    Private Shared Function Blend(argb As Integer, alpha As Integer) As Color
+        Dim c = Color.FromArgb(argb)
+        Return Color.FromArgb((c.R * alpha + 255 * (255 - alpha)) \ 255, (c.G * alpha + 255 * (255 - alpha)) \ 255, (c.B * alpha + 255 * (255 - alpha)) \ 255)
+    End Function
+
+    Private Shared Function Near(expected As Color, actual As Color) As Boolean
+        Return Math.Abs(CInt(expected.R) - actual.R) <= 3 AndAlso Math.Abs(CInt(expected.G) - actual.G) <= 3 AndAlso Math.Abs(CInt(expected.B) - actual.B) <= 3
+    End Function
+
+    Private Shared Function Year(id As ULong) As AbsenceUser
+        Return UM4.GetUserWithFullCalculationDetailsEx(id, New Date(Date.Today.Year, 1, 1), New Date(Date.Today.Year, 12, 31), True)
+    End Function
+
+    ''' <summary>
+    ''' January to March for Thomas and Julia, without side columns: 90 day cells of 10 share the
+    ''' page from x = 180, the rows start at y = 108, 20 high. Julia's approved vacation of 10 to 14
+    ''' February (cells 41 to 45) is her row's box in the type's colour at half strength.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthOverview_PreviewDrawsEachEntryOnItsDays()
+        Dim julia = Year(3UL)
+        Dim vacation = Blend(julia.ActualCalendarEntries.First(Function(ce) ce.EntryStart.Month = 2).Type.BackColor, 128)
+        Dim pages As List(Of Bitmap)
+        Using overview As New FormMonthOverView With {.Year = Date.Today.Year, .Month = 1, .EndMonth = 3}
+            overview.LocUserList = New List(Of AbsenceUser) From {Year(2UL), julia}
+            pages = PreviewPages(overview, Sub() overview.DialogDarstellen())
+        End Using
+
+        Assert.Single(pages)
+        For day = 9 To 16
+            Dim cellDate = New Date(Date.Today.Year, 2, day)
+            If cellDate.DayOfWeek = DayOfWeek.Saturday OrElse cellDate.DayOfWeek = DayOfWeek.Sunday Then Continue For
+            Dim pixel = pages(0).GetPixel(180 + (31 + day - 1) * 10 + 5, 128 + 4)
+            Assert.True(Near(vacation, pixel) = (day >= 10 AndAlso day <= 14), cellDate.ToString("dd MMM") & ": " & pixel.ToString())
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Rows that don't fit go on the next page: 6 employees in rows 100 high (5 a page: 90 % of the
+    ''' page's 827 less the header and margins, 160, by 100) take two pages, the second with one
+    ''' row. Rows 90 high (6 a page) fill the first page exactly, and one more page follows for the
+    ''' legend and the footer alone.
+    ''' </summary>
+    <Theory>
+    <InlineData(100, 1)>
+    <InlineData(90, 0)>
+    Public Sub MonthOverview_RowsBeyondAPage_GoOnTheNext(cellHeight As Integer, rowsOnSecondPage As Integer)
+        Dim pages As List(Of Bitmap)
+        Using overview As New FormMonthOverView With {.Year = Date.Today.Year, .Month = 12, .EndMonth = 12, .CellHeight = cellHeight}
+            overview.LocUserList = {1UL, 2UL, 3UL, 4UL, 5UL, 6UL}.Select(Function(id) Year(id)).ToList()
+            pages = PreviewPages(overview, Sub() overview.DialogDarstellen())
+        End Using
+
+        Assert.Equal(2, pages.Count)
+        ' December's 31 day cells are 29 wide from x = 199; a row shows as the blue left border of
+        ' its first cell (drawn smoothed over two pixels) at its middle.
+        Dim rows = Function(page As Bitmap) Enumerable.Range(0, 8).Count(Function(r) 108 + r * cellHeight + cellHeight \ 2 < page.Height AndAlso {198, 199}.Any(Function(x) page.GetPixel(x, 108 + r * cellHeight + cellHeight \ 2).B > 200 AndAlso page.GetPixel(x, 108 + r * cellHeight + cellHeight \ 2).R < 160))
+        Assert.Equal(6 - rowsOnSecondPage, rows(pages(0)))
+        Assert.Equal(rowsOnSecondPage, rows(pages(1)))
+    End Sub
+
+    ''' <summary>
+    ''' The year page: a day cell is 31 square (31 columns across the page from x = 140, months from
+    ''' y = 91). An entry fills the lower half of its days in the type's colour, one not yet approved
+    ''' in silver, and such entries are left out when applications are ignored: Julia's approved
+    ''' vacation on 12 February, Laura's applied one on 5 August.
+    ''' </summary>
+    <Fact>
+    Public Sub YearPrint_EntriesFillTheLowerHalfOfTheirDays_PendingOnesSilverUnlessIgnored()
+        Dim cell = Function(user As AbsenceUser, ignoreApplications As Boolean, month As Integer, day As Integer)
+                       Using print As New FormPrintYear With {.User = user, .IgnoreApplications = ignoreApplications}
+                           Dim page = PreviewPages(print, Sub() print.DialogDarstellen()).Single()
+                           Dim x = 140 + (day - 1) * 31 + 15, y = 91 + (month - 1) * 31
+                           Return {page.GetPixel(x, y + 5), page.GetPixel(x, y + 24)}
+                       End Using
+                   End Function
+        Dim julia = Year(3UL)
+        Dim vacation = Color.FromArgb(julia.ActualCalendarEntries.First(Function(ce) ce.EntryStart.Month = 2).Type.BackColor)
+
+        Dim february12 = cell(julia, False, 2, 12)
+        Assert.NotEqual(vacation.ToArgb(), february12(0).ToArgb())
+        Assert.Equal(vacation.ToArgb(), february12(1).ToArgb())
+        Assert.Equal(Color.Silver.ToArgb(), cell(Year(5UL), False, 8, 5)(1).ToArgb())
+        Assert.NotEqual(Color.Silver.ToArgb(), cell(Year(5UL), True, 8, 5)(1).ToArgb())
     End Sub
 End Class
