@@ -40,4 +40,25 @@ Public Class MainWindowTests
             Assert.Same(main, panel.FindForm())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The employee information in the side bar keeps its parts within the panel, so that the grid's
+    ''' scroll bar reaches the rows that it has no room for.
+    ''' </summary>
+    <Fact>
+    Public Sub EmployeeInformation_KeepsItsRowsWithinReach()
+        Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
+            main.Show()
+            Dim info = CType(Member(main, "pnlEmployeeInformation"), Urlaubsmanager4.PanelEmployeeInformation)
+            info.SelectedUser = UM4.GetUserLight(5)
+            info.RefreshInformation()
+            Application.DoEvents()
+            Dim grid = CType(Member(info, "dgxEmployeeInformations"), DataGridView)
+            Assert.True(grid.DisplayedRowCount(False) < grid.Rows.Count)
+            Dim area = info.RectangleToScreen(info.ClientRectangle)
+            For Each part As Control In CType(Member(info, "expUserInformations"), Control).Controls
+                If part.Visible Then Assert.True(area.Contains(part.RectangleToScreen(part.ClientRectangle)), part.Name)
+            Next
+        End Using
+    End Sub
 End Class
