@@ -68,8 +68,8 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
-    ''' Saving an employee who is given a skill that he had not yet keeps his password and his
-    ''' default expiry day (31 March, before the current year that the date field offers);
+    ''' Saving an employee who is given a skill that she had not yet keeps her password, her gender
+    ''' and her default expiry day (31 March, before the current year that the date field offers);
     ''' passwords are stored encrypted, and an employee without one cannot log on with a password.
     ''' </summary>
     <Fact>
@@ -85,6 +85,7 @@ Public Class EmployeeTests
         Assert.Equal(50, CInt(_db.Query("SELECT knowledge FROM User_has_Skill WHERE userID = 5 AND skillID = 2")))
 
         Assert.Equal(New Date(1900, 3, 31), UM4.GetUser(5UL, False, False, False, False).DefaultVacationExpiryDate)
+        Assert.Equal(Gender.Female, UM4.GetUser(5UL, False, False, False, False).Gender)
         Assert.NotEqual("demo", _db.Query("SELECT loginPassword FROM [User] WHERE userID = 5"))
         Assert.True(UM4.AuthenticateUser(5UL, "demo", ""))
 
