@@ -87,6 +87,16 @@ Namespace Jobs.Settings
             Return host
         End Function
 
+        ''' <summary>
+        ''' Whether the area scrolls the control fully into view, as a user reaches it where the main
+        ''' window is smaller than the panel (Mono with no window manager keeps it at its designed size).
+        ''' </summary>
+        Public Function ScrollsIntoView(area As ScrollableControl, target As Control) As Boolean
+            Dim place As Func(Of Drawing.Rectangle) = Function() area.RectangleToClient(target.RectangleToScreen(target.ClientRectangle))
+            area.AutoScrollPosition = New Drawing.Point(0, place().Bottom - area.ClientSize.Height)
+            Return area.ClientRectangle.Contains(place())
+        End Function
+
         ''' <summary>Lets the forms handle their messages until the condition holds (at most 20 s).</summary>
         Public Sub Pump(condition As Func(Of Boolean))
             Dim until As Date = Date.Now.AddSeconds(20)

@@ -60,6 +60,17 @@ Namespace Jobs.Settings
             Assert.Equal({"Acme", "Sales"}, timeLine.OrgUnits.Cast(Of EvroLor.UserManagement.OrganisationalUnit).Select(Function(u) u.Name))
         End Sub
 
+        ''' <summary>On a window lower than the panel, the extended page scrolls to the automatic updates.</summary>
+        <Fact>
+        Public Sub GlobalSettings_PanelLowerThanItsExtendedPage_ScrollsToTheAutomaticUpdates()
+            Using panel As New PanelGlobalSettings(), host As Form = Hosted(panel)
+                host.Size = New Size(1000, 600)
+                Dim extended As ScrollableControl = Ctl(Of ScrollableControl)(panel, "tcpExtended")
+                Ctl(Of TabControl)(panel, "tabControlGlobalSettings").SelectedTab = CType(extended, TabPage)
+                Assert.True(ScrollsIntoView(extended, Ctl(Of Control)(panel, "sbtnAutoUpdate")))
+            End Using
+        End Sub
+
         ''' <summary>A user field and a skill added on the user fields page are stored with the panel.</summary>
         <Fact>
         Public Sub GlobalSettings_NewUserFieldAndSkill_AreStored()

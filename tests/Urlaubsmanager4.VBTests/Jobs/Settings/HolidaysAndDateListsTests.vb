@@ -69,6 +69,15 @@ Namespace Jobs.Settings
             End Using
         End Sub
 
+        ''' <summary>On a window lower than the panel, its holiday editor scrolls to its save button.</summary>
+        <Fact>
+        Public Sub Holidays_PanelLowerThanItsEditor_ScrollsToTheSaveButton()
+            Using panel As New PanelHolidays(), host As Form = Hosted(panel)
+                host.Size = New Drawing.Size(1000, 600)
+                Assert.True(ScrollsIntoView(panel, Ctl(Of Control)(panel, "btnSaveHoliday")))
+            End Using
+        End Sub
+
         ''' <summary>A region made under Germany and named in the tree is stored with its country.</summary>
         <Fact>
         Public Sub Holidays_NewRegion_IsStoredUnderItsCountry()
