@@ -42,6 +42,20 @@ Public Class PrintTests
         Assert.Equal({"Wagner", "Fischer", "Weber"}, overview.LocUserList.Select(Function(u) u.SurName))
     End Sub
 
+    ''' <summary>
+    ''' The options open whole on the screen however far down Mono has cascaded its new windows
+    ''' (from 22 to 330), so that their Print button is reached.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthOverviewOptions_OpenWholeOnTheScreen()
+        For i As Integer = 1 To 16
+            Using options As New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}
+                options.Show()
+                Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(options.Bounds), options.Bounds.ToString())
+            End Using
+        Next
+    End Sub
+
     ''' <summary>The legend lists the types of the months' entries, sickness only when it is printed.</summary>
     <Fact>
     Public Sub MonthOverview_LegendHoldsSicknessOnlyWhenPrinted()
