@@ -624,7 +624,7 @@ Partial Public Class FormUrlaubsmanager
 
         Me.pnlOrganisationTreeview.ReloadOrganisationalUnits()
 
-        Me.pnlOrganisationTreeview.CheckUnitsWithoutAutoRefresh(unitList.Select(Function(ou) ou.ID).ToList)
+        Me.pnlOrganisationTreeview.CheckUnitsWithoutAutoRefresh(unitList.Select(Function(ou) If(ou Is Nothing, 0, ou.ID)).ToList)
 
         ' Entfernt Nutzer welche aufgrund der geänderten Unit-Berechtigung nicht mehr angezeigt werden sollen
 

@@ -310,7 +310,8 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// Sets each user's default annual leave and expiry day from his defaults year, where he has one.
+        /// Sets each user's default annual leave and expiry day from his defaults year, where he has
+        /// one; without, his default annual leave is the global one.
         /// </summary>
         private List<AbsenceUser> ReadLeaveDefaults(List<AbsenceUser> users)
         {
@@ -320,7 +321,10 @@ namespace EvroLor.AbsenceManagement
             {
                 DataRow row;
                 if (!defaults.TryGetValue(user.ID, out row))
+                {
+                    user.DefaultAnnualLeave = GlobalAnnualLeave();
                     continue;
+                }
                 user.DefaultAnnualLeave = Convert.ToDecimal(row["annualLeave"]);
                 user.DefaultVacationExpiryDate = Date(row["vacationExpiry"], user.DefaultVacationExpiryDate);
             }
@@ -340,6 +344,11 @@ namespace EvroLor.AbsenceManagement
             DataRow defaults = VacationRow(userID, DefaultsYear);
             if (defaults != null && Convert.ToDecimal(defaults["annualLeave"]) != 0)
                 return Convert.ToDecimal(defaults["annualLeave"]);
+            return GlobalAnnualLeave();
+        }
+
+        private decimal GlobalAnnualLeave()
+        {
             decimal global;
             return decimal.TryParse(GetGlobalParameter("ANNUAL_LEAVE"), NumberStyles.Number, CultureInfo.InvariantCulture, out global) ? global : 0;
         }

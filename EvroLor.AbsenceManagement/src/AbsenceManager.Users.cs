@@ -234,6 +234,8 @@ namespace EvroLor.AbsenceManagement
                 user.DefaultAnnualLeave = Convert.ToDecimal(defaults.Rows[0]["annualLeave"]);
                 user.DefaultVacationExpiryDate = Date(defaults.Rows[0]["vacationExpiry"], user.DefaultVacationExpiryDate);
             }
+            else
+                user.DefaultAnnualLeave = GlobalAnnualLeave();
             if (getDeputy && user.DefaultDeputy != null)
                 user.DefaultDeputy = GetUserLight(user.DefaultDeputy.ID);
             if (getExclusion)

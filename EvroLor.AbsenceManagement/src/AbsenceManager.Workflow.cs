@@ -104,12 +104,13 @@ namespace EvroLor.AbsenceManagement
         }
 
         /// <summary>
-        /// Whether the logged user may take the step (CHANGE: store the entry's data); when not,
-        /// message tells why, and withMessage adds it to the action information.
+        /// Whether the logged user may take the step (CHANGE, or a stored entry's present status:
+        /// store the entry's data); when not, message tells why, and withMessage adds it to the
+        /// action information.
         /// </summary>
         public bool CheckCalendarEntryAction(CalendarEntry entry, string change, bool withMessage, ref string message)
         {
-            string refusal = Refusal(entry, change);
+            string refusal = Refusal(entry, entry.ID > 0 && change == entry.ActualStatus ? "CHANGE" : change);
             if (refusal == null)
                 return true;
             message = refusal;

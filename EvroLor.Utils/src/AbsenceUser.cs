@@ -26,7 +26,7 @@ namespace EvroLor.Utils
         }
 
         /// <summary>
-        /// Annual leave in days; negative when the global default applies.
+        /// Annual leave in days: from his defaults year, else the global one (negative until loaded).
         /// </summary>
         public decimal DefaultAnnualLeave { get; set; }
 

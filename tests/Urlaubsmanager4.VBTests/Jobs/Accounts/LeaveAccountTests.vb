@@ -133,11 +133,13 @@ Public Class LeaveAccountTests
 
     ''' <summary>
     ''' The global settings' recalculation: the year's defaults applied to every employee (each
-    ''' with his own default annual leave), and next year created for all with its carried leave.
+    ''' with his own default annual leave, Stefan without one with the global 30 days), and next
+    ''' year created for all with its carried leave.
     ''' </summary>
     <Fact>
     Public Sub Recalculate_AppliesDefaultsAndCreatesNextYear()
-        _db.Query("UPDATE VacationLimit SET annualLeave = 12 WHERE vacationYear = " & Year & "; UPDATE VacationLimit SET annualLeave = 28 WHERE userID = 3 AND vacationYear = 1900")
+        _db.Query("UPDATE VacationLimit SET annualLeave = 12 WHERE vacationYear = " & Year & "; UPDATE VacationLimit SET annualLeave = 28 WHERE userID = 3 AND vacationYear = 1900; " &
+                  "DELETE FROM VacationLimit WHERE userID = 6 AND vacationYear = 1900")
         Using f As New FormRecalculate(), answer As New DemoCompany.Answerer(DialogResult.Yes)
             f.Show()
             DemoCompany.Press(f, "btnApplyDefaults_Click")

@@ -82,6 +82,35 @@ Public Class OvertimeTests
     End Sub
 
     ''' <summary>
+    ''' Laura's approved overtime made, changed in the entry dialog that its edit in the panel
+    ''' opens, is saved with its new comment and stays approved.
+    ''' </summary>
+    <Fact>
+    Public Sub OvertimePanel_ApprovedOvertimeMadeChanged()
+        Using host As New Form(), panel As New PanelOvertime(),
+              answer As New DemoCompany.Answerer(DialogResult.Yes, Sub(d)
+                                                                       If TypeOf d Is FormSetCalendarEntry Then
+                                                                           Dim entryPanel = DemoCompany.Member(d, "pnlSetCalendarEntry")
+                                                                           DemoCompany.Member(entryPanel, "txtComment").Text = "Release test"
+                                                                           DemoCompany.Press(entryPanel, "btnSave_Click")
+                                                                           If d.Visible Then d.Close()
+                                                                       Else
+                                                                           d.Close()
+                                                                       End If
+                                                                   End Sub)
+            host.Controls.Add(panel)
+            host.Show()
+            panel.FirstLoad()
+            Items(panel, "lstOvertimeUser").Single(Function(i) CType(i.Tag, AbsenceUser).ID = 5UL).Selected = True
+            Items(panel, "lstOvertimeMade").Single().Selected = True
+            DemoCompany.Press(panel, "btnOverTimeMadeEdit_Click")
+        End Using
+        Dim id = CULng(_db.Query("SELECT calendarEntryID FROM CalendarEntry WHERE userID = 5 AND calendarEntryTypeID = 4"))
+        Assert.Equal("Release test", UM4.GetCalendarEntryByID(id).Comment)
+        Assert.Equal("APPROVAL", UM4.GetCalendarEntryByID(id).ActualStatus)
+    End Sub
+
+    ''' <summary>
     ''' Laura's overtime details: an hour and three quarters booked in the manual recording's
     ''' dialog are listed there, with the year's figures of her entries.
     ''' </summary>

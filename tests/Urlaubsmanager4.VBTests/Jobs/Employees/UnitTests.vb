@@ -142,6 +142,24 @@ Public Class UnitTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A unit's levels tab shows the buttons of its leaders, assistants and extended
+    ''' notifications within their groups, so that FormExtendedNotifications can be reached from them.
+    ''' </summary>
+    <Fact>
+    Public Sub UnitLevels_ExtendedNotificationButtonsWithinReach()
+        Using f As New FormSetOrganisationalUnit With {.OrgUnit = UM4.GetOrganisationalUnitByID(2)}
+            f.Show()
+            CType(DemoCompany.Member(f, "tabControlOrganisationalUnit"), DevComponents.DotNetBar.TabControl).SelectedTabIndex = 1
+            Application.DoEvents()
+            For Each name In {"btnAddLeader", "btnRemoveLeader", "btnLeaderUp", "btnAddAssistant", "btnRemoveAssistant",
+                              "btnAddExtendedNotification", "btnRemoveExtendedNotification", "btnEditExtendedNotification"}
+                Dim button = CType(DemoCompany.Member(f, name), Control)
+                Assert.True(button.Parent.ClientRectangle.Contains(button.Bounds), name & " " & button.Bounds.ToString())
+            Next
+        End Using
+    End Sub
+
     ''' <summary>FormSelectOrganisationalUnit hands on the unit chosen in its tree.</summary>
     <Fact>
     Public Sub SelectOrganisationalUnit_HandsOnTheChosenUnit()

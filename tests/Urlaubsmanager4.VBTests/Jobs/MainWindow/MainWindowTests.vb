@@ -61,4 +61,20 @@ Public Class MainWindowTests
             Next
         End Using
     End Sub
+
+    ''' <summary>
+    ''' With the company's root checked in the tree (a node without unit), the main window reloads
+    ''' the root name and takes a saved unit, keeping the root checked.
+    ''' </summary>
+    <Fact>
+    Public Sub RootChecked_RootNameAndUnitChangesReload()
+        Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
+            main.Show()
+            Dim tree = CType(Member(main, "pnlOrganisationTreeview"), Urlaubsmanager4.PanelOrganisationalUnits)
+            tree.CheckUnitsWithoutAutoRefresh(New List(Of Integer) From {0})
+            Invoke(main, "ReloadRootName")
+            Invoke(main, "UnitChanged", UM4.GetOrganisationalUnitByID(2))
+            Assert.Equal({CType(Nothing, EvroLor.UserManagement.OrganisationalUnit)}, tree.CheckedUnits.ToArray())
+        End Using
+    End Sub
 End Class
