@@ -230,7 +230,10 @@ Partial Public Class FormSetUser
             Me.orgUnitsBS.Add(ou)
         Next
         ' Clearing the binding source drops the selection, so the user's unit is found again by
-        ' ID. The loop does not stop at a hit, so the last item with that ID wins.
+        ' ID. The loop does not stop at a hit, so the last item with that ID wins. Mono binds the
+        ' list to orgUnitsBS only once the form has its binding context, which it makes when the
+        ' form shows; the form gets it here, so that the unit is found before.
+        Me.BindingContext = New BindingContext()
         If Not _user Is Nothing Then
             For i As Int32 = 0 To Me.cboOrganisationalUnit.Items.Count - 1
                 If CType(Me.cboOrganisationalUnit.Items(i), OrganisationalUnit).ID = _user.OrgUnit.ID Then

@@ -95,6 +95,21 @@ Public Class EmployeeTests
         Assert.Equal("The user has no password.", message)
     End Sub
 
+    ''' <summary>
+    ''' An employee of a unit that is not listed first opens with his own unit chosen, and saving
+    ''' keeps him in it.
+    ''' </summary>
+    <Fact>
+    Public Sub EmployeeOfALaterListedUnit_OpensAndStaysInHisUnit()
+        Using f As New FormSetUser(UM4.GetUserLight(2UL)), answer As New DemoCompany.Answerer(DialogResult.No, Sub(d) d.Close())
+            f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
+            f.Show()
+            Assert.Equal("Sales", Ctl(f, "cboOrganisationalUnit").Text)
+            DemoCompany.Press(f, "btnSave_Click")
+        End Using
+        Assert.Equal(2, UM4.GetUser(2UL, False, False, False, False).OrgUnit.ID)
+    End Sub
+
     Private Shared Sub Check(list As Object, userID As ULong)
         Items(list).Single(Function(i) CType(i.Tag, AbsenceUser).ID = userID).Checked = True
     End Sub
