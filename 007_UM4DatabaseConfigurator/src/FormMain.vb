@@ -700,7 +700,7 @@ Public Class FormMain
         ' The connection string and catalog are wrapped in quotes so they pass as one argument
         ' even with spaces, e.g. SETDATABASE="Data Source=PC1\SQLEXPRESS;Integrated
         ' Security=True;Initial Catalog=UM4".
-        Process.Start(Application.StartupPath & "\UrlaubsManager4.exe", "SETDATABASE=" & Chr(34) & _cnn & ";Initial Catalog=" & txtDatabaseName.Text & Chr(34))
+        Process.Start(IO.Path.Combine(Application.StartupPath, "Urlaubsmanager4.exe"), "SETDATABASE=" & Chr(34) & _cnn & ";Initial Catalog=" & txtDatabaseName.Text & Chr(34))
         Me.Close()
         Application.Exit()
     End Sub
