@@ -783,10 +783,10 @@ Public Class PanelOrganisationalUnits
 
             ' Follows the last child while expanded to reach the lowest visible node, then adds
             ' the panel's height outside the tree. For example, bottom 180, panel 233, tree 200
-            ' gives 213.
+            ' gives 213. Mono counts a unit without sub-units as expanded once it was expanded.
             Dim n As TreeNode = trwOrganisation.Nodes(trwOrganisation.Nodes.Count - 1)
             If Not n Is Nothing Then
-                While n.IsExpanded
+                While n.IsExpanded AndAlso n.Nodes.Count > 0
                     n = n.Nodes(n.Nodes.Count - 1)
                 End While
 

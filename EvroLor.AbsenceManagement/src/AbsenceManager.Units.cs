@@ -18,7 +18,8 @@ namespace EvroLor.AbsenceManagement
         /// <summary>
         /// The units (with their sub-units when the logged-on user holds UM_CAN_VIEW_SUB_GROUPS)
         /// in which he is assistant or leader, or, with DEPUTY_PERMISSION_INHERITANCE, in which
-        /// someone is whose approved absence he covers today; all units for the administrator.
+        /// someone is whose approved absence he covers today; for the administrator the company
+        /// with all units below it, so that the trees have it as their root.
         /// Then, each alone and with level 0, the units he may only view: every unit with
         /// UM_ORG_SHOW_ALL_ORG_ON, his home unit with UM_OWN_ORGUNIT_VISIBLE, and it with the
         /// units above it with UM_ORG_VIEWING_TO_ROOT_FOLDER_ALLOWED.
@@ -32,10 +33,7 @@ namespace EvroLor.AbsenceManagement
             {
                 Dictionary<int, AbsenceOrganisationalUnit> tree = WithDateLists(LoadUnitTree());
                 if (LoggedUser.ID == 0)
-                {
-                    foreach (OrganisationalUnit unit in tree[0].OrganisationalUnits)
-                        units.Add(WithLevel((AbsenceOrganisationalUnit)unit, User.LVL_LEADER, true));
-                }
+                    units.Add(WithLevel(tree[0], User.LVL_LEADER, true));
                 else
                 {
                     bool subUnits = LoggedUser.HasAuthorisation("UM_CAN_VIEW_SUB_GROUPS");

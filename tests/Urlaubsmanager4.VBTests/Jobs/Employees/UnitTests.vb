@@ -86,8 +86,8 @@ Public Class UnitTests
     End Sub
 
     ''' <summary>
-    ''' A unit with employees stays when deleted, an empty one goes; a unit does not move below
-    ''' itself, and moves below another unit.
+    ''' A unit with employees stays when deleted, an empty one added below the company goes; a
+    ''' unit does not move below itself, and moves below another unit.
     ''' </summary>
     <Fact>
     Public Sub Units_DeletedOnlyWhenEmpty_AndMovedNotBelowThemselves()
@@ -98,7 +98,8 @@ Public Class UnitTests
             DemoCompany.Invoke(admin.tvOrganisation, "DeleteToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Assert.NotNull(UM4.GetOrganisationalUnitByIDLight(2))
 
-            Dim temp As AbsenceOrganisationalUnit = AddUnit(admin, 2, "Temp")
+            Dim temp As AbsenceOrganisationalUnit = AddUnit(admin, 0, "Temp")
+            Assert.Equal(0, ParentOf(temp.ID))
             admin.tvOrganisation.SelectedUnit = temp
             DemoCompany.Invoke(admin.tvOrganisation, "DeleteToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Assert.Null(UM4.GetOrganisationalUnitByIDLight(temp.ID))

@@ -63,11 +63,13 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' With the company's root checked in the tree (a node without unit), the main window reloads
-    ''' the root name and takes a saved unit, keeping the root checked.
+    ''' With the company's root checked in the tree of a user who views the units below it (a node
+    ''' without unit), the main window reloads the root name and takes a saved unit, keeping the
+    ''' root checked.
     ''' </summary>
     <Fact>
     Public Sub RootChecked_RootNameAndUnitChangesReload()
+        Assert.True(UM4.AuthenticateUser(1UL, "demo", String.Empty))
         Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
             main.Show()
             Dim tree = CType(Member(main, "pnlOrganisationTreeview"), Urlaubsmanager4.PanelOrganisationalUnits)
