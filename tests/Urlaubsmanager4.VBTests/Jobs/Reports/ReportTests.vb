@@ -44,6 +44,18 @@ Public Class ReportTests
         Return System.Text.Encoding.UTF8.GetString(report.Render("PDF"))
     End Function
 
+    ''' <summary>The report list shows each report's whole name, so that the similar ones are told apart.</summary>
+    <Fact>
+    Public Sub ReportList_ShowsWholeNames()
+        Using options As New FormReportOptions()
+            options.Show()
+            Dim list = CType(Member(options, "lstReportList"), ListView)
+            For Each item As ListViewItem In list.Items
+                Assert.True(TextRenderer.MeasureText(item.SubItems(1).Text, list.Font).Width <= list.Columns(1).Width, item.SubItems(1).Text)
+            Next
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The detail report of an employee: her year's figures as parameters, her entries and their
     ''' totals per type as data sources.
