@@ -165,6 +165,7 @@ Partial Public Class FormSetUser
         au.EMail = txtEMail.Text.Trim()
 
 		Dim userpn As String = txtPersonalNumber.Text.Trim()
+		au.PersonalNumber = userpn
 
 		' Duplicate staff numbers are only checked for new users with a non-blank number.
 		If _user.ID = 0 AndAlso Not String.IsNullOrWhiteSpace(userpn) Then

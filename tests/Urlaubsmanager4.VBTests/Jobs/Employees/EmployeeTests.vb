@@ -96,16 +96,29 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
-    ''' An employee of a unit that is not listed first opens with his own unit chosen, and saving
-    ''' keeps him in it.
+    ''' An employee of a unit that is not listed first, opened from the user administration's list,
+    ''' shows his own unit; saving keeps him in it, and his row keeps his personal number.
     ''' </summary>
     <Fact>
     Public Sub EmployeeOfALaterListedUnit_OpensAndStaysInHisUnit()
-        Using f As New FormSetUser(UM4.GetUserLight(2UL)), answer As New DemoCompany.Answerer(DialogResult.No, Sub(d) d.Close())
-            f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
-            f.Show()
-            Assert.Equal("Sales", Ctl(f, "cboOrganisationalUnit").Text)
-            DemoCompany.Press(f, "btnSave_Click")
+        Dim shownUnit As String = Nothing
+        Using host As New Form(), admin As New PanelUserAdministration(),
+              answer As New DemoCompany.Answerer(DialogResult.No, Sub(d)
+                                                                      If TypeOf d Is FormSetUser Then
+                                                                          shownUnit = Ctl(d, "cboOrganisationalUnit").Text
+                                                                          DemoCompany.Press(d, "btnSave_Click")
+                                                                      Else
+                                                                          d.Close()
+                                                                      End If
+                                                                  End Sub)
+            host.Controls.Add(admin)
+            host.Show()
+            admin.tvOrganisation.SelectedUnit = New OrganisationalUnit(2, "Sales")
+            Dim row = Items(DemoCompany.Member(DemoCompany.Member(admin, "lstUsers"), "lstvUserList")).Single(Function(i) CType(i.Tag, AbsenceUser).ID = 2UL)
+            row.Selected = True
+            DemoCompany.Invoke(admin, "lstUsers_UserEditRequested", row.Tag)
+            Assert.Equal("Sales", shownUnit)
+            Assert.Equal("1002", row.SubItems(3).Text)
         End Using
         Assert.Equal(2, UM4.GetUser(2UL, False, False, False, False).OrgUnit.ID)
     End Sub
