@@ -43,16 +43,18 @@ Public Class PrintTests
     End Sub
 
     ''' <summary>
-    ''' The options open whole on the screen however far down Mono has cascaded its new windows
-    ''' (from 22 to 330), so that their Print button is reached.
+    ''' The month overview's options and the previews open whole on the screen however far down Mono
+    ''' has cascaded its new windows (from 22 to 330), so that their Print and Close buttons are reached.
     ''' </summary>
     <Fact>
-    Public Sub MonthOverviewOptions_OpenWholeOnTheScreen()
+    Public Sub OptionsAndPreviews_OpenWholeOnTheScreen()
         For i As Integer = 1 To 16
-            Using options As New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}
-                options.Show()
-                Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(options.Bounds), options.Bounds.ToString())
-            End Using
+            For Each form As Form In {New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}, New FormMonthOverView(), New FormPrintYear()}
+                Using form
+                    form.Show()
+                    Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(form.Bounds), form.Name & " " & form.Bounds.ToString())
+                End Using
+            Next
         Next
     End Sub
 
