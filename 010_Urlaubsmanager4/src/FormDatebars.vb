@@ -69,7 +69,8 @@ Public Class FormDatebars
     LoadDates()
 
     If Program.UM4.LoggedUser.HasAuthorisation("UM_ORG_SHOW_ALL_ORG_ON") Then
-      Me.PanelOrganisationalUnitsDatebars.OrgUnits = Program.UM4.GetOrganisationalUnitList
+      ' The company (unit 0) at the top, so that the start unit 0 is found and its lists shown.
+      Me.PanelOrganisationalUnitsDatebars.OrgUnits = Program.UM4.GetOrganisationalUnitList(New OrganisationalUnit(-1, String.Empty))
     Else
       Me.PanelOrganisationalUnitsDatebars.OrgUnits = Program.UM4.AuthOrgUnits
     End If

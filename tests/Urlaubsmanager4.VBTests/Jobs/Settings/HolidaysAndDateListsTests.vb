@@ -104,6 +104,16 @@ Namespace Jobs.Settings
             Assert.Equal({"Assumption Day"}, UM4.GetHolidays().Single(Function(l) l.DateListName = "Saarland").Dates.Select(Function(d) d.Name))
         End Sub
 
+        ''' <summary>The date bar manager opens on the company, showing the trade fair bar that it has.</summary>
+        <Fact>
+        Public Sub Datebars_OpenedOnTheCompany_ShowItsBars()
+            Using form As New FormDatebars()
+                form.Show()
+                Assert.Equal(0, Ctl(Of PanelOrganisationalUnits)(form, "PanelOrganisationalUnitsDatebars").SelectedUnit.ID)
+                Assert.Equal({"Trade fair"}, Ctl(Of ListView)(form, "lstRight").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            End Using
+        End Sub
+
         ''' <summary>
         ''' The trade fair bar given to Sales, then in another session to Development: each unit keeps
         ''' the bars that it had, and the timeline's loading finds them.
