@@ -42,16 +42,17 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' The holidays and the global settings, opened in their own window as their setting keeps them
-    ''' from an earlier start, stand on the screen with their buttons in reach wherever Mono has
-    ''' cascaded the new window (from 22 to 330).
+    ''' The holidays, the global settings and the overtime, opened in their own window as their
+    ''' setting keeps them from an earlier start, stand on the screen with their buttons in reach
+    ''' wherever Mono has cascaded the new window (from 22 to 330).
     ''' </summary>
     <Fact>
     Public Sub PanelsOpenedInTheirOwnWindow_KeepTheirButtonsOnTheScreen()
         Dim settings = CType(Member(Type.GetType("Urlaubsmanager4.My.MySettings, Urlaubsmanager4"), "Default"), System.Configuration.ApplicationSettingsBase)
         Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
             main.Show()
-            For Each opened In {("UM4_UI_PopUp_Holidays", "btnGSHolidays_Click", "eHolidays"), ("UM4_UI_PopUp_GlobalSettings", "btnGlobal_Click", "eGlobalSettings")}
+            For Each opened In {("UM4_UI_PopUp_Holidays", "btnGSHolidays_Click", "eHolidays"), ("UM4_UI_PopUp_GlobalSettings", "btnGlobal_Click", "eGlobalSettings"),
+                                ("UM4_UI_PopUp_Overtime", "btnOvertime_Click", "eOvertime")}
                 settings(opened.Item1) = True
                 Press(main, opened.Item2)
                 Dim panel = CType(Member(main, opened.Item3), Control)

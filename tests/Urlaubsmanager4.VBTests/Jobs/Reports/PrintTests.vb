@@ -43,19 +43,27 @@ Public Class PrintTests
     End Sub
 
     ''' <summary>
-    ''' The month overview's options and the previews open whole on the screen however far down Mono
-    ''' has cascaded its new windows (from 22 to 330), so that their Print and Close buttons are reached.
+    ''' The tall windows open whole on the screen however far down Mono has cascaded its new windows
+    ''' (from 22 to 330), so that their Print, Close, Save and Cancel buttons are reached: the month
+    ''' overview's options and the previews, an employee, his year data, a unit, the org view popped
+    ''' out, and the main window that each switch of user opens anew (its width is checked here too),
+    ''' each of them at the lower steps of the cascade.
     ''' </summary>
     <Fact>
-    Public Sub OptionsAndPreviews_OpenWholeOnTheScreen()
-        For i As Integer = 1 To 16
-            For Each form As Form In {New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}, New FormMonthOverView(), New FormPrintYear()}
-                Using form
-                    form.Show()
-                    Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(form.Bounds), form.Name & " " & form.Bounds.ToString())
-                End Using
+    Public Sub TallWindows_OpenWholeOnTheScreen()
+        ' The main window tells of the licence that it finds no server for.
+        Using answerer As New DialogAnswerer(DialogResult.OK, Function(f) False)
+            For i As Integer = 1 To 16
+                For Each form As Form In {New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}, New FormMonthOverView(), New FormPrintYear(),
+                                          New FormSetUser(Demo(5UL)), New FormEmployeeinformation(Demo(5UL), Date.Today.Year, False),
+                                          New FormSetOrganisationalUnit With {.OrgUnit = UM4.GetOrganisationalUnitByID(2)}, New FormOrgviewPopUp(), New FormUrlaubsmanager(False)}
+                    Using form
+                        form.Show()
+                        Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(form.Bounds), form.Name & " " & form.Bounds.ToString())
+                    End Using
+                Next
             Next
-        Next
+        End Using
     End Sub
 
     ''' <summary>The legend lists the types of the months' entries, sickness only when it is printed.</summary>
