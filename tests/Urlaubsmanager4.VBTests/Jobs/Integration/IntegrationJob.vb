@@ -67,12 +67,21 @@ Public MustInherit Class IntegrationJob
 
     Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>A field or property of an object, or of a type for its shared ones.</summary>
+    ''' <summary>
+    ''' A field or property of an object, or of a type for its shared ones; a private one of a base
+    ''' class is found on the class that declares it.
+    ''' </summary>
     Protected Shared Function Member(target As Object, name As String) As Object
         Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
         Dim instance As Object = If(TypeOf target Is Type, Nothing, target)
-        Dim p = t.GetProperty(name, AnyMember)
-        Return If(p IsNot Nothing, p.GetValue(instance), t.GetField(name, AnyMember).GetValue(instance))
+        While t IsNot Nothing
+            Dim p = t.GetProperty(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(instance)
+            Dim f = t.GetField(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(instance)
+            t = t.BaseType
+        End While
+        Throw New MissingMemberException(target.ToString(), name)
     End Function
 
     Protected Shared Sub SetMember(target As Object, name As String, value As Object)

@@ -56,7 +56,7 @@ Public Class AvailabilityTests
     ''' <summary>An employee who can not log on (no password, Windows or mail account) is passive.</summary>
     <Fact>
     Public Sub ActivePassiveOverview_EmployeesWithoutLogOnArePassive()
-        Query("UM4", "UPDATE [User] SET loginPassword = NULL WHERE userID = @p0", 2)
+        Query("UPDATE [User] SET loginPassword = NULL WHERE userID = @p0", values:=New Object() {2})
         Using form As New FormActivePassiveOverview()
             form.Show()
             Assert.Equal(5, CType(Member(form, "lvActive"), ListView).Items.Count)
