@@ -1,110 +1,14 @@
 Imports System.Data.SqlClient
-Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' 010's start as Program.Main runs it, against the SQL Server stand-in: the connection test, the
 ' log-on dialog and a um4:// link from a notification mail.
 Public Class StartTests
-    Implements IClassFixture(Of SqlServerStandIn)
-
-    Private ReadOnly _sql As SqlServerStandIn
-    Private Shared ReadOnly Created As New HashSet(Of Integer)
-    Private Shared ReadOnly ProgramModule As Type = GetType(Urlaubsmanager4.FormLogonButtons).Assembly.GetType("Urlaubsmanager4.Program")
+    Inherits IntegrationJob
 
     Public Sub New(sql As SqlServerStandIn)
-        _sql = sql
-        If Created.Add(sql.Port) Then
-            Query("master", "CREATE DATABASE [UM4]")
-
-            For Each script In {"UM4_CREATE_DB.sql", "UM4_CREATE_DB_DemoData.sql"}
-                RunScript("UM4", File.ReadAllText(Path.Combine(RepositoryRoot(), "007_UM4DatabaseConfigurator", "src", script)))
-            Next
-        End If
-        Evrolor.Zeiterfassung.Logic.SingletonBusinessFacade.Instance.ConnectionString = Um4Connection
+        MyBase.New(sql)
     End Sub
-
-    Private ReadOnly Property Um4Connection As String
-        Get
-            Return _sql.ConnectionString & ";Initial Catalog=UM4"
-        End Get
-    End Property
-
-    Private Shared Function RepositoryRoot() As String
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(root.FullName, "Urlaubsmanager4.sln"))
-            root = root.Parent
-        End While
-        Return root.FullName
-    End Function
-
-    Private Function Query(database As String, sql As String) As Object
-        Using cn As New SqlConnection(_sql.ConnectionString & ";Initial Catalog=" & database)
-            cn.Open()
-            Return New SqlCommand(sql, cn).ExecuteScalar()
-        End Using
-    End Function
-
-    Private Sub RunScript(database As String, script As String)
-        Using cn As New SqlConnection(_sql.ConnectionString & ";Initial Catalog=" & database)
-            cn.Open()
-            For Each batch In Text.RegularExpressions.Regex.Split(script, "^\s*GO\s*$", Text.RegularExpressions.RegexOptions.Multiline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
-                If batch.Trim().Length > 0 Then Call New SqlCommand(batch, cn).ExecuteNonQuery()
-            Next
-        End Using
-    End Sub
-
-    Private Shared Function Member(target As Object, name As String) As Object
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim flags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = t.GetProperty(name, flags)
-        If p IsNot Nothing Then Return p.GetValue(If(TypeOf target Is Type, Nothing, target))
-        Return t.GetField(name, flags).GetValue(If(TypeOf target Is Type, Nothing, target))
-    End Function
-
-    Private Shared Sub SetField(target As Object, name As String, value As Object)
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        t.GetField(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic).SetValue(If(TypeOf target Is Type, Nothing, target), value)
-    End Sub
-
-    Private Shared Sub Invoke(target As Object, name As String, ParamArray args As Object())
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic).Invoke(If(TypeOf target Is Type, Nothing, target), args)
-    End Sub
-
-    Private Shared ReadOnly Property UM4 As EvroLor.AbsenceManagement.AbsenceManager
-        Get
-            Return CType(Member(ProgramModule, "UM4"), EvroLor.AbsenceManagement.AbsenceManager)
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Answers the program's message boxes (with answer) and closes its other dialogs while the
-    ''' code under test waits for them; the message boxes' texts are kept.
-    ''' </summary>
-    Private Class DialogAnswerer
-        Implements IDisposable
-        Public ReadOnly Messages As New List(Of String)
-        Private ReadOnly _timer As New Timer With {.Interval = 200}
-
-        Public Sub New(answer As DialogResult, ParamArray closeForms As Type())
-            AddHandler _timer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.GetType().Name = "MessageBoxForm" Then
-                                                Messages.Add(CStr(Member(f, "msgbox_text")))
-                                                f.DialogResult = answer
-                                            ElseIf closeForms.Contains(f.GetType()) AndAlso f.Visible Then
-                                                f.Close()
-                                            End If
-                                        Next
-                                    End Sub
-            _timer.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Dispose()
-        End Sub
-    End Class
 
     <Fact>
     Public Sub ConnectionTester_AcceptsTheUm4Database()
@@ -116,8 +20,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub ConnectionTester_DatabaseWithoutProcedures_IsNotValid()
-        Query("master", "CREATE DATABASE [Empty]")
-        Dim tester As New Urlaubsmanager4.SQLConnectionTester(New SqlConnection(_sql.ConnectionString & ";Initial Catalog=Empty"))
+        Query("CREATE DATABASE [Empty]", "master")
+        Dim tester As New Urlaubsmanager4.SQLConnectionTester(New SqlConnection(Sql.ConnectionString & ";Initial Catalog=Empty"))
 
         Assert.True(tester.TestDatabaseAccess())
         Assert.False(tester.TestDatabaseValidity())
@@ -163,11 +67,11 @@ Public Class StartTests
         config.ConnectionStrings.ConnectionStrings.Remove("Urlaubsmanager4.My.MySettings.UM4_DataConnectionString")
         config.ConnectionStrings.ConnectionStrings.Add(New Configuration.ConnectionStringSettings("Urlaubsmanager4.My.MySettings.UM4_DataConnectionString", Um4Connection))
         config.Save()
-        SetField(ProgramModule, "cnnStr", Um4Connection)
-        SetField(ProgramModule, "urlString", String.Empty)
+        SetMember(ProgramModule, "cnnStr", Um4Connection)
+        SetMember(ProgramModule, "urlString", String.Empty)
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture, uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
 
-        Dim answerer As New DialogAnswerer(DialogResult.OK, GetType(Urlaubsmanager4.FormUrlaubsmanager))
+        Dim answerer As New Answerer(DialogResult.OK, GetType(Urlaubsmanager4.FormUrlaubsmanager))
         Invoke(ProgramModule, "LaunchUM4")
         answerer.Dispose()
         Threading.Thread.CurrentThread.CurrentCulture = culture
@@ -184,10 +88,10 @@ Public Class StartTests
     <Fact>
     Public Sub LogOn_DemoEmployee_RightPasswordOnly()
         Dim laura As EvroLor.Utils.AbsenceUser = UM4.GetUserList(1).First(Function(u) u.ID = 5)
-        Using form As New Urlaubsmanager4.FormLogonButtons(), answerer As New DialogAnswerer(DialogResult.OK)
+        Using form As New Urlaubsmanager4.FormLogonButtons(), answerer As New Answerer(DialogResult.OK)
             form.Show()
             Invoke(form, "AddUserToLogon", New List(Of EvroLor.Utils.AbsenceUser) From {laura})
-            SetField(form, "_currentLoginMode", "NETWORK")
+            SetMember(form, "_currentLoginMode", "NETWORK")
 
             CType(Member(form, "txtLoginPassword"), Control).Text = "wrong"
             Invoke(form, "btnOK_Click", form, EventArgs.Empty)
@@ -213,18 +117,18 @@ Public Class StartTests
         Dim settings As Object = Member(GetType(Urlaubsmanager4.FormLogonButtons).Assembly.GetType("Urlaubsmanager4.My.MySettings"), "Default")
         CallByName(settings, "UM4_LoginMode", CallType.Let, "ADMIN")
         CallByName(settings, "UM4_LoginPassword", CallType.Let, New EvroLor.Common.Cryptor().Encrypt("admin"))
-        SetField(ProgramModule, "cnnStr", Um4Connection)
-        SetField(ProgramModule, "urlString", "um4://entryID=2&action=DISAPPROVAL/")
+        SetMember(ProgramModule, "cnnStr", Um4Connection)
+        SetMember(ProgramModule, "urlString", "um4://entryID=2&action=DISAPPROVAL/")
         UM4.SetUserSettings(0UL, "UM4_Language", "en-GB")
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture, uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
 
-        Using answerer As New DialogAnswerer(DialogResult.Yes, GetType(Urlaubsmanager4.FormActionMessageDisplay))
+        Using answerer As New Answerer(DialogResult.Yes, GetType(Urlaubsmanager4.FormActionMessageDisplay))
             Invoke(ProgramModule, "LaunchUM4")
         End Using
         Threading.Thread.CurrentThread.CurrentCulture = culture
         Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
 
 
-        Assert.Equal("DISAPPROVAL", Query("UM4", "SELECT TOP 1 calendarEntryChangeTypeID FROM CalendarEntryChange WHERE calendarEntryID = 2 ORDER BY changeDateTime DESC, calendarEntryChangeID DESC"))
+        Assert.Equal("DISAPPROVAL", Query("SELECT TOP 1 calendarEntryChangeTypeID FROM CalendarEntryChange WHERE calendarEntryID = 2 ORDER BY changeDateTime DESC, calendarEntryChangeID DESC"))
     End Sub
 End Class

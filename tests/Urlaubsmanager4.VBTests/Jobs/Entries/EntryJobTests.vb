@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports EvroLor.Utils
@@ -9,36 +7,13 @@ Imports EvroLor.Utils
 ' the entry dialog, deciding on entries in the panels and the messages, and the entry overviews.
 ' Each test works in its own weeks of next year, so the demo entries stay out of its way.
 Public Class EntryJobTests
-    Implements IClassFixture(Of SqlServerStandIn)
+    Inherits IntegrationJob
 
-    Private ReadOnly _sql As SqlServerStandIn
-    Private Shared ReadOnly Created As New HashSet(Of Integer)
-    Private Shared ReadOnly ProgramModule As Type = GetType(Urlaubsmanager4.FormLogonButtons).Assembly.GetType("Urlaubsmanager4.Program")
     Private Shared ReadOnly NextYear As Integer = Date.Today.Year + 1
 
     Public Sub New(sql As SqlServerStandIn)
-        _sql = sql
-        If Created.Add(sql.Port) Then
-            Query("CREATE DATABASE [UM4]", "master")
-            Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-            While Not File.Exists(Path.Combine(root.FullName, "Urlaubsmanager4.sln"))
-                root = root.Parent
-            End While
-            For Each script In {"UM4_CREATE_DB.sql", "UM4_CREATE_DB_DemoData.sql"}
-                For Each batch In Text.RegularExpressions.Regex.Split(File.ReadAllText(Path.Combine(root.FullName, "007_UM4DatabaseConfigurator", "src", script)), "^\s*GO\s*$", Text.RegularExpressions.RegexOptions.Multiline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
-                    If batch.Trim().Length > 0 Then Query(batch)
-                Next
-            Next
-        End If
-        Evrolor.Zeiterfassung.Logic.SingletonBusinessFacade.Instance.ConnectionString = _sql.ConnectionString & ";Initial Catalog=UM4"
+        MyBase.New(sql)
     End Sub
-
-    Private Function Query(sql As String, Optional database As String = "UM4") As Object
-        Using cn As New SqlConnection(_sql.ConnectionString & ";Initial Catalog=" & database)
-            cn.Open()
-            Return New SqlCommand(sql, cn).ExecuteScalar()
-        End Using
-    End Function
 
     Private Function Status(entryID As ULong) As String
         Return CStr(Query("SELECT TOP 1 calendarEntryChangeTypeID FROM CalendarEntryChange WHERE calendarEntryID = " & entryID & " ORDER BY calendarEntryChangeID DESC"))
@@ -47,29 +22,6 @@ Public Class EntryJobTests
     Private Function MessagesTo(userID As ULong, entryID As ULong) As Integer
         Return CInt(Query("SELECT COUNT(*) FROM Message WHERE recipientID = " & userID & " AND calendarEntryID = " & entryID))
     End Function
-
-    Private Shared ReadOnly Property UM4 As EvroLor.AbsenceManagement.AbsenceManager
-        Get
-            Return CType(Member(ProgramModule, "UM4"), EvroLor.AbsenceManagement.AbsenceManager)
-        End Get
-    End Property
-
-    Private Shared Function Member(target As Object, name As String) As Object
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim flags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = t.GetProperty(name, flags)
-        If p IsNot Nothing Then Return p.GetValue(If(TypeOf target Is Type, Nothing, target))
-        Return t.GetField(name, flags).GetValue(If(TypeOf target Is Type, Nothing, target))
-    End Function
-
-    Private Shared Sub Invoke(target As Object, name As String, ParamArray args As Object())
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(If(TypeOf target Is Type, Nothing, target), args)
-    End Sub
-
-    Private Shared Sub Click(target As Object, handler As String)
-        Invoke(target, handler, target, EventArgs.Empty)
-    End Sub
 
     Private Shared Sub LogOn(userID As ULong)
         Assert.True(UM4.AuthenticateUser(userID, If(userID = 0UL, "admin", "demo"), ""))
@@ -116,7 +68,7 @@ Public Class EntryJobTests
                                                 f.DialogResult = DialogResult.Yes
                                             ElseIf TypeOf f Is Urlaubsmanager4.FormActionMessageDisplay Then
                                                 Actions.AddRange(CType(f, Urlaubsmanager4.FormActionMessageDisplay).Actions.Select(Function(a) a.ShortText))
-                                                If CType(Member(f, "btnYes"), Control).Visible Then Click(f, "btnYes_Click") Else f.Close()
+                                                If CType(Member(f, "btnYes"), Control).Visible Then Press(f, "btnYes_Click") Else f.Close()
                                             ElseIf closeForms.Contains(f.GetType()) Then
                                                 Shown.Add(f)
                                                 ShownControls.AddRange(f.Controls.Cast(Of Control)())
@@ -146,7 +98,7 @@ Public Class EntryJobTests
             Dim panel As Object = Member(form, "pnlSetCalendarEntry")
             CType(Member(panel, "dtiTo"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = start.AddDays(2)
             CType(Member(panel, "chkEndeVormittag"), CheckBox).Checked = True
-            Click(panel, "btnSave_Click")
+            Press(panel, "btnSave_Click")
         End Using
 
         Dim stored As CalendarEntry = UM4.GetCalendarEntriesOfUser(5, start, start.AddDays(2), True, True).Single()
@@ -169,15 +121,15 @@ Public Class EntryJobTests
         Using form As New Urlaubsmanager4.FormSetCalendarEntry(New CalendarEntry(start, start) With {.User = UM4.LoggedUser}, New List(Of AbsenceUser)), answerer As New DialogAnswerer()
             form.Show()
             Dim panel As Object = Member(form, "pnlSetCalendarEntry")
-            Click(panel, "btnSerials_Click")
+            Press(panel, "btnSerials_Click")
             Dim serials As Urlaubsmanager4.PanelSerialEntries = form.Controls.OfType(Of Urlaubsmanager4.PanelSerialEntries)().Single()
             CType(Member(serials, "rbtnWeekly"), RadioButton).Checked = True
             CType(Member(serials, "chkMonday"), CheckBox).Checked = True
             CType(Member(serials, "chkWednesday"), CheckBox).Checked = True
             CType(Member(serials, "numEndsAfter"), NumericUpDown).Value = 4
             serials.StartDate = start
-            Click(serials, "btnOk_Click")
-            Click(panel, "btnSave_Click")
+            Press(serials, "btnOk_Click")
+            Press(panel, "btnSave_Click")
         End Using
 
         Dim entries = UM4.GetCalendarEntriesOfUser(5, start, start.AddDays(13), True, True)
@@ -202,7 +154,7 @@ Public Class EntryJobTests
             Dim panel As Object = Member(form, "pnlSetCalendarEntry")
             CType(Member(panel, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = start.AddDays(1)
             CType(Member(panel, "dtiTo"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = start.AddDays(2)
-            Click(panel, "btnSave_Click")
+            Press(panel, "btnSave_Click")
             Assert.NotEmpty(answerer.Actions)
         End Using
 
@@ -231,7 +183,7 @@ Public Class EntryJobTests
         LogOn(5)
         Using answerer As New DialogAnswerer(), properties As New Urlaubsmanager4.FormEntryProperties With {.Entry = entry}
             properties.Show()
-            Click(properties, "btnDelete_Click")
+            Press(properties, "btnDelete_Click")
         End Using
         Assert.Equal("CANCELAPPLICATION", Status(entry.ID))
         Assert.Equal(2, MessagesTo(4, entry.ID))
@@ -252,7 +204,7 @@ Public Class EntryJobTests
             panel.RefreshEntryLists()
             Dim list As ListView = CType(Member(panel, "lstCurrentEntries"), ListView)
             list.Items.Cast(Of ListViewItem)().Single(Function(i) CType(i.Tag, CalendarEntry).ID = entryID).Selected = True
-            Click(panel, handler)
+            Press(panel, handler)
         End Using
     End Sub
 
@@ -293,7 +245,7 @@ Public Class EntryJobTests
             Invoke(panel, "LoadInboxMessages")
             Dim list As ListView = CType(Member(panel, "lstInBox"), ListView)
             list.Items.Cast(Of ListViewItem)().First(Function(i) CType(i.Tag, UserMessage).CalEntry IsNot Nothing AndAlso CType(i.Tag, UserMessage).CalEntry.ID = entryID).Selected = True
-            Click(panel, handler)
+            Press(panel, handler)
         End Using
     End Sub
 
@@ -345,7 +297,7 @@ Public Class EntryJobTests
         CallByName(settings, "UM4_LoginMode", CallType.Let, "NETWORK")
         CallByName(settings, "UM4_LoginID", CallType.Let, "5")
         CallByName(settings, "UM4_LoginPassword", CallType.Let, New EvroLor.Common.Cryptor().Encrypt("demo"))
-        ProgramModule.GetField("cnnStr", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, _sql.ConnectionString & ";Initial Catalog=UM4")
+        ProgramModule.GetField("cnnStr", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Um4Connection)
         ProgramModule.GetField("urlString", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, String.Empty)
         UM4.SetUserSettings(5UL, "UM4_Language", "en-GB")
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture, uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
