@@ -383,20 +383,20 @@ namespace EvroLor.AbsenceManagement
             AbsenceUser absenceUser = user as AbsenceUser;
             object[] values = { user.ID, user.SurName, user.FirstName, user.MiddleName, user.Birthday, Hide(user.NTSID), user.EntryDate, retirement,
                                 deputy, user.SubstitutionRequired, user.Memo, password == null ? null : Hide(password), absenceUser?.EntryApprovalCount, absenceUser?.UserDefinedApproval,
-                                user.SubstitutionLimit, (int)user.SubstitutionLimitAction };
+                                user.SubstitutionLimit, (int)user.SubstitutionLimitAction, user.AppVisible };
             if (user.ID == 0)
             {
                 ulong id = Convert.ToUInt64(Scalar(
                     "INSERT INTO [User] (surname, firstname, middlename, birthday, ntsid, entryDate, retirementDate, deputyID, deputyRequired, memo, loginPassword, " +
-                    "entryApprovalCount, userDefinedApproval, substitutionLimit, substitutionLimitAction) " +
-                    "VALUES (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, ISNULL(@p12, 1), ISNULL(@p13, 0), @p14, @p15); SELECT CAST(SCOPE_IDENTITY() AS bigint)", values));
+                    "entryApprovalCount, userDefinedApproval, substitutionLimit, substitutionLimitAction, appVisible) " +
+                    "VALUES (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, ISNULL(@p12, 1), ISNULL(@p13, 0), @p14, @p15, @p16); SELECT CAST(SCOPE_IDENTITY() AS bigint)", values));
                 Execute("INSERT INTO User_has_OrganisationalUnit (userID, organisationalUnitID) VALUES (@p0, @p1)", id, user.OrgUnit == null ? 0 : user.OrgUnit.ID);
                 return id;
             }
             Execute("UPDATE [User] SET surname = @p1, firstname = @p2, middlename = @p3, birthday = @p4, ntsid = @p5, entryDate = @p6, " +
                     "retirementDate = @p7, deputyID = @p8, deputyRequired = @p9, memo = @p10, loginPassword = ISNULL(@p11, loginPassword), deleted = 0, " +
                     "entryApprovalCount = ISNULL(@p12, entryApprovalCount), userDefinedApproval = ISNULL(@p13, userDefinedApproval), " +
-                    "substitutionLimit = @p14, substitutionLimitAction = @p15 " +
+                    "substitutionLimit = @p14, substitutionLimitAction = @p15, appVisible = @p16 " +
                     "WHERE userID = @p0", values);
             return user.ID;
         }

@@ -1,4 +1,4 @@
-// A report plug-in written for the tests on 009's PluginBase: it answers how many employees the
+// A report plug-in written for the tests on 009's PluginBase: it shows how many employees the
 // report asks for in which year, and counts its runs in the configuration that the program keeps
 // for the user.
 using System;
@@ -49,7 +49,7 @@ namespace SamplePlugin
             int employees = ((ICollection)request.Parameters[PluginConstants.PLUGIN_CFG_USERLIST]).Count;
             return new PluginResponse
             {
-                ResponseType = PluginResponseType.OK,
+                ResponseType = PluginResponseType.Info,
                 Message = employees + " employees in " + request.Parameters[PluginConstants.PLUGIN_CFG_SETTINGS]
             };
         }

@@ -156,6 +156,22 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
+    ''' "Hidden" chosen in an employee's properties hides him, "Visible" shows him again.
+    ''' </summary>
+    <Fact>
+    Public Sub Employee_HiddenInHisProperties_IsHiddenUntilShownAgain()
+        For Each hidden In {True, False}
+            Using f As New FormSetUser(UM4.GetUserLight(6UL)), answer As New DemoCompany.Answerer(DialogResult.No, Sub(d) d.Close())
+                f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
+                f.Show()
+                CType(Ctl(f, If(hidden, "rbtnHidden", "rbtnUserVisible")), RadioButton).Checked = True
+                DemoCompany.Press(f, "btnSave_Click")
+            End Using
+            Assert.Equal(hidden, Not UM4.GetUserList(1).Any(Function(u) u.ID = 6UL))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' An employee deleted with the Delete key in the list is offered by "Restore user" and comes
     ''' back into the list with his password.
     ''' </summary>

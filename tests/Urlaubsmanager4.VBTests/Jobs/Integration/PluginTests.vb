@@ -1,10 +1,11 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports PluginInterface
 
 ' Jobs 21 and 26: 010's PluginManager loads the plug-ins of its plug-in folder (009's contract) as
 ' the start does; tests/SamplePlugin is a report plug-in built on 009's PluginBase.
 Public Class PluginTests
-    Inherits IntegrationJob
+    Inherits ReportJob
     Implements IDisposable
 
     Private Const SampleGuid As String = "6f1c2a34-8d2e-4b7a-9c51-0e2d3f4a5b6c"
@@ -26,8 +27,8 @@ Public Class PluginTests
 
     ''' <summary>
     ''' The start's plug-in manager finds the plug-in in its folder, installs it (a row in the
-    ''' database) and offers it as the report plug-in of its report; run with a report's request it
-    ''' answers, run without one it fails and the failure is recorded for the user; what it keeps
+    ''' database) and offers it as the report plug-in of its report; run from Reports it shows its
+    ''' answer, run without a report's request it fails and the failure is recorded for the user; what it keeps
     ''' in its configuration is stored at release and handed to it at the next start.
     ''' </summary>
     <Fact>
@@ -39,13 +40,18 @@ Public Class PluginTests
         Assert.Same(plugin, manager.GetReportPluginByRdlcName("AbsenceCount.rdlc"))
         Assert.Equal("Absence count", Assert.Single(UM4.GetPlugins(SampleGuid, "1.0.0.0")).Name)
 
-        Dim users As New UserList From {UM4.GetUserLight(2), UM4.GetUserLight(3)}
-        Dim response = manager.ExecutePlugin(plugin, New PluginRequest With {
-            .Parameters = New Dictionary(Of String, Object) From {{"UserList", users}, {"SelectedYear", 2026}}})
-        Assert.True(manager.VerifyPluginResponse(plugin, response))
-        Assert.Equal("2 employees in 2026", response.Message)
+        Using options As New Urlaubsmanager4.FormReportOptions(),
+              answerer As New DialogAnswerer(DialogResult.OK, Function(f) True, GetType(Urlaubsmanager4.FormReportViewer))
+            options.Show()
+            Dim list = CType(Member(options, "lstReportList"), ListView)
+            list.Items.Cast(Of ListViewItem)().Single(Function(i) CStr(i.Tag) = "AbsenceCount.rdlc").Selected = True
+            Invoke(options, "lstReportList_DoubleClick", list, EventArgs.Empty)
+            Invoke(options, "SetUserEmployeeList", {Demo(2), Demo(3)}.ToList())
+            Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
+            Assert.Equal({"2 employees in " & Date.Today.Year}, answerer.Messages)
+        End Using
 
-        response = manager.ExecutePlugin(plugin, New PluginRequest With {.Parameters = New Dictionary(Of String, Object)})
+        Dim response = manager.ExecutePlugin(plugin, New PluginRequest With {.Parameters = New Dictionary(Of String, Object)})
         Assert.False(manager.VerifyPluginResponse(plugin, response))
         Assert.Contains("The report names no employees or no year.", UM4.GetPluginUserConfig(0UL, SampleGuid)(SampleGuid)("_PluginError"))
 
