@@ -197,13 +197,16 @@ namespace DevComponents.Editors.DateTimeAdv
             set { _format = value; ShowFormat(); }
         }
 
-        /// <summary>Shows the chosen format, or a blank text while the value is empty.</summary>
+        /// <summary>Shows the chosen format, or a blank text while the value is empty; the picker's new format
+        /// gives it a new window, which takes the focus back.</summary>
         private void ShowFormat()
         {
+            bool focused = Focused;
             _internal = true;
             try
             {
-                if (_empty) { base.Format = DateTimePickerFormat.Custom; base.CustomFormat = " "; return; }
+                // the empty input keeps its day at midnight, so that a day picked or typed into it carries no time
+                if (_empty) { base.Value = base.Value.Date; base.Format = DateTimePickerFormat.Custom; base.CustomFormat = " "; return; }
                 switch (_format)
                 {
                     case eDateTimePickerFormat.Long: base.Format = DateTimePickerFormat.Long; break;
@@ -212,7 +215,7 @@ namespace DevComponents.Editors.DateTimeAdv
                     default: base.Format = DateTimePickerFormat.Short; break;
                 }
             }
-            finally { _internal = false; }
+            finally { _internal = false; if (focused && !Focused) Focus(); }
         }
 
         protected override void OnValueChanged(EventArgs eventargs)
@@ -248,7 +251,23 @@ namespace DevComponents.Editors.DateTimeAdv
                 e.Handled = true;
                 return;
             }
+            if (_empty && (e.KeyCode == Keys.Up || e.KeyCode == Keys.Down || e.KeyCode == Keys.Left || e.KeyCode == Keys.Right))
+                Fill(e.KeyCode == Keys.Up || e.KeyCode == Keys.Down);
             base.OnKeyDown(e);
+        }
+
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            if (_empty && char.IsDigit(e.KeyChar)) Fill(true);
+            base.OnKeyPress(e);
+        }
+
+        /// <summary>Fills the empty input with its day, so that keys work on it as on a filled one; a key that
+        /// changes the chosen part finds the first part chosen, as the right arrow chooses it.</summary>
+        private void Fill(bool chooseFirstPart)
+        {
+            Value = base.Value;
+            if (chooseFirstPart) base.OnKeyDown(new KeyEventArgs(Keys.Right));
         }
     }
 }

@@ -134,6 +134,44 @@ Namespace Jobs.Settings
             Assert.Equal("Trade fair", UM4.GetUserDefinedDateListsOfOrganisationalUnit(UM4.GetOrganisationalUnitByID(2)).Single().DateListName)
         End Sub
 
+        ''' <summary>Hands keys to a control as its window does: the texts' characters as key presses, Keys as key downs.</summary>
+        Private Shared Sub PressKeys(target As Control, ParamArray keys As Object())
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            For Each key As Object In keys
+                If TypeOf key Is String Then
+                    For Each c As Char In CStr(key)
+                        GetType(Control).GetMethod("OnKeyPress", flags).Invoke(target, {New KeyPressEventArgs(c)})
+                    Next
+                Else
+                    GetType(Control).GetMethod("OnKeyDown", flags).Invoke(target, {New KeyEventArgs(CType(key, Keys))})
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' A new date bar item whose days are typed into its empty date inputs, the end moved on a day
+        ''' with the arrow keys: the bar gets each of its days at midnight, as the calendar draws them.
+        ''' </summary>
+        <Fact>
+        Public Sub Datebars_NewItemTypedIntoEmptyInputs_HasItsDays()
+            Dim bar As Datelist = UM4.GetUserDefinedDateLists().Single(Function(l) l.DateListName = "Trade fair")
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Try
+                Using form As New FormEditDatebar With {.DateLst = bar}
+                    form.Show()
+                    Ctl(Of Control)(form, "txtCaption").Text = "Typed days"
+                    PressKeys(Ctl(Of Control)(form, "dtiStart"), "05", Keys.Right, "01", Keys.Right, "2026")
+                    PressKeys(Ctl(Of Control)(form, "dtiEnd"), "06", Keys.Right, "01", Keys.Right, "2026", Keys.Left, Keys.Left, Keys.Up)
+                    Raise(form, "btnSave_Click")
+                End Using
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
+
+            Assert.Equal({New Date(2026, 1, 5), New Date(2026, 1, 6), New Date(2026, 1, 7)}, bar.Dates.Where(Function(d) d.Name = "Typed days").Select(Function(d) d.DateValue))
+        End Sub
+
         ''' <summary>
         ''' The date bars on offer, reached through the proxy that the machine's settings name: none
         ''' while the offer cannot be read; then the notifier's news, and a bar without links whose
