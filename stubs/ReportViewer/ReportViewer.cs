@@ -40,7 +40,9 @@ namespace Microsoft.Reporting.WinForms
             parameters.Columns.Add("Value", "Value");
             foreach (var parameter in LocalReport.Parameters)
                 parameters.Rows.Add(parameter.Name, parameter.Value);
-            AddTab(LocalReport.ReportEmbeddedResource ?? LocalReport.ReportPath ?? "", parameters);
+            // A report loaded from a stream has no name; its tab still needs a title, because Mono
+            // sizes the tab strip by the first tab's text.
+            AddTab(LocalReport.ReportEmbeddedResource ?? LocalReport.ReportPath ?? "Parameters", parameters);
             foreach (var source in LocalReport.DataSources)
             {
                 var grid = NewGrid();
