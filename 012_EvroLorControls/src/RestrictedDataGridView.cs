@@ -140,8 +140,17 @@ namespace EvroLor.Controls
                 Raise("CellDoubleClickEvent", hit, e);
         }
 
+        /// <summary>
+        /// Mono's grid raises the scrolling of its vertical bar as horizontal too, with the rows'
+        /// offset as NewValue; the grid hands it on as vertical, so that the time line's week row
+        /// keeps to the columns' offset.
+        /// </summary>
+        private static readonly bool VerticalScrollUnmarked = Type.GetType("Mono.Runtime") != null;
+
         protected override void OnScroll(ScrollEventArgs e)
         {
+            if (VerticalScrollUnmarked && e.ScrollOrientation == ScrollOrientation.HorizontalScroll && e.NewValue != HorizontalScrollingOffset)
+                e = new ScrollEventArgs(e.Type, e.OldValue, e.NewValue, ScrollOrientation.VerticalScroll);
             if (_preventScroll && e.ScrollOrientation == ScrollOrientation.VerticalScroll && _keptRow >= 0 && _keptRow < Rows.Count
                 && FirstDisplayedScrollingRowIndex != _keptRow)
             {

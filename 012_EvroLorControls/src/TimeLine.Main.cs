@@ -150,7 +150,7 @@ namespace EvroLor.Controls
                     {
                         Text = Properties.Resources.WORD_CalendarWeek + " " + week,
                         Location = new Point(i * _cellSize, 0),
-                        Size = new Size(7 * _cellSize, pnlTimeLineHeader.Height),
+                        Size = new Size((7 - ((int)day.DayOfWeek + 6) % 7) * _cellSize, pnlTimeLineHeader.Height),
                         BorderStyle = BorderStyle.FixedSingle
                     });
                 }

@@ -134,6 +134,38 @@ namespace Urlaubsmanager4.Tests.TimeLine
         }
 
         [Fact]
+        public void EachWeekLabelSpansItsOwnDays()
+        {
+            // 2026 begins on a Thursday: its first week has four days, the second begins on 5 January.
+            _timeLine.YearsDate = new DateTime(2026, 6, 1);
+            _timeLine.FullReload();
+            Label[] weeks = ((Panel)Field("pnlTimeLineHeader")).Controls.Cast<Label>().ToArray();
+            Assert.Equal(new[] { "KW 1", "KW 2" }, weeks.Take(2).Select(w => w.Text));
+            Assert.Equal(4 * Grid.Columns[0].Width, weeks[1].Left);
+            Assert.All(weeks.Zip(weeks.Skip(1), (week, next) => next.Left - week.Right), gap => Assert.Equal(0, gap));
+        }
+
+        [Fact]
+        public void TheWeekRowKeepsToTheScrolledDaysAfterAResize()
+        {
+            using (var form = new Form { Size = new Size(900, 400) })
+            {
+                _timeLine.Dock = DockStyle.Fill;
+                form.Controls.Add(_timeLine);
+                form.Show();
+                Load();
+                Application.DoEvents();
+                _timeLine.JumpToDate(new DateTime(_year, 11, 1));
+                Application.DoEvents();
+                Assert.NotEqual(0, Grid.HorizontalScrollingOffset);
+
+                form.Size = new Size(1400, 700);
+                Application.DoEvents();
+                Assert.Equal(-Grid.HorizontalScrollingOffset, ((Panel)Field("pnlTimeLineHeader")).Left);
+            }
+        }
+
+        [Fact]
         public void AnEntryFillsItsDaysInTheRowsOfItsUserAndDeputy()
         {
             Load();
