@@ -40,11 +40,7 @@ namespace EvroLor.Controls
             set
             {
                 base.FirstDisplayedScrollingColumnIndex = value;
-                int offset = 0;
-                for (int i = 0; i < value; i++)
-                    if (Columns[i].Visible)
-                        offset += Columns[i].Width;
-                ScrollTo(HorizontalScrollBar, offset, HorizontalScrollingOffset);
+                ScrollTo(HorizontalScrollBar, ColumnsOffset(value), HorizontalScrollingOffset);
             }
         }
 
@@ -140,17 +136,31 @@ namespace EvroLor.Controls
                 Raise("CellDoubleClickEvent", hit, e);
         }
 
+        /// <summary>The width of the visible columns before the column with the index.</summary>
+        private int ColumnsOffset(int index)
+        {
+            int offset = 0;
+            for (int i = 0; i < index; i++)
+                if (Columns[i].Visible)
+                    offset += Columns[i].Width;
+            return offset;
+        }
+
         /// <summary>
         /// Mono's grid raises the scrolling of its vertical bar as horizontal too, with the rows'
-        /// offset as NewValue; the grid hands it on as vertical, so that the time line's week row
-        /// keeps to the columns' offset.
+        /// offset as NewValue; and it shows whole columns from the first displayed one, also where
+        /// its horizontal offset runs past them (its bar counts the row headers in). The grid hands
+        /// the one on as vertical and the other with the offset of the columns shown, so that the
+        /// time line's week row keeps to the columns.
         /// </summary>
-        private static readonly bool VerticalScrollUnmarked = Type.GetType("Mono.Runtime") != null;
+        private static readonly bool MonoScrolling = Type.GetType("Mono.Runtime") != null;
 
         protected override void OnScroll(ScrollEventArgs e)
         {
-            if (VerticalScrollUnmarked && e.ScrollOrientation == ScrollOrientation.HorizontalScroll && e.NewValue != HorizontalScrollingOffset)
-                e = new ScrollEventArgs(e.Type, e.OldValue, e.NewValue, ScrollOrientation.VerticalScroll);
+            if (MonoScrolling && e.ScrollOrientation == ScrollOrientation.HorizontalScroll)
+                e = e.NewValue != HorizontalScrollingOffset
+                    ? new ScrollEventArgs(e.Type, e.OldValue, e.NewValue, ScrollOrientation.VerticalScroll)
+                    : new ScrollEventArgs(e.Type, e.OldValue, ColumnsOffset(FirstDisplayedScrollingColumnIndex), ScrollOrientation.HorizontalScroll);
             if (_preventScroll && e.ScrollOrientation == ScrollOrientation.VerticalScroll && _keptRow >= 0 && _keptRow < Rows.Count
                 && FirstDisplayedScrollingRowIndex != _keptRow)
             {

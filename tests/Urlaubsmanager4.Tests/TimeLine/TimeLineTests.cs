@@ -155,13 +155,17 @@ namespace Urlaubsmanager4.Tests.TimeLine
                 form.Show();
                 Load();
                 Application.DoEvents();
-                _timeLine.JumpToDate(new DateTime(_year, 11, 1));
+                var grid = (EvroLor.Controls.RestrictedDataGridView)Grid;
+                var weeks = (Panel)Field("pnlTimeLineHeader");
+                // The year's end: the grid shows its last days, where its offset could go further.
+                _timeLine.JumpToDate(new DateTime(_year, 12, 15));
                 Application.DoEvents();
-                Assert.NotEqual(0, Grid.HorizontalScrollingOffset);
+                Assert.NotEqual(0, weeks.Left);
+                Assert.Equal(-grid.FirstDisplayedScrollingColumnIndex * grid.Columns[0].Width, weeks.Left);
 
                 form.Size = new Size(1400, 700);
                 Application.DoEvents();
-                Assert.Equal(-Grid.HorizontalScrollingOffset, ((Panel)Field("pnlTimeLineHeader")).Left);
+                Assert.Equal(-grid.FirstDisplayedScrollingColumnIndex * grid.Columns[0].Width, weeks.Left);
             }
         }
 
