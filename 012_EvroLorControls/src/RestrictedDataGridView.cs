@@ -87,18 +87,19 @@ namespace EvroLor.Controls
             base.OnColumnAdded(e);
         }
 
+        /// <summary>Whether the grid runs on Mono, whose grid differs where this flag is read.</summary>
+        private static readonly bool OnMono = Type.GetType("Mono.Runtime") != null;
+
         /// <summary>
         /// Mono's grid raises its cell mouse events for the day cells only, and its OnCell...
         /// methods take no header cell; Windows Forms raises them for the header cells too
         /// (column -1 on a name, row -1 on a day), and the time line's row and day menus and the
         /// double click on a name rest on them. Under Mono the grid hands them on itself.
         /// </summary>
-        private static readonly bool HeaderCellEventsMissing = Type.GetType("Mono.Runtime") != null;
-
         private HitTestInfo HeaderHit(int x, int y)
         {
             HitTestInfo hit = HitTest(x, y);
-            return HeaderCellEventsMissing && (hit.Type == DataGridViewHitTestType.RowHeader || hit.Type == DataGridViewHitTestType.ColumnHeader) ? hit : null;
+            return OnMono && (hit.Type == DataGridViewHitTestType.RowHeader || hit.Type == DataGridViewHitTestType.ColumnHeader) ? hit : null;
         }
 
         private void Raise(string eventKey, HitTestInfo hit, MouseEventArgs e)
@@ -153,11 +154,9 @@ namespace EvroLor.Controls
         /// the one on as vertical and the other with the offset of the columns shown, so that the
         /// time line's week row keeps to the columns.
         /// </summary>
-        private static readonly bool MonoScrolling = Type.GetType("Mono.Runtime") != null;
-
         protected override void OnScroll(ScrollEventArgs e)
         {
-            if (MonoScrolling && e.ScrollOrientation == ScrollOrientation.HorizontalScroll)
+            if (OnMono && e.ScrollOrientation == ScrollOrientation.HorizontalScroll)
                 e = e.NewValue != HorizontalScrollingOffset
                     ? new ScrollEventArgs(e.Type, e.OldValue, e.NewValue, ScrollOrientation.VerticalScroll)
                     : new ScrollEventArgs(e.Type, e.OldValue, ColumnsOffset(FirstDisplayedScrollingColumnIndex), ScrollOrientation.HorizontalScroll);
