@@ -381,6 +381,8 @@ namespace DevComponents.DotNetBar
             box.AutoSize = true;
             box.Text = Text;
             box.Size = box.GetPreferredSize(Size.Empty);
+            // In a bar the box takes the bar's font, and its host keeps the box's size: it is fitted to its whole caption again.
+            box.FontChanged += (s, e) => box.Size = box.GetPreferredSize(Size.Empty);
             return new ToolStripControlHost(box);
         }
     }
