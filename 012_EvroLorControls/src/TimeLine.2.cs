@@ -335,7 +335,7 @@ namespace EvroLor.Controls
         private void SetOrgUnitAvailability()
         {
             // Falls back to the shared instance when no manager is attached. The historic-worktime
-            // check below still reads _manager directly.
+            // check below uses the same instance.
             var absenceManager = _manager ?? AbsenceManager.Instance;
 
             foreach (DataGridViewRow row in dgTimeLine.Rows)
@@ -345,15 +345,16 @@ namespace EvroLor.Controls
                     // Department-type rows are skipped, so they never reduce any unit's count.
                     if (user.UserType != UnitUserType.UAlias)
                     {
-                        // The holiday list is fetched once per row. It can be replaced by an empty
-                        // list on one day and then stays empty for the rest of that row's days.
-                        var holidays = absenceManager.GetRegionOfUser(user).GetAllDates();
+                        // The holiday list is fetched once per row. Each day starts from it and can
+                        // replace its own reference by an empty list for that day only.
+                        var rowHolidays = absenceManager.GetRegionOfUser(user).GetAllDates();
 
                         foreach (DataGridViewCell cell in row.Cells)
                         {
                             // This reads the column's own Tag, whereas the tooltip code reads the
                             // column header cell's Tag.
                             var curDate = (DateTime)dgTimeLine.Columns[cell.ColumnIndex].Tag;
+                            var holidays = rowHolidays;
 
                             // Entferne Feiertag, wenn MA Sondertag zugeordnet ist
                             var tmp = new Evrolor.Zeiterfassung.Data.Mitarbeiter();
@@ -382,7 +383,7 @@ namespace EvroLor.Controls
                                     holidays = new CalendarDateList(); // remove festive day of the organisational unit for employees with working times
                                 }
                             }
-                            else if (ArbeitszeitUtil.HistArbeitszeitIstAktiviert(tmp.ID, _manager.Connection.ConnectionString))
+                            else if (ArbeitszeitUtil.HistArbeitszeitIstAktiviert(tmp.ID, absenceManager.Connection.ConnectionString))
                             {
                                 // ArbeitszeitDefinition steht also fest...
                                 var tempArbeitzeitDef = Evrolor.Zeiterfassung.Logic.SingletonBusinessFacade.Instance.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(tmp.ID, curDate);
@@ -604,6 +605,7 @@ namespace EvroLor.Controls
                     // Can user create new entries?
                     if (_manager.LoggedUser.ID == 0 || rowOrganisationalUnit != null || rowUserFound.ID == _manager.LoggedUser.ID)
                         newEntryToolStripMenuItem.Enabled = true;
+                    cmsTimeLine.Show(Cursor.Position);
                     return;
                 }
 
