@@ -106,4 +106,38 @@ Public Class MainWindowTests
             Assert.Equal({CType(Nothing, EvroLor.UserManagement.OrganisationalUnit)}, tree.CheckedUnits.ToArray())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' An employee who works one day in a shift that gives way to no holiday still counts absent on
+    ''' a later holiday of his region: the availability of his unit in the main window's time line
+    ''' drops to nought there, as his whole unit has the day off.
+    ''' </summary>
+    <Fact>
+    Public Sub Availability_AHolidayAfterADayOfShiftWork_LeavesNoOneAvailable()
+        Dim employee As New Evrolor.Zeiterfassung.Data.Mitarbeiter With {.ID = 4UL, .KtxId = 4UL, .KtxTyp = Evrolor.Zeiterfassung.Data.KontextTyp.Mitarbeiter}
+        Dim holiday As Date = UM4.GetHolidayListOfUser(UM4.GetUserLight(4)).Select(Function(cd) cd.GetHolidayValue(Date.Today.Year)) _
+                                 .Where(Function(d) d.DayOfWeek <> DayOfWeek.Saturday AndAlso d.DayOfWeek <> DayOfWeek.Sunday).Max()
+        Dim shiftDay As New DateTimeOffset(holiday.AddDays(-7))
+        Dim profile = EvroLor.CommonDatabase.ZeitprofilDB.ErmittleStandardZeitprofil()
+        profile.ZeitprofilId = EvroLor.CommonDatabase.ZeitprofilDB.ZeitprofilErstellenAendern(profile)
+        profile.KtxId = profile.ZeitprofilId
+        Dim group As ULong = EvroLor.CommonDatabase.GruppenDB.GruppeErstellenAendern(New Evrolor.Zeiterfassung.Data.Gruppe With {.Bezeichnung = "Team", .Kommentar = ""})
+        EvroLor.CommonDatabase.GruppenDB.MitarbeiterGruppeZuordnen(group, New ObjectModel.ObservableCollection(Of Evrolor.Zeiterfassung.Data.IKontext) From {employee}, shiftDay, shiftDay, True, Nothing, Nothing, 0, 0)
+        EvroLor.CommonDatabase.SchichtDB.SchichtErstellen(group, profile, shiftDay, shiftDay, True, Nothing, Nothing, 0, 0)
+        UM4.SetGlobalParameter("SHIFT_MODULE", "1")
+        UM4.SetUserSettings(0UL, "UM4_ManningLevel", True.ToString)
+        Try
+            Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
+                main.Show()
+                Application.DoEvents()
+                Dim timeLine = CType(Member(main, "timeLineMain"), EvroLor.Controls.TimeLine)
+                Dim grid = CType(Member(timeLine, "dgTimeLine"), DataGridView)
+                Dim unitRow = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.HeaderCell.Tag Is OrganisationalUnit AndAlso CType(r.HeaderCell.Tag, OrganisationalUnit).ID = 3)
+                Assert.Equal(0, CInt(unitRow.Cells((holiday - timeLine.StartDate).Days).Tag))
+            End Using
+        Finally
+            UM4.SetGlobalParameter("SHIFT_MODULE", "0")
+            UM4.SetUserSettings(0UL, "UM4_ManningLevel", False.ToString)
+        End Try
+    End Sub
 End Class
