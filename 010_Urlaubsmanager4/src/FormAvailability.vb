@@ -37,7 +37,7 @@ Public Class FormAvailability
         dtiUntil.Value = _endDate
 
         ' This replaces the unit name that AddUserToEmployeeList took from the first user above.
-        txtOrgUnit.Text = Program.UM4.GetOrganisationName  'Remedy Ticket INC000000080395
+        txtOrgUnit.Text = Program.UM4.GetOrganisationName
 
         ctAvailability.SelectedTab = tiAway
 
@@ -121,7 +121,7 @@ Public Class FormAvailability
 
 
         If users.Any Then
-            txtOrgUnit.Text = users(0).OrgUnit.Name 'Remedy Ticket INC000000080395
+            txtOrgUnit.Text = users(0).OrgUnit.Name
         End If
 
         lstAway.Items.Clear()

@@ -326,7 +326,7 @@ Partial Public Class FormUrlaubsmanager
     End Sub
 
     ''' <summary>
-    ''' removes a datebar from the hierachy, fix for mantis bug #824.
+    ''' removes a datebar from the hierachy.
     ''' </summary>
     ''' <param name="orgUnit">the orgunit (probably an auth orgunit)</param>
     ''' <param name="dateBar">the datebar</param>

@@ -526,7 +526,7 @@ namespace EvroLor.Controls
 			MoveScrollerTo(dtJumpToPicker.Value);
 			// The picker is reset after jumping so a later selection of the same date still raises
 			// ValueChanged.
-			dtJumpToPicker.ResetValue(); //wg. Hotkey-Umstellung auf Referenzdatum -> JumpToToday: automatisch auf Heute setzen (#6057)
+			dtJumpToPicker.ResetValue(); //wg. Hotkey-Umstellung auf Referenzdatum -> JumpToToday: automatisch auf Heute setzen
 		}
 
 		private void MoveScrollerTo(DateTime date)

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports EvroLor.AbsenceManagement
 Imports Urlaubsmanager4
 
-' Job 8 of 010, the leave accounts, as the administrator keeps them on the demo company: special
+' The leave accounts, as the administrator keeps them on the demo company: special
 ' and carried leave and the expiry date from the employee information panel, a new leave year,
 ' the recalculations of the global settings and the database options, and the start that only
 ' recalculates the carried leave.

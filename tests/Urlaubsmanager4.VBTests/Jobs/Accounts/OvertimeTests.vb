@@ -3,7 +3,7 @@ Imports EvroLor.AbsenceManagement
 Imports EvroLor.Utils
 Imports Urlaubsmanager4
 
-' Job 9 of 010, overtime, on the demo company (Laura Weber: 3 hours made, 8 taken this year): the
+' Overtime, on the demo company (Laura Weber: 3 hours made, 8 taken this year): the
 ' overtime panel of the administration, an employee's overtime details with manual bookings, and
 ' the rights and carry-over that the bookings rest on.
 Public Class OvertimeTests

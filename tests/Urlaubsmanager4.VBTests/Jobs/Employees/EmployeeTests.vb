@@ -3,7 +3,7 @@ Imports EvroLor.AbsenceManagement
 Imports EvroLor.Utils
 Imports Urlaubsmanager4
 
-' Job 10 of 010, the employees, as the administrator does it on the demo company: the user
+' The employees, as the administrator does it on the demo company: the user
 ' administration with its list, FormSetUser, FormEmployeeinformation, the hidden employees,
 ' restoring a deleted employee, custom fields of an entry type, the employee information panel
 ' and the directory screens on a machine without a domain.

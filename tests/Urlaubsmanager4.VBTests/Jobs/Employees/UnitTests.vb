@@ -4,7 +4,7 @@ Imports EvroLor.AbsenceManagement
 Imports EvroLor.Utils
 Imports Urlaubsmanager4
 
-' Job 11 of 010, the organisational units, in the user administration's tree on the demo company:
+' The organisational units, in the user administration's tree on the demo company:
 ' adding, renaming, moving and deleting units, a unit's properties with its leaders and rights,
 ' the rights that members get through their unit, and FormSelectOrganisationalUnit.
 Public Class UnitTests

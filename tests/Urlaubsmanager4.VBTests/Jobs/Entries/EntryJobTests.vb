@@ -85,7 +85,7 @@ Public Class EntryJobTests
     End Class
 
     ''' <summary>
-    ''' Job 5: Laura applies in the entry dialog for Monday to Wednesday, the last day until noon;
+    ''' Laura applies in the entry dialog for Monday to Wednesday, the last day until noon;
     ''' the dialog stores an application with her usual deputy, 2.5 days of leave and a message to
     ''' her leader.
     ''' </summary>
@@ -110,7 +110,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 5, serial entries: every Monday and Wednesday, four times, chosen in the series panel
+    ''' Serial entries: every Monday and Wednesday, four times, chosen in the series panel
     ''' and saved by the entry dialog: four applications of one series, whose rule ends on the
     ''' last day.
     ''' </summary>
@@ -140,7 +140,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 5, collision test: an application over a leave lock is refused with the collision in the
+    ''' Collision test: an application over a leave lock is refused with the collision in the
     ''' action message display, and nothing is stored.
     ''' </summary>
     <Fact>
@@ -162,7 +162,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 6: the leader approves an application in the panel of current entries; the employee
+    ''' The leader approves an application in the panel of current entries; the employee
     ''' asks in the entry's properties to cancel it; the leader's cancel in the panel makes the
     ''' request a cancellation. Each step tells the other side, and the action message display
     ''' shows that step only.
@@ -209,7 +209,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 6 from the messages: where the deputy must agree, the application goes to the deputy,
+    ''' From the messages: where the deputy must agree, the application goes to the deputy,
     ''' who agrees in his messages; the leader then declines it from his, and the employee hears of
     ''' it.
     ''' </summary>
@@ -250,7 +250,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 7: the leader's overviews of Stefan's year: the open application under current
+    ''' The leader's overviews of Stefan's year: the open application under current
     ''' applications and both entries under all entries, each row drawn with its own cells; the
     ''' entry's properties with its deputy; his requested leave in the user entries.
     ''' </summary>
@@ -288,7 +288,7 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
-    ''' Job 7, start modes: after the log-on, VIEWENTRIES shows only the entry overview of the
+    ''' Start modes: after the log-on, VIEWENTRIES shows only the entry overview of the
     ''' logged-on user's year and VIEWMESSAGES only his messages.
     ''' </summary>
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Windows.Forms
 
-' Job 20: database information and options, about, the update check and the outdated clients.
+' Database information and options, about, the update check and the outdated clients.
 Public Class DatabaseInfoTests
     Inherits IntegrationJob
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Windows.Forms
 
-' Job 18: Outlook and Exchange against the stand-ins (stubs/Redemption, stubs/ExchangeWebServices),
+' Outlook and Exchange against the stand-ins (stubs/Redemption, stubs/ExchangeWebServices),
 ' whose mail store lies in the user's application data folder: here a folder of the test's own,
 ' with Laura Weber's Outlook profile and two public calendars.
 Public Class ExchangeTests

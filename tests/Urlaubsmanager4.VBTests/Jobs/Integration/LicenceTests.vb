@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports ICSharpCode.SharpZipLib.Zip
 
-' Job 19: the licence state of an installation that holds no licence, as the main window takes it
+' The licence state of an installation that holds no licence, as the main window takes it
 ' and FormLicenses shows it. No licence is made: the tests stay on the unlicensed side of the check.
 Public Class LicenceTests
     Inherits IntegrationJob

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports PluginInterface
 
-' Jobs 21 and 26: 010's PluginManager loads the plug-ins of its plug-in folder (009's contract) as
+' 010's PluginManager loads the plug-ins of its plug-in folder (009's contract) as
 ' the start does; tests/SamplePlugin is a report plug-in built on 009's PluginBase.
 Public Class PluginTests
     Inherits ReportJob

@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-' Job 17: projects in the main window, and time tracking, which counts as on while the licence has
+' Projects in the main window, and time tracking, which counts as on while the licence has
 ' its module on and from the day that the time-tracking program stores as its start.
 Public Class ProjectsTests
     Inherits IntegrationJob

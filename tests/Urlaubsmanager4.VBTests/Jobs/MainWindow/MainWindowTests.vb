@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports System.Windows.Forms
 
-' Job 4: the main window's panels, which it docks in its calendar area or shows in their own window.
+' The main window's panels, which it docks in its calendar area or shows in their own window.
 Public Class MainWindowTests
     Inherits IntegrationJob
 

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Reporting.WinForms
 Imports Urlaubsmanager4
 
-' Job 16, availability and staff strength: who is away and who is present, the licence overview of
+' Availability and staff strength: who is away and who is present, the licence overview of
 ' active and passive employees, and staff strength behind its licence.
 Public Class AvailabilityTests
     Inherits ReportJob

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports EvroLor.Utils
 Imports Urlaubsmanager4
 
-' Job 15, printing: the month overview and the year print as their options forms hand them on, and
+' Printing: the month overview and the year print as their options forms hand them on, and
 ' the pages that their previews draw. The pages are laid out on a printer's paper: without a printer
 ' Mono's preview answers "No printers are installed." (README, Prerequisites: CUPS with its PDF
 ' printer). Mono's preview draws each page in the paper's upright size (A4 here, 827 x 1169), so the

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Reporting.WinForms
 Imports Urlaubsmanager4
 
-' Job 14, reports: the report options form as its buttons run it, the report viewer with the data
+' Reports: the report options form as its buttons run it, the report viewer with the data
 ' sources that it is handed, the export and the dynamic report.
 Public Class ReportTests
     Inherits ReportJob

@@ -7,7 +7,7 @@ Imports EvroLor.Utils
 Namespace Jobs.Settings
 
     ''' <summary>
-    ''' Job 13, global settings, on the demo company as the administrator changes them: the settings
+    ''' Global settings, on the demo company as the administrator changes them: the settings
     ''' panel with the company's working week, user fields and skills; entry types; extended
     ''' notifications; the local settings with their theme.
     ''' </summary>

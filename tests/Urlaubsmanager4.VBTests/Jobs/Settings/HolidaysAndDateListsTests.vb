@@ -6,7 +6,7 @@ Imports EvroLor.Utils
 Namespace Jobs.Settings
 
     ''' <summary>
-    ''' Job 12, holidays and date lists, on the demo company (Germany with its region Bavaria, the
+    ''' Holidays and date lists, on the demo company (Germany with its region Bavaria, the
     ''' date bar "Trade fair" shown by the company): the holidays panel, its regions, the date bar
     ''' manager and the download of date bars.
     ''' </summary>
