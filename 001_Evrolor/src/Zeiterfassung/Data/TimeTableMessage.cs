@@ -37,11 +37,11 @@ namespace Evrolor.Zeiterfassung.Data
 
 
         /// <summary>
-        /// Derived from SentDate; a getter-only data member has no setter to receive a value on
+        /// Derived from SentDate; the setter ignores the value received on
         /// deserialization.
         /// </summary>
         [DataMember]
-        public bool IsSent { get { return this.SentDate != null; } }
+        public bool IsSent { get { return this.SentDate != null; } private set { } }
 
         [DataMember]
         public DateTimeOffset? SentDate { get; set; }
@@ -51,14 +51,14 @@ namespace Evrolor.Zeiterfassung.Data
         /// True exactly when ReadDate is set.
         /// </summary>
         [DataMember]
-        public bool IsRead { get { return this.ReadDate != null; } }
+        public bool IsRead { get { return this.ReadDate != null; } private set { } }
 
         [DataMember]
         public DateTimeOffset? ReadDate { get; set; }
 
 
         [DataMember]
-        public bool IsActedOn { get { return this.ActedOnDate != null; } }
+        public bool IsActedOn { get { return this.ActedOnDate != null; } private set { } }
 
         [DataMember]
         public DateTimeOffset? ActedOnDate { get; set; }
@@ -69,7 +69,7 @@ namespace Evrolor.Zeiterfassung.Data
         /// text fields.
         /// </summary>
         [DataMember]
-        public bool IsObsolete { get { return this.ObsoletionDate != null; } }
+        public bool IsObsolete { get { return this.ObsoletionDate != null; } private set { } }
 
         [DataMember]
         public DateTimeOffset? ObsoletionDate { get; set; }
