@@ -38,7 +38,7 @@ namespace EvroLor.CommonDatabase
 				"CalendarEntry.calendarEntryTypeID = CalendarEntryType.calendarEntryTypeID " +
 				"AND CalendarEntry.userID = @USER_ID " +
 				"AND CalendarEntry.visible = 1 " +
-				"AND ((CalendarEntry.entryStart >= @ENTRY_START AND CalendarEntry.entryStart < @ENTRY_END) OR (CalendarEntry.entryEnd < @ENTRY_END AND CalendarEntry.entryEnd >= @ENTRY_START))";
+				"AND ((CalendarEntry.entryStart >= @ENTRY_START AND CalendarEntry.entryStart < @ENTRY_END) OR (CalendarEntry.entryEnd < @ENTRY_END AND CalendarEntry.entryEnd >= @ENTRY_START) OR (CalendarEntry.entryStart < @ENTRY_START AND CalendarEntry.entryEnd >= @ENTRY_END))";
 
 		//SQL-Anweisung um Kalendereinträge abzurufen, hier aber Light Version mit ausgeglangenen Sachen
 		public const string SQL_SELECT_CALENDARENTRY_LIGHT = "SELECT " +
@@ -63,7 +63,7 @@ namespace EvroLor.CommonDatabase
 				"CalendarEntry.calendarEntryTypeID = CalendarEntryType.calendarEntryTypeID " +
 				"AND userID = @USER_ID " +
 				"AND CalendarEntry.visible = @VISIBLE " +
-				"AND ((entryStart >= @ENTRY_START AND entryStart < @ENTRY_END) OR (entryEnd < @ENTRY_END AND entryEnd >= @ENTRY_START))";
+				"AND ((entryStart >= @ENTRY_START AND entryStart < @ENTRY_END) OR (entryEnd < @ENTRY_END AND entryEnd >= @ENTRY_START) OR (entryStart < @ENTRY_START AND entryEnd >= @ENTRY_END))";
 
 		//SQL-Anweisung um den letzen Eintrag mit seiner letzte Änderung zu ermitteln
 		public const string SQL_SELECT_LAST_ENTRY_CHANGE = "SELECT TOP 1 " +
@@ -214,7 +214,7 @@ namespace EvroLor.CommonDatabase
 			{
 				cmd.Connection = con;
 				// Counts visible entries joined to their type, using the same window rule as the
-				// light query: start or end inside [startDate, endDate).
+				// light query: start or end inside [startDate, endDate), or spanning the period.
 				cmd.CommandText = SQL_COUNT_SELECT_CALENDAR_ENTRIES;
 
 				cmd.Parameters.Add("@USER_ID", SqlDbType.BigInt).Value = userId;
@@ -265,10 +265,10 @@ namespace EvroLor.CommonDatabase
 			try
 			{
 				cmd.Connection = con;
-				// Matches entries of the user whose start lies in [startDate, endDate) or whose
-				// end lies in [startDate, endDate), filtered by @VISIBLE. With visible = false
-				// only hidden entries come back. For 1–8 March, an entry 28 Feb–3 Mar matches
-				// through its end.
+				// Matches entries of the user whose start lies in [startDate, endDate), whose
+				// end lies in [startDate, endDate), or that span the whole period, filtered by
+				// @VISIBLE. With visible = false only hidden entries come back. For 1–8 March, an
+				// entry 28 Feb–3 Mar matches through its end.
 				cmd.CommandText = SQL_SELECT_CALENDARENTRY_LIGHT;
 
 				cmd.Parameters.Add("@USER_ID", SqlDbType.BigInt).Value = userId;
