@@ -85,21 +85,24 @@ namespace EvroLor.CommonDatabase
 		{
 			ObservableCollection<GruppenMitarbeiter> ocGruppen = null;
 
-			//nur einen Versuch
-			foreach (UInt64 Id in cacheGrupenMitarbeiter.Keys)
+			lock (cacheGrupenMitarbeiter)
 			{
-				if (Id == mitarbeiter.ID)
-					if (cacheGrupenMitarbeiter.TryGetValue(Id, out ocGruppen))
-						break;
-			}
+				//nur einen Versuch
+				foreach (UInt64 Id in cacheGrupenMitarbeiter.Keys)
+				{
+					if (Id == mitarbeiter.ID)
+						if (cacheGrupenMitarbeiter.TryGetValue(Id, out ocGruppen))
+							break;
+				}
 
 
-			//falls nicht vorhanden Hinzufügen
-			if (ocGruppen == null)
-			{
-				// A cache miss loads the groups from MitarbeiterDB, and the same collection
-				// instance is then handed to every later caller.
-				ocGruppen = AddGruppen(mitarbeiter);
+				//falls nicht vorhanden Hinzufügen
+				if (ocGruppen == null)
+				{
+					// A cache miss loads the groups from MitarbeiterDB, and the same collection
+					// instance is then handed to every later caller.
+					ocGruppen = AddGruppen(mitarbeiter);
+				}
 			}
 
 			return ocGruppen;
@@ -122,14 +125,17 @@ namespace EvroLor.CommonDatabase
 		{
 			bool Ok = false;
 
-			foreach (UInt64 mitarbeiterID in cacheGrupenMitarbeiter.Keys)
+			lock (cacheGrupenMitarbeiter)
 			{
-				if (mitarbeiterID == Id)
+				foreach (UInt64 mitarbeiterID in cacheGrupenMitarbeiter.Keys)
 				{
-					// Stop right after Remove, because continuing to enumerate a modified
-					// Dictionary throws InvalidOperationException.
-					cacheGrupenMitarbeiter.Remove(mitarbeiterID);
-					break;
+					if (mitarbeiterID == Id)
+					{
+						// Stop right after Remove, because continuing to enumerate a modified
+						// Dictionary throws InvalidOperationException.
+						cacheGrupenMitarbeiter.Remove(mitarbeiterID);
+						break;
+					}
 				}
 			}
 
