@@ -254,7 +254,7 @@ namespace Evrolor.CommonDatabase
                 letzte = DateTimeOffset.Parse((string)einstellungen.Value("LetzteNachtpruefung"));
 
                 // Machen wir daraus eine korrekte .NET-DateTimeOffset --> Zeitzone vom aktuellen Betriebssystem holen
-                letzte = new DateTimeOffset(letzte.Year, letzte.Month, letzte.Day, letzte.Hour, letzte.Minute, letzte.Second, DateTimeOffset.Now.Offset);
+                letzte = letzte.ToLocalTime();
             }
             return letzte;
         }
