@@ -27,7 +27,7 @@ namespace EvroLor.CommonDatabase
         /// Matches only active, undeleted assignments of one group and type; typId comes from the
         /// joined Gruppe row.
         /// </summary>
-        private static String SQL_SELECT_GRUPPE_ZUGEORDNETE_KONTEXTE = "SELECT * FROM Gruppe, Gruppe_Kontext WHERE gruppeId = @GRP_ID AND kontextTypId = @KTXTYP_ID"
+        private static String SQL_SELECT_GRUPPE_ZUGEORDNETE_KONTEXTE = "SELECT Gruppe.typId, Gruppe_Kontext.* FROM Gruppe, Gruppe_Kontext WHERE gruppeId = @GRP_ID AND kontextTypId = @KTXTYP_ID"
                                                                  + " AND [Gruppe_Kontext].geloescht = 0 AND [Gruppe_Kontext].aktiv = 1 AND [Gruppe].id = [Gruppe_Kontext].gruppeId";
         private static String SQL_SELECT_ALLE_GRUPPE_ZUGEORDNETE_KONTEXTE = "SELECT * FROM Gruppe_Kontext WHERE kontextTypId = @KTXTYP_ID AND (geloescht = 0 OR geloescht = @GELOESCHT)";
 
@@ -365,7 +365,10 @@ namespace EvroLor.CommonDatabase
                                     gruppenKontext = schicht;
                                 }
                             }
-                            gruppenKontext.Prioritaet = prioritaet;
+                            if (gruppenKontext != null)
+                            {
+                                gruppenKontext.Prioritaet = prioritaet;
+                            }
                         }
                     
                 }
