@@ -1898,11 +1898,11 @@ namespace Evrolor.CommonDatabase
 								{
 									UhrzeitPaar pair = new UhrzeitPaar();
                                     // The carried piece runs from 00:00 to the previous shift's
-                                    // end time, on the calendar day of this day's selected
-                                    // zeit.Bis. For example, 22:00–06:00 yesterday gives
+                                    // end time, on the calendar day of tagesdatum.
+                                    // For example, 22:00–06:00 yesterday gives
                                     // 00:00–06:00. The previous day's shift is kept as its value.
-                                    pair.Von = new DateTime(zeit.Bis.Value.Year, zeit.Bis.Value.Month, zeit.Bis.Value.Day, 0, 0, 0);
-                                    pair.Bis = new DateTime(zeit.Bis.Value.Year, zeit.Bis.Value.Month, zeit.Bis.Value.Day, bis.Hour, bis.Minute, bis.Second);
+                                    pair.Von = new DateTime(tagesdatum.Year, tagesdatum.Month, tagesdatum.Day, 0, 0, 0);
+                                    pair.Bis = new DateTime(tagesdatum.Year, tagesdatum.Month, tagesdatum.Day, bis.Hour, bis.Minute, bis.Second);
 									workHoursTime.Add(pair, paar.Value);
 									// Only the first crossing pair of the previous day is carried
 									// over.
@@ -2014,8 +2014,8 @@ namespace Evrolor.CommonDatabase
                                         if (von.Hour > bis.Hour || (von.Hour == bis.Hour && von.Minute > bis.Minute))
                                         {
                                             UhrzeitPaar pair = new UhrzeitPaar();
-                                            pair.Von = new DateTime(zeit.Bis.Value.Year, zeit.Bis.Value.Month, zeit.Bis.Value.Day, 0, 0, 0);
-                                            pair.Bis = new DateTime(zeit.Bis.Value.Year, zeit.Bis.Value.Month, zeit.Bis.Value.Day, bis.Hour, bis.Minute, bis.Second);
+                                            pair.Von = new DateTime(dt.Year, dt.Month, dt.Day, 0, 0, 0);
+                                            pair.Bis = new DateTime(dt.Year, dt.Month, dt.Day, bis.Hour, bis.Minute, bis.Second);
                                             workWeeksTime.Add(pair, schicht);
                                             break;
                                         }
