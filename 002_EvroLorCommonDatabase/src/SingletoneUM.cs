@@ -34,9 +34,11 @@ namespace EvroLor.CommonDatabase
                             {
                                 Log.Debug("UM Instance für Thread erstellt");
 
-                                instance = new SingletoneUM();
+                                SingletoneUM created = new SingletoneUM();
 
-                                instance.am = new AbsenceManager(DbEngine.SQLServer, SingletoneDBConnection.Instance.connectionString, new ErrorManager(HandlingOption.WriteOnce));
+                                created.am = new AbsenceManager(DbEngine.SQLServer, SingletoneDBConnection.Instance.connectionString, new ErrorManager(HandlingOption.WriteOnce));
+
+                                instance = created;
                             }
                         }
                     }
@@ -44,6 +46,7 @@ namespace EvroLor.CommonDatabase
                 catch (System.Exception e)
                 {
                     Console.WriteLine("SingletoneUM.Instance(): " + e.Message);
+                    throw;
                 }
 
                 return instance;
