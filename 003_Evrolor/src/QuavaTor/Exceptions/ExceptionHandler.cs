@@ -57,20 +57,20 @@ namespace QuavaTor.Exceptions
                                     // The argument count matches the parameters found. A resource
                                     // text whose placeholder index reaches beyond that count makes
                                     // String.Format throw a FormatException.
-                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), o1, o2, o3),
+                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, o1, o2, o3),
                                         applicationName, System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Exclamation);
                                 }
                                 else
                                 {
-                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), o1, o2),
+                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, o1, o2),
                                         applicationName, System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Exclamation);
                                 }
                             }
                             else
                             {
-                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), o1), applicationName,
+                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, o1), applicationName,
                                     System.Windows.MessageBoxButton.OK,
                                     System.Windows.MessageBoxImage.Exclamation);
                             }
@@ -82,7 +82,7 @@ namespace QuavaTor.Exceptions
                             // a text such as "Save failed.{0}{1}Retry?" shows a blank line between
                             // the sentences.
                             System.Windows.MessageBox.Show(
-                                        String.Format(SuiteI18N.Res((string) o), Environment.NewLine,
+                                        String.Format(SuiteI18N.Res((string) o) ?? (string) o, Environment.NewLine,
                                             Environment.NewLine), applicationName,
                                         System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Exclamation);
@@ -120,18 +120,18 @@ namespace QuavaTor.Exceptions
                                 object o3;
                                 if (((EvrolorException)ex).ExceptionData.TryGetValue(GlobalConstants.ERROR_PARAM_3, out o3))
                                 {
-                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), o1, o2, o3), applicationName,System.Windows.MessageBoxButton.OK,
+                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, o1, o2, o3), applicationName,System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                                 }
                                 else
                                 {
-                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), new object[] { o1, o2 }), applicationName,System.Windows.MessageBoxButton.OK,
+                                    System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, new object[] { o1, o2 }), applicationName,System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                                 }
                             }
                             else
                             {
-                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), (object)o1), applicationName,System.Windows.MessageBoxButton.OK,
+                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, (object)o1), applicationName,System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                             }
 
@@ -139,7 +139,7 @@ namespace QuavaTor.Exceptions
                         else
                         {
                             System.Windows.MessageBox.Show(
-                                        String.Format(SuiteI18N.Res((string) o), Environment.NewLine,
+                                        String.Format(SuiteI18N.Res((string) o) ?? (string) o, Environment.NewLine,
                                             Environment.NewLine), applicationName,System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                         }
@@ -171,21 +171,21 @@ namespace QuavaTor.Exceptions
                                 if (((EvrolorException)ex).ExceptionData.TryGetValue(GlobalConstants.ERROR_PARAM_3, out o3))
                                 {
                                     System.Windows.MessageBox.Show(
-                                        String.Format(SuiteI18N.Res((string) o), o1, o2,
+                                        String.Format(SuiteI18N.Res((string) o) ?? (string) o, o1, o2,
                                             o3), applicationName, System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                                 }
                                 else
                                 {
                                     System.Windows.MessageBox.Show(
-                                        String.Format(SuiteI18N.Res((string)o), new[] { o1, o2 }),
+                                        String.Format(SuiteI18N.Res((string)o) ?? (string)o, new[] { o1, o2 }),
                                         applicationName, System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                                 }
                             }
                             else
                             {
-                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o), (object)o1),
+                                System.Windows.MessageBox.Show(String.Format(SuiteI18N.Res((string)o) ?? (string)o, (object)o1),
                                     applicationName, System.Windows.MessageBoxButton.OK,
                                     System.Windows.MessageBoxImage.Hand);
                             }
@@ -194,7 +194,7 @@ namespace QuavaTor.Exceptions
                         else
                         {
                             System.Windows.MessageBox.Show(
-                                        String.Format(SuiteI18N.Res((string) o), Environment.NewLine,
+                                        String.Format(SuiteI18N.Res((string) o) ?? (string) o, Environment.NewLine,
                                             Environment.NewLine), applicationName, System.Windows.MessageBoxButton.OK,
                                         System.Windows.MessageBoxImage.Hand);
                         }
