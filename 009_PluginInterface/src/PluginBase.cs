@@ -53,9 +53,8 @@ namespace PluginInterface
 
         protected bool CheckParameterValues(Dictionary<string, object> parameters, params string[] names)
         {
-            // The names argument is not forwarded; an empty list is passed, so this returns true
-            // for any dictionary.
-            return this.CheckParameters(parameters.Keys, new string[] { });
+            // The names are forwarded, so this returns true only when every name is a key.
+            return this.CheckParameters(parameters.Keys, names);
         }
 
         /// <summary>
