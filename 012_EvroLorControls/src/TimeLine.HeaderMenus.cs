@@ -105,9 +105,12 @@ namespace EvroLor.Controls
                             }
                         }
                     }
-                    // SelectedDates must be non-empty here; the selection built above supplies it
-                    // only when at least one user row exists.
-                    SetEntry(new CalendarEntry(SelectedDates[0], SelectedDates[SelectedDates.Count - 1]));
+                    // SelectedDates is filled by the selection built above only when at least one
+                    // user row exists, so the entry is set only when it holds a date.
+                    if (SelectedDates.Count > 0)
+                    {
+                        SetEntry(new CalendarEntry(SelectedDates[0], SelectedDates[SelectedDates.Count - 1]));
+                    }
                     this.preventVerticalScroll = false;
                     this.dgTimeLine.PreventScroll = this.preventVerticalScroll;
 
