@@ -866,7 +866,7 @@ namespace EvroLor.Controls
                 {
                     allcolumnsdisplayed = dgTimeLine.Columns[lastIndex].Displayed;
                 }
-                if (lastIndex == dgTimeLine.Columns.Count - 1)
+                if (lastIndex >= dgTimeLine.Columns.Count - 1)
                 {
                     allcolumnsdisplayed = false;
                     break;
