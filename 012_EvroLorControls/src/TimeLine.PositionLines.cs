@@ -137,7 +137,7 @@ namespace EvroLor.Controls
             int dayCount = Math.Abs((this._moveEntry.EntryEnd - this._moveEntry.EntryStart).Days + 1);
             // This is the pixel distance from the current cell to the entry start. Example:
             // starting 2 days earlier with 30 px cells gives -60.
-            int xOffset = (this._moveEntry.EntryStart - this.ColumnIndexToDate(selectedCell.ColumnIndex)).Days * selectedCell.Size.Width;
+            int xOffset = selectedCell == null ? 0 : (this._moveEntry.EntryStart - this.ColumnIndexToDate(selectedCell.ColumnIndex)).Days * selectedCell.Size.Width;
 
             if (selectedCell != null && selectedCell.ColumnIndex > -1 && selectedCell.RowIndex > -1)
             {
