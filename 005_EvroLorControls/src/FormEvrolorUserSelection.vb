@@ -351,6 +351,7 @@ Public Class FormEvrolorUserSelection
             usrAbsenceLst.Sort(compRule)
 
             For Each us As AbsenceUser In usrAbsenceLst
+                If _hidePassives = True AndAlso us.IsActive = False Then Continue For
 
                 Dim node As New Node(us.ID.ToString.PadLeft(8, "0"c))
                 node.Tag = us
@@ -439,6 +440,10 @@ Public Class FormEvrolorUserSelection
                 If Boolean.TryParse(_mgr.GetUserSettings(_mgr.LoggedUser.ID, "UM4_ShowDeactivatedUsers"), showInactiveUsers) = False AndAlso _mgr.LoggedUser.ID <> 0 OrElse showInactiveUsers = True Then
                     usrAbsenceLst.AddRange(_mgr.GetUserList(useOrgUnit, searchString, False))
                 End If
+            End If
+
+            If _mode = modes.selectDeputy Then
+                usrAbsenceLst = _mgr.AktualisiereMoeglicheStellvertreterListe(usrAbsenceLst, False)
             End If
 
             For Each us As AbsenceUser In usrAbsenceLst
@@ -855,7 +860,11 @@ Public Class FormEvrolorUserSelection
                 n.Parent.CheckState = CheckState.Checked
             End If
             storeNodeState(n.Parent)
-            setIndetOrUncheckedUpward(n.Parent)
+            If indet = True Then
+                setIndetOrUncheckedUpward(n.Parent)
+            Else
+                setIndetOrCheckedUpward(n.Parent)
+            End If
         End If
     End Sub
 
