@@ -912,6 +912,7 @@ End Enum
 ''' This is a value type. An element read from the list is a copy, so changing a field means writing
 ''' the element back.
 ''' </summary>
+<Serializable()>
 Public Structure UserAttributePredefinedValue
     Public ID As Integer
     Public Value As String
