@@ -109,6 +109,9 @@ Public Class FormMain
 
                         End While
                     End If
+                    dtr.Close()
+                    cnn.Close()
+                    cnnSMO.Disconnect()
 
                     ' An empty list after filtering is reported as missing permissions.
                     If lstDatabases.Items.Count = 0 Then
@@ -253,8 +256,8 @@ Public Class FormMain
             ''' [Neue] Relase Auswahl ComboItem - Tag, im Text der Servername drin: -> Tag auslesen
             Dim srvName As String = cboMSSQLServer.Text
             '   '' JETZT InitialCatalog für kommende Connection 
-            If cboMSSQLServer.Text.Contains("(") Then
-                srvName = cboMSSQLServer.SelectedItem
+            If cboMSSQLServer.Text.Contains("(") AndAlso TypeOf cboMSSQLServer.SelectedItem Is ComboBoxItem Then
+                srvName = CType(cboMSSQLServer.SelectedItem, ComboBoxItem).Tag.ToString()
             End If
 
             ConStr = "Data Source=" & srvName & ";Integrated Security=True"
@@ -290,11 +293,11 @@ Public Class FormMain
             ''' [Neue] Relase Auswahl ComboItem - Tag, im Text der Servername drin: -> Tag auslesen
             Dim srvName As String = cboMSSQLServer.Text
             ''' JETZT InitialCatalog für kommende Connection 
-            If cboMSSQLServer.Text.Contains("(") Then
-                srvName = cboMSSQLServer.SelectedItem
+            If cboMSSQLServer.Text.Contains("(") AndAlso TypeOf cboMSSQLServer.SelectedItem Is ComboBoxItem Then
+                srvName = CType(cboMSSQLServer.SelectedItem, ComboBoxItem).Tag.ToString()
             End If
 
-            ConStr = "Data Source=" & srvName & ";User Id=" & txtUserName.Text & ";Password=" & txtPassword.Text
+            ConStr = New SqlClient.SqlConnectionStringBuilder With {.DataSource = srvName, .UserID = txtUserName.Text, .Password = txtPassword.Text}.ConnectionString
         End If
 
         ' This first attempt only fills the database list. Failures are ignored here, and the list
@@ -457,6 +460,7 @@ Public Class FormMain
                 Me.Close()
                 Me.Dispose()
                 Application.Exit()
+                Exit Sub
             End Try
 
 
@@ -484,13 +488,16 @@ Public Class FormMain
                 ' catch at 472 turns that into a prompt for a name.
                 comm.CommandText = "CREATE DATABASE [" & txtDatabaseName.Text.Replace("]", "]]") & "]"
                 cnn.Open()
-                comm.ExecuteNonQuery()
-                cnn.Close()
+                Try
+                    comm.ExecuteNonQuery()
+                Finally
+                    cnn.Close()
+                End Try
 
                 '''*********Type Script ausführen, SQL Anweisungen ausführen, Script lesen GO drin, DB erstellen
 
                 'Global connection string
-                cnn = New SqlClient.SqlConnection(_cnn & ";Initial Catalog=" & txtDatabaseName.Text)
+                cnn = New SqlClient.SqlConnection(New SqlClient.SqlConnectionStringBuilder(_cnn) With {.InitialCatalog = txtDatabaseName.Text}.ConnectionString)
                 ' The same command object is reused, now bound to the connection with the new
                 ' Initial Catalog. The script batches therefore run inside the new database, not
                 ' the login's default one.
@@ -563,6 +570,7 @@ Public Class FormMain
         ' The caller must already have bound cmd to cnn. This method never sets cmd.Connection, it
         ' only opens and closes cnn around all batches.
         cnn.Open()
+        Try
         ' Execute each command 
 
         For n = 0 To commandStrings.Length - 1
@@ -576,7 +584,9 @@ Public Class FormMain
             End If
 
         Next
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
     End Sub
 
@@ -649,6 +659,7 @@ Public Class FormMain
         Dim dataBuffer(2047) As Byte
         Dim size As Integer
 
+        Try
         Do
             zipEntry = inStream.GetNextEntry
             If zipEntry Is Nothing Then
@@ -658,6 +669,7 @@ Public Class FormMain
             ' and entries must be flat files. An entry inside a subfolder would fail, since no
             ' directories are created.
             outStream = File.Create(unzipFolder + zipEntry.Name, 2048)
+            Try
             Do
                 ' Read returns 0 at the end of the current entry, not the whole archive. The outer
                 ' loop then moves on to the next entry.
@@ -667,9 +679,13 @@ Public Class FormMain
                 End If
                 outStream.Write(dataBuffer, 0, size)
             Loop
-            outStream.Close()
+            Finally
+                outStream.Close()
+            End Try
         Loop
-        inStream.Close()
+        Finally
+            inStream.Close()
+        End Try
 
     End Sub
 

@@ -24,5 +24,10 @@ namespace Microsoft.SqlServer.Management.Common
                 command.Parameters.AddWithValue((string)nameValuePairs[i], nameValuePairs[i + 1]);
             return command;
         }
+
+        public void Disconnect()
+        {
+            connection.Close();
+        }
     }
 }
