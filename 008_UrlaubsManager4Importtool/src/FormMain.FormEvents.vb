@@ -36,7 +36,7 @@ Partial Public Class FormMain
             ' Index 0 holds the minus sign, so the place value starts one lower than the point
             ' position. The loop also starts at 1.
             Dim i = point - 2
-            Dim counter As Integer = Math.Min(point + 3, h.Length - point)
+            Dim counter As Integer = Math.Min(point + 3, h.Length - 1)
             For j As Integer = 1 To counter
                 If Not h(j) = "." Then
                     ' AscW minus 48 turns a digit character into its value, weighted by 10^i for
@@ -61,7 +61,7 @@ Partial Public Class FormMain
             Dim point = h.LastIndexOf(".")
             ' For "12.5" the point is at 2, so i starts at 1 and the first digit counts as tens.
             Dim i = point - 1
-            Dim counter As Integer = Math.Min(point + 3, h.Length - point)
+            Dim counter As Integer = Math.Min(point + 3, h.Length - 1)
             For j As Integer = 0 To counter
                 If Not h(j) = "." Then
                     mins += (10 ^ i) * (AscW(h(j)) - 48)
@@ -160,13 +160,13 @@ Partial Public Class FormMain
                 End If
                 ' The credentials are checked in order, and the click stops at the first empty
                 ' field.
-                connString = "Data Source=" + Me.cboMSSQLServer.Text + ";User Id=" + Me.txtUserName.Text + ";Password=" + Me.txtPassword.Text
+                connString = New SqlClient.SqlConnectionStringBuilder With {.DataSource = Me.cboMSSQLServer.Text, .UserID = Me.txtUserName.Text, .Password = Me.txtPassword.Text}.ConnectionString
             End If
 
             Try
                 Me.Cursor = Cursors.WaitCursor
                 'Datenbank-Objekte instanzieren
-                Dim conn As New SqlClient.SqlConnection(connString)
+                Using conn As New SqlClient.SqlConnection(connString)
                 conn.Open()                         'Open the connection (need to do this in order to send commands to the database backend)
                 'Datenbank-Liste abfragen
                 commandString = New SqlClient.SqlCommand("sp_databases", conn)
@@ -190,7 +190,9 @@ Partial Public Class FormMain
                 Me.loadDBSchalter = True
                 conn.Close()
                 conn.Dispose()
+                End Using
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
                 MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
@@ -239,9 +241,9 @@ Partial Public Class FormMain
 
             ' Uses the typed server text, so servers missing from the list can still be entered.
             ' The timeout is in seconds.
-            connString = "Data Source=" & Me.cboMSSQLServer.Text & ";Initial Catalog=" & Me.cboDatabase.SelectedItem & ";" & "Integrated Security=True;Connection Timeout=300"
+            connString = New SqlClient.SqlConnectionStringBuilder With {.DataSource = Me.cboMSSQLServer.Text, .InitialCatalog = Convert.ToString(Me.cboDatabase.SelectedItem), .IntegratedSecurity = True, .ConnectTimeout = 300}.ConnectionString
         Else
-            connString = "Data Source=" & Me.cboMSSQLServer.Text & ";Initial Catalog=" & Me.cboDatabase.SelectedItem & ";" & "User Id=" & Me.txtUserName.Text & ";" & "Password=" & Me.txtPassword.Text & ";Connection Timeout=300"
+            connString = New SqlClient.SqlConnectionStringBuilder With {.DataSource = Me.cboMSSQLServer.Text, .InitialCatalog = Convert.ToString(Me.cboDatabase.SelectedItem), .UserID = Me.txtUserName.Text, .Password = Me.txtPassword.Text, .ConnectTimeout = 300}.ConnectionString
         End If
 
         Try
