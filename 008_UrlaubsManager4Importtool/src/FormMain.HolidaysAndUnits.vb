@@ -127,9 +127,10 @@ Partial Public Class FormMain
                                 ' nothing is recorded for it in holidayToUm4DateDict.
                                 If importRelId = 0 Then Continue For
                                 ' If the related holiday was not inserted for this date list, the
-                                ' lookup throws and the exception is swallowed.
+                                ' lookup throws and the insert for this date list is skipped.
                                 relatedToID = holidayToUm4DateDict(importRelId)(importDateListID)
                             Catch
+                                Continue For
                             End Try
                             Dim insertSQL As String = "INSERT INTO CalendarDate (calendarDate, calendarDateName, dateListID, calendarDateTypeID, " & _
                                 "offsetDays, switchWeekDay1, offsetDaysSWD1, switchWeekDay2, offsetDaysSWD2, calendarWeekOffset, " & _
@@ -171,6 +172,7 @@ Partial Public Class FormMain
                                     If importRelId = 0 Then Continue For
                                     relatedToID = holidayToUm4DateDict(importRelId)(importDateListID)
                                 Catch
+                                    Continue For
                                 End Try
                             End If
                             Dim days As Integer = Integer.Parse(splittedPattern(0))
@@ -263,7 +265,7 @@ Partial Public Class FormMain
 
         ' This read only checks that the export exists. Failing here ends the import before any
         ' tables are deleted.
-        If GetDataTable("UM3_GROUPS") Is Nothing Then
+        If GetDataTable("UM3_GROUPS") Is Nothing OrElse GetDataTable("um3_holidays") Is Nothing Then
             Exit Sub
         End If
         UpdateDataBase()
