@@ -97,8 +97,9 @@ Partial Public Class FormMain
                 visible = 0
             End Try
             ' Class codes 0 to 7 are mapped here. For codes 0, 4 and 5, userSubtraction follows
-            ' the OutOfOffice flag. Any other code leaves type as the raw string and does not set
-            ' userSubtraction in this pass.
+            ' the OutOfOffice flag. Any other code leaves type as the raw string and userSubtraction
+            ' at 0.
+            userSubtraction = 0
             Select Case type
                 Case CStr(0)
                     type = "USER_DEFINED"
