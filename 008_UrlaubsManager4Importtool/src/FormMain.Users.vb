@@ -77,7 +77,7 @@ Partial Public Class FormMain
                 UserLastname = UserLastname.Replace("'", "''")
 
                 ' assign some vars
-                UserRegion = r("Region")
+                UserRegion = r("Region").ToString
 
                 ' create new x400 conversion object
                 Dim converter As HTX400 = New HTX400()
@@ -108,7 +108,7 @@ Partial Public Class FormMain
                 ' assign date and eap
                 Try
                     If Not r("Jahresurlaub").ToString = String.Empty Then
-                        UserEAPSymbol = Decimal.Parse(r("Jahresurlaub").ToString(), System.Globalization.CultureInfo.InvariantCulture)
+                        UserEAPSymbol = Convert.ToDecimal(r("Jahresurlaub"), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         UserEAPSymbol = Nothing
                     End If
@@ -344,7 +344,7 @@ Partial Public Class FormMain
                 ' try to assign work hours
                 Try
                     If Not r("WorkHours").ToString = String.Empty Then
-                        WorkHoursPerWeek = CDbl(Decimal.Parse(r("WorkHours").ToString, System.Globalization.CultureInfo.InvariantCulture))
+                        WorkHoursPerWeek = CDbl(Convert.ToDecimal(r("WorkHours"), System.Globalization.CultureInfo.InvariantCulture))
                     Else
                         WorkHoursPerWeek = 0.0
                     End If
