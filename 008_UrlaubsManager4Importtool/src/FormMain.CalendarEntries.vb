@@ -67,8 +67,8 @@ Partial Public Class FormMain
                 userID = 0
             End Try
 
-            Dim tmpBegin As Date
-            Dim tmpEnd As Date
+            Dim tmpBegin As Date = Nothing
+            Dim tmpEnd As Date = Nothing
 
             'AbsBegin
             Try
@@ -421,10 +421,9 @@ Partial Public Class FormMain
                     ' which Date rejects, so the row is skipped by the catch.
                     Dim entryDate As New Date(year, 1, 1)
                     If Not row.Item("EntryDate").ToString = String.Empty Then
-                        ' EntryDate holds an OLE Automation day number. CInt rounds away the time
-                        ' of day with banker's rounding, so 45000.75 becomes 45001 and 45000.5
-                        ' becomes 45000.
-                        entryDate = Date.FromOADate(CInt(row.Item("EntryDate")))
+                        ' EntryDate holds an OLE Automation day number. Fix drops the time of
+                        ' day, so 45000.75 and 45000.5 both become 45000.
+                        entryDate = Date.FromOADate(Fix(CDbl(row.Item("EntryDate"))))
                     End If
 
                     If Not row.Item("CreatorID").ToString = String.Empty Then
@@ -436,7 +435,7 @@ Partial Public Class FormMain
                     Dim bookDate As New Date(year, 1, 1)
                     If Not row.Item("BookingDate").ToString = String.Empty Then
 
-                        Dim tmpDate As Date = Date.FromOADate(CInt(row.Item("BookingDate")))
+                        Dim tmpDate As Date = Date.FromOADate(Fix(CDbl(row.Item("BookingDate"))))
                         ' The booking month and day are kept but moved into the row's Year. For
                         ' example, 29 Feb moved into a non-leap year throws, and the catch skips
                         ' the row.
@@ -473,16 +472,16 @@ Partial Public Class FormMain
                         End If
                     End If
 
+                    Dim file As IO.StreamWriter = New IO.StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\tempUM4\script.txt", True)
+                    file.WriteLine(queryString)
+                    file.Close()
+
                 End If
 
             Catch ex As Exception
 
             End Try
         Next
-
-        Dim file As IO.StreamWriter = New IO.StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\tempUM4\script.txt", True)
-        file.WriteLine(queryString)
-        file.Close()
 
         dt.Dispose()
         cpProgress.IsRunning = False
