@@ -383,8 +383,10 @@ Partial Public Class FormMain
         Dim data__du, absID, fieldID As Integer
         Dim aValue As String = String.Empty
         Dim lfdi As Integer = 0
+        Dim script As String = String.Empty
 
         For Each row As DataRow In UM3_DATAFIELDS.Rows
+            query = String.Empty
             Application.DoEvents()
             lfdi += 1
             Me.lblCounter.Text = lfdi & My.Resources.WORD_Of & UM3_DATAFIELDS.Rows.Count
@@ -426,10 +428,11 @@ Partial Public Class FormMain
                 End If
 
             End If
+            If query <> String.Empty Then script &= query & Environment.NewLine
             If query <> String.Empty Then _DBcon.QueryCommand(query)
         Next
         Dim objWriter As New System.IO.StreamWriter(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\tempUM4\script.txt", True)
-        objWriter.WriteLine(query)
+        objWriter.Write(script)
         objWriter.Close()
 
         UM3_DATAFIELDS.Dispose()
