@@ -181,9 +181,8 @@ Partial Public Class FormMain
 
 			' Rounds the daily share up to whole quarter hours, expressed as 15-unit steps. For
 			' example, 38.5 over 5 days is 7.7, times 4 gives 30.8, rounded up to 31, times 15
-			' gives 465. A bhDays of 0 throws DivideByZeroException here, because no Try surrounds
-			' it.
-			Dim hoursPerWorkday As Decimal = Math.Ceiling((workHours / bhDays) * 4) * 15
+			' gives 465. A bhDays of 0 gives 0 here, since no work day is then written.
+			Dim hoursPerWorkday As Decimal = If(bhDays = 0, 0D, Math.Ceiling((workHours / bhDays) * 4) * 15)
 
 			For i As Int32 = 0 To 6
 				If workdays(i) > 0 Then
@@ -474,11 +473,11 @@ Partial Public Class FormMain
 				' The numeric class codes map to type names. Any other value is passed through
 				' unchanged.
 				Select Case Class_
-					Case 0
+					Case "0"
 						Class_ = "TEXT"
-					Case 1
+					Case "1"
 						Class_ = "NUMERIC"
-					Case 2
+					Case "2"
 						Class_ = "LISTVALUE"
 				End Select
 				If dr.Item("Mandatory").ToString <> String.Empty Then
