@@ -65,7 +65,7 @@ Partial Public Class FormMain
                 End If
 
             Catch ex As Exception
-
+                Continue For
             End Try
 
             ' Single quotes are doubled because caption and category are placed inside SQL string
@@ -128,7 +128,7 @@ Partial Public Class FormMain
                     m_SkillID = 0
                 End If
             Catch ex As Exception
-
+                Continue For
             End Try
             Try
                 If r("UserID").ToString <> String.Empty Then
@@ -137,7 +137,7 @@ Partial Public Class FormMain
                     m_UserID = 0
                 End If
             Catch ex As Exception
-
+                Continue For
             End Try
             Try
                 If r("Knowledge").ToString <> String.Empty Then
@@ -146,7 +146,7 @@ Partial Public Class FormMain
                     m_Knowledge = 0
                 End If
             Catch ex As Exception
-
+                Continue For
             End Try
 
             ' Rows whose ID or SkillID is blank or zero are skipped; the insert uses UserID, not
@@ -226,7 +226,7 @@ Partial Public Class FormMain
                         m_UserID = 0
                     End If
                 Catch ex As Exception
-
+                    Continue For
                 End Try
                 Try
                     If r("AbsID").ToString <> String.Empty Then
@@ -235,7 +235,7 @@ Partial Public Class FormMain
                         m_AbsenceCatetory = 0
                     End If
                 Catch ex As Exception
-
+                    Continue For
                 End Try
                 Try
                     If r("StateData").ToString <> String.Empty Then
@@ -244,7 +244,7 @@ Partial Public Class FormMain
                         m_StateID = 0
                     End If
                 Catch ex As Exception
-
+                    Continue For
                 End Try
 
                 Select Case m_StateID
@@ -570,7 +570,7 @@ Partial Public Class FormMain
                                 Exit For
                             Else
                                 OTTime = Double.Parse(prevStr, CultureInfo.InvariantCulture)
-                                OTTime = (OTTime * 60) * -1
+                                OTTime = OTTime * 60
                             End If
                         Else
                             Dim prevStr As String = CStr(r("Hours"))
