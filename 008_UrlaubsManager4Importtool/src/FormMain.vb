@@ -80,6 +80,7 @@ Partial Public Class FormMain
 
             Me.Cursor = Cursors.Default
         End If
+        Me.lblLoad.Text = ""
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -157,8 +158,8 @@ Partial Public Class FormMain
         Dim zipped As String = source
         Dim path As String = dest
 
-        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream
-        Dim f As FileStream
+        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
+        Dim f As FileStream = Nothing
         Dim e As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim data As Byte()
         Dim size As Integer
@@ -180,6 +181,7 @@ Partial Public Class FormMain
             baseFull += System.IO.Path.DirectorySeparatorChar
         End If
 
+        Try
         s = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(File.OpenRead(zipped))
         data = New Byte(2047) {}
         Do
@@ -195,6 +197,11 @@ Partial Public Class FormMain
             If Not target.StartsWith(baseFull, StringComparison.OrdinalIgnoreCase) Then
                 Continue Do
             End If
+            If e.IsDirectory Then
+                Directory.CreateDirectory(target)
+                Continue Do
+            End If
+            Directory.CreateDirectory(System.IO.Path.GetDirectoryName(target))
 
             f = File.Create(target, 2048)
             ' Each entry is copied in 2048-byte blocks; Read returns 0 at the end of the current
@@ -210,6 +217,10 @@ Partial Public Class FormMain
         Loop
 
         s.Close()
+        Finally
+            If f IsNot Nothing Then f.Close()
+            If s IsNot Nothing Then s.Close()
+        End Try
 
         Me.lblOutput.Text += My.Resources.MSG_LoadSuccessful + ControlChars.NewLine
 
@@ -322,7 +333,8 @@ Partial Public Class FormMain
                 c = ChrW(&HD) OrElse _
                 (c >= ChrW(&H20) AndAlso c <= ChrW(&HD7FF)) OrElse _
                 (c >= ChrW(&HE000) AndAlso c <= ChrW(&HFFFD)) OrElse _
-                (AscW(c) >= &H10000 AndAlso AscW(c) <= &H10FFFF)) Then
+                Char.IsSurrogatePair(Content, i) OrElse _
+                (i > 0 AndAlso Char.IsSurrogatePair(Content, i - 1))) Then
 
                 culledString.Append(c)
 
