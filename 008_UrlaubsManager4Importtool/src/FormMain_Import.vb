@@ -46,7 +46,7 @@ Partial Public Class FormMain
 
                             CaptionArray.Add(sArray)
                             i = i.AddDays(1)
-                        Loop While i < enddate
+                        Loop While i <= enddate
                         FC = ColorTranslator.FromOle(drCaption("ForeColor"))
                         BC = ColorTranslator.FromOle(drCaption("BackColor"))
                     End If
@@ -82,11 +82,13 @@ Partial Public Class FormMain
                     Try
                         _DBcon.QueryCommand(strQuery)
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
 
                 End If
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         dtAppointmentGroups.Dispose()
@@ -171,6 +173,7 @@ Partial Public Class FormMain
                     dtReadDate = New Date(1900, 1, 1)
                 End If
             Catch ex As Exception
+                dtReadDate = New Date(1900, 1, 1)
             End Try
             If dtReadDate < New Date(1900, 1, 1) Then
                 dtReadDate = New Date(1900, 1, 1)
@@ -311,6 +314,7 @@ Partial Public Class FormMain
             _DBcon.QueryCommand(strQuery)
         End If
         dt.Dispose()
+        cpProgress.IsRunning = False
         lblCounter.Text = String.Empty
 
     End Sub
@@ -424,6 +428,7 @@ Partial Public Class FormMain
             End If
         Next
         dt.Dispose()
+        cpProgress.IsRunning = False
         lblCounter.Text = String.Empty
 
     End Sub
