@@ -27,10 +27,10 @@ Public Class HTX400
         ' starts the 29th byte.
         For Laengezaehler = 57 To Laenge Step 2
             Bestandteil = Chr("&H" & Mid(EXID, Laengezaehler, 2))
-            ' Once a "/" appears, Fertig stays True, so it and every later byte, including any 00
-            ' as Chr(0), are kept.
+            ' Once a "/" appears, Fertig stays True, so it and every later byte except 00
+            ' (Chr(0)) are kept.
             If Bestandteil = "/" Then Fertig = True
-            If Fertig = True Then
+            If Fertig = True And Bestandteil <> Chr(0) Then
                 Benutzername = Benutzername & Bestandteil
             End If
         Next
