@@ -72,18 +72,21 @@ Module ADTool
         LV.BeginUpdate()
         Try
             LV.Items.Clear()
-            Dim Dom As New System.DirectoryServices.DirectoryEntry(String.Format("WinNT://{0}", DomainName))
+            Using Dom As New System.DirectoryServices.DirectoryEntry(String.Format("WinNT://{0}", DomainName))
             Dim EList As System.DirectoryServices.DirectoryEntries = Dom.Children
 
             For Each Entry As System.DirectoryServices.DirectoryEntry In EList
+                Using Entry
                 Select Case Entry.SchemaClassName
                     ' Nur Computer anzeigen
                     Case "Computer"
                         LV.Items.Add(Entry.Name)
                 End Select
+                End Using
             Next
 
             Dom.Close()
+            End Using
             ret = True
         Catch ex As Exception
 
@@ -114,8 +117,10 @@ Module ADTool
             Dim item As ADDomainEntry
             ' ServerName does not affect which domains are listed. They come from the current
             ' forest and ServerName is only copied onto each entry.
-            Dim Domains As System.DirectoryServices.ActiveDirectory.DomainCollection = System.DirectoryServices.ActiveDirectory.Forest.GetCurrentForest().Domains
+            Using CurForest As System.DirectoryServices.ActiveDirectory.Forest = System.DirectoryServices.ActiveDirectory.Forest.GetCurrentForest()
+            Dim Domains As System.DirectoryServices.ActiveDirectory.DomainCollection = CurForest.Domains
             For Each Entry As System.DirectoryServices.ActiveDirectory.Domain In Domains
+                Using Entry
 
 
                 item = New ADDomainEntry
@@ -123,7 +128,9 @@ Module ADTool
                 item.IsrootDSE = False
                 item.Domain = Entry.Name
                 cbo.Items.Add(item)
+                End Using
             Next
+            End Using
             ret = True
         Catch ex As Exception
 
@@ -164,7 +171,7 @@ Module ADTool
     ''' <remarks></remarks>
     Public Function ADGetUser(ByVal MultiSelect As Boolean, Optional ByVal SelectedSID As String = Nothing) As List(Of String)
         Dim RetList As New List(Of String)
-        Dim FUB As New fUserBrowser
+        Using FUB As New fUserBrowser
         FUB.ListView1.MultiSelect = MultiSelect
         ' Bereits markierte Einträge setzen
         FUB.SelectedSID = SelectedSID
@@ -183,6 +190,7 @@ Module ADTool
             End If
         End If
         FUB.Close()
+        End Using
         Return RetList
     End Function
 
@@ -203,7 +211,7 @@ Module ADTool
         If F.DialogResult = DialogResult.OK Then
             Dim D As String = String.Empty
             Dim L As String = String.Empty
-            Dim DServer As New DirectoryServices.DirectoryEntry
+            Dim DServer As DirectoryServices.DirectoryEntry = Nothing
             Try
                 DServer = New DirectoryServices.DirectoryEntry(String.Format("LDAP://{0}rootDSE", F.ComboBox1.Text + "/"))
                 ' Indexing (0) throws if the attribute is missing. The Catch then leaves Ret as
@@ -226,10 +234,13 @@ Module ADTool
 
             Catch ex As Exception
 
+            Finally
+                If DServer IsNot Nothing Then DServer.Dispose()
             End Try
         Else
             Ret = Nothing
         End If
+        F.Dispose()
         Return Ret
     End Function
 
@@ -246,21 +257,24 @@ Module ADTool
         cbo.BeginUpdate()
         Try
             cbo.Items.Clear()
-            Dim Dom As New System.DirectoryServices.DirectoryEntry(String.Format("WinNT://{0}", GetDefaultDomain()))
+            Using Dom As New System.DirectoryServices.DirectoryEntry(String.Format("WinNT://{0}", GetDefaultDomain()))
             ' SchemaFilter limits enumeration to computer objects. The Select Case below checks
             ' the class again.
             Dom.Children.SchemaFilter.Add("computer")
             Dim EList As System.DirectoryServices.DirectoryEntries = Dom.Children
 
             For Each Entry As System.DirectoryServices.DirectoryEntry In EList
+                Using Entry
                 Select Case Entry.SchemaClassName
                     ' Nur Computer anzeigen
                     Case "Computer"
                         cbo.Items.Add(Entry.Name)
                 End Select
+                End Using
             Next
 
             Dom.Close()
+            End Using
             ret = True
         Catch ex As Exception
 
