@@ -69,11 +69,13 @@ Public Class FormActivePassiveOverview
         Handles lvActive.ColumnClick
 
         ' A new comparer is built on every click, sorting by the clicked column.
+        Dim order As Windows.Forms.SortOrder = _
+            If(Me.lvActive.Sorting = Windows.Forms.SortOrder.Ascending,
+               Windows.Forms.SortOrder.Descending,
+               Windows.Forms.SortOrder.Ascending)
+        Me.lvActive.Sorting = order
         lvActive.ListViewItemSorter = _
-            New ListViewItemComparer(e.Column,
-                                     If(Me.lvActive.Sorting = Windows.Forms.SortOrder.Ascending,
-                                        Windows.Forms.SortOrder.Descending,
-                                        Windows.Forms.SortOrder.Ascending))
+            New ListViewItemComparer(e.Column, order)
         Me.lvActive.Sort()
     End Sub
 
@@ -81,11 +83,13 @@ Public Class FormActivePassiveOverview
                                       ByVal e As System.Windows.Forms.ColumnClickEventArgs) _
         Handles lvPassive.ColumnClick
 
+        Dim order As Windows.Forms.SortOrder = _
+            If(Me.lvPassive.Sorting = Windows.Forms.SortOrder.Ascending,
+               Windows.Forms.SortOrder.Descending,
+               Windows.Forms.SortOrder.Ascending)
+        Me.lvPassive.Sorting = order
         lvPassive.ListViewItemSorter = _
-            New ListViewItemComparer(e.Column,
-                                     If(Me.lvActive.Sorting = Windows.Forms.SortOrder.Ascending,
-                                        Windows.Forms.SortOrder.Descending,
-                                        Windows.Forms.SortOrder.Ascending))
+            New ListViewItemComparer(e.Column, order)
         Me.lvPassive.Sort()
     End Sub
 
