@@ -90,6 +90,7 @@ Public Class FormAvailability
         Dim fauu As New FormEvrolorUserSelection(Program.UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler fauu.Saved, AddressOf AddUserToEmployeeList
         fauu.ShowDialog()
+        fauu.Dispose()
     End Sub
 
     ''' <summary>
@@ -262,6 +263,7 @@ Public Class FormAvailability
         fvr.StartDate = dtiFrom.Value
         fvr.EndDate = dtiUntil.Value
         fvr.ShowDialog()
+        fvr.Dispose()
         Application.DoEvents()
     End Sub
 
@@ -275,6 +277,7 @@ Public Class FormAvailability
         fvr.StartDate = dtiFrom.Value
         fvr.EndDate = dtiUntil.Value
         fvr.ShowDialog()
+        fvr.Dispose()
         Application.DoEvents()
     End Sub
 
@@ -349,6 +352,7 @@ Public Class FormAvailability
         fvr.StartDate = dtiFrom.Value
         fvr.EndDate = dtiUntil.Value
         fvr.ShowDialog()
+        fvr.Dispose()
         Application.DoEvents()
 
     End Sub
@@ -361,6 +365,7 @@ Public Class FormAvailability
         fvr.StartDate = dtiFrom.Value
         fvr.EndDate = dtiUntil.Value
         fvr.ShowDialog()
+        fvr.Dispose()
         Application.DoEvents()
 
     End Sub
