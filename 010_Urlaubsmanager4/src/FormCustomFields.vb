@@ -186,7 +186,7 @@ Public Class FormCustomFields
 
         'EMAILNOTIFICATION
         sbtnEmailNotification.Value = _calType.SendEmail
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnEmailNotification.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
         nodTemp.ImageIndex = 2
@@ -213,7 +213,7 @@ Public Class FormCustomFields
 
         'SCHEDULEMODEONAPPLICATION
         sbtnScheduleMode.Value = _calType.PlanMode
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnScheduleMode.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
         nodTemp.ImageIndex = 5
@@ -228,7 +228,7 @@ Public Class FormCustomFields
 
         'STATUS
         sbtnStatus.Value = _calType.Visible
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnStatus.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
         nodTemp.ImageIndex = 7
@@ -243,7 +243,7 @@ Public Class FormCustomFields
 
         'OOF
         sbtnOOF.Value = _calType.OutOfOfficeMail
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnOOF.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
         nodTemp.ImageIndex = 6
@@ -258,7 +258,7 @@ Public Class FormCustomFields
 
         'MULTIPLEAPPROVAL
         sbtnMultipleApproval.Value = _calType.MultipleApproval
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnMultipleApproval.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
 
@@ -273,7 +273,7 @@ Public Class FormCustomFields
         tvAbsenceProperties.Nodes.Add(nodTemp)
 
         sbtnTaAccess.Value = _calType.FullAssistantRights
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        sbtnTaAccess.Anchor = AnchorStyles.Left
 
         'FULLACCESSFORTA
         nodTemp = New Node
@@ -304,7 +304,7 @@ Public Class FormCustomFields
 
         End Select
 
-        sbtnCalEntry.Anchor = AnchorStyles.Left
+        cboCollision.Anchor = AnchorStyles.Left
 
         nodTemp = New Node
 
@@ -374,6 +374,7 @@ Public Class FormCustomFields
         AddHandler fuf.onSaved, AddressOf InitListView
 
         fuf.ShowDialog()
+        fuf.Dispose()
 
     End Sub
 
@@ -391,6 +392,7 @@ Public Class FormCustomFields
             AddHandler fuf.onSaved, AddressOf InitListView
 
             fuf.ShowDialog()
+            fuf.Dispose()
 
         End If
 
@@ -408,6 +410,7 @@ Public Class FormCustomFields
             AddHandler fuf.onSaved, AddressOf InitListView
 
             fuf.ShowDialog()
+            fuf.Dispose()
 
         End If
 
