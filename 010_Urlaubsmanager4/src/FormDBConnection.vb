@@ -178,15 +178,14 @@ Public Class FormDBConnection
                 connectionString = "Data Source=" & cboMSSQLServer.Text & ";User Id=" & txtUsername.Text & ";Password=" & txtPassword.Text
             End If
             'Loading Databases
-            Dim connection As New SqlConnection(connectionString)
+            Using connection As New SqlConnection(connectionString)
             connection.Open()
             'SQL Statement
-            Dim command As New SqlClient.SqlCommand("sp_databases", connection)
+            Using command As New SqlClient.SqlCommand("sp_databases", connection)
             'Set the CommandType
             command.CommandType = CommandType.StoredProcedure
             'Execute the command and pass the results to this SqlDataReader object
-            Dim dr As SqlDataReader
-            dr = command.ExecuteReader
+            Using dr As SqlDataReader = command.ExecuteReader
             Me.cboDatabase.Items.Clear()
             If dr.HasRows Then
                 While dr.Read
@@ -197,10 +196,13 @@ Public Class FormDBConnection
                     End If
                 End While
             End If
+            End Using
+            End Using
             'Set Property to prevent multiple load excecutions
             loadDBSchalter = True
             'Close DB Connection
             connection.Close()
+            End Using
             'If item count = 0 then there are no rights to load databases
             If cboDatabase.Items.Count = 0 Then
                 MessageBox.Show(My.Resources.WORD_DBCON_NoRights, My.Resources.WORD_Error, MessageBoxButtons.OK, MessageBoxIcon.Error)
