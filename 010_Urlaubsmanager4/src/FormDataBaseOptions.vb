@@ -26,6 +26,7 @@ Public Class FormDatabaseOptions
         If My.User.IsInRole(ApplicationServices.BuiltInRole.Administrator) Then
             Dim dlg As New FormDBConnection
             dlg.ShowDialog()
+            dlg.Dispose()
             Me.Activate()
         Else
             ' Starts a second copy of this program with /CONFIG, elevated through the "runas"
@@ -60,10 +61,15 @@ Public Class FormDatabaseOptions
             End If
         Next
 
-        Dim db As New Database
-        db = server.Databases(databaseName)
+        Try
+            Dim db As New Database
+            db = server.Databases(databaseName)
 
-        BackupDataBase(server, db)
+            BackupDataBase(server, db)
+        Finally
+            If servConnection.IsOpen Then servConnection.Disconnect()
+            connection.Dispose()
+        End Try
     End Sub
 
     Private Sub BackupDataBase(ByVal srv As Server, ByVal db As Database)
@@ -97,6 +103,7 @@ Public Class FormDatabaseOptions
     Private Sub btnReviewHolidayCalculation_Click(sender As System.Object, e As System.EventArgs) Handles btnReviewHolidayCalculation.Click
         Dim dlg = New FormRewriteEntryCalculation
         dlg.ShowDialog()
+        dlg.Dispose()
         ' The chosen entries get their days counted anew.
         Dim fromDate As Date
         Select Case dlg.Result.Value

@@ -25,6 +25,11 @@ namespace Microsoft.SqlServer.Management.Common
             return command;
         }
 
+        public bool IsOpen
+        {
+            get { return connection.State == ConnectionState.Open; }
+        }
+
         public void Disconnect()
         {
             connection.Close();
