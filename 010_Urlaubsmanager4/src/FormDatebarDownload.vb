@@ -109,7 +109,11 @@ Public Class FormDatebarDownload
       lblStatus.Text = My.Resources.MSG_DownloadDatebar_Searching
       Application.DoEvents()
       Dim stream As New MemoryStream
-      web.OpenRead(adress).CopyTo(stream)
+      Using web
+        Using response As Stream = web.OpenRead(adress)
+          response.CopyTo(stream)
+        End Using
+      End Using
       ' Rewinds the copied stream so that reading starts at its beginning.
       stream.Seek(0, SeekOrigin.Begin)
       Dim sr As New StreamReader(stream)
