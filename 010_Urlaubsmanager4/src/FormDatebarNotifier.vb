@@ -80,7 +80,7 @@ Public Class FormDatebarNotifier
 
         Try
             'Der Request an den Server
-            Dim request = New WebClient()
+            Using request = New WebClient()
 
             lblInfo.Text = My.Resources.Resources.MSG_DownloadDatebar_Searching
             Application.DoEvents()
@@ -88,14 +88,16 @@ Public Class FormDatebarNotifier
             Dim answerBuffer = New MemoryStream()
 
             'Die Antwortdaten in einen Stream einlesen
-            request.OpenRead(requestUrl).CopyTo(answerBuffer)
+            Using responseStream = request.OpenRead(requestUrl)
+                responseStream.CopyTo(answerBuffer)
+            End Using
             ' CopyTo leaves the buffer positioned at its end, so it is rewound before reading;
             ' otherwise the reader would see nothing.
             answerBuffer.Seek(0, SeekOrigin.Begin)
 
 
             'Den Stream lesbar machen und auslesen
-            Dim reader = New StreamReader(answerBuffer)
+            Using reader = New StreamReader(answerBuffer)
             While reader.Peek() > 0
                 Dim line = reader.ReadLine
 
@@ -116,9 +118,11 @@ Public Class FormDatebarNotifier
                     End If
                 End If
             End While
+            End Using
 
             'Den letzen Zeilenumbruch wieder entfernen
             importText = importText.TrimEnd(vbNewLine.ToCharArray)
+            End Using
         Catch ex As WebException
             ' WebException must be caught before the general Exception handler, which would
             ' otherwise take it.
