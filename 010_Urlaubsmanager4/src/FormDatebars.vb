@@ -148,6 +148,7 @@ Public Class FormDatebars
     formNewDatebar.EditDateList = New DateList With {.DateListType = DateListType.QUARTER_DATELIST}
     AddHandler formNewDatebar.Saved, AddressOf receiveChangedDateList
     formNewDatebar.ShowDialog()
+    formNewDatebar.Dispose()
   End Sub
 
   Private Sub btnEditDateBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditDateBar.Click
@@ -155,6 +156,7 @@ Public Class FormDatebars
     form.EditDateList = _selectedDateBarList
     AddHandler form.Saved, AddressOf receiveChangedDateList
     form.ShowDialog()
+    form.Dispose()
   End Sub
 
   Private Sub btnDeleteDateBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDateBar.Click
@@ -198,6 +200,7 @@ Public Class FormDatebars
         frm.EditDateList = _selectedDateBarList
         AddHandler frm.Saved, AddressOf receiveChangedDateList
         frm.ShowDialog()
+        frm.Dispose()
       End If
     End If
   End Sub
@@ -228,6 +231,7 @@ Public Class FormDatebars
         frm.EditDateList = _selectedDateBarList
         AddHandler frm.Saved, AddressOf receiveChangedDateList
         frm.ShowDialog()
+        frm.Dispose()
       End If
     End If
   End Sub
@@ -299,9 +303,10 @@ Public Class FormDatebars
     If Program.UM4.LoggedUser.HasAuthorisation("UM_DATEBARS_ADMINISTRATION") Then
 
       ' Order matters: deletions run first, then lists are saved and get their IDs, and only then
-      ' are unit links rewritten, so newly created lists already carry a stored ID.
+      ' are unit links rewritten, so newly created lists already carry a stored ID. Lists never
+      ' stored carry the default ID and have nothing to delete.
       For Each dl As Datelist In _dateListsToDelete
-        Program.UM4.DeleteDateList(dl)
+        If dl.DateListID <> New Datelist().DateListID Then Program.UM4.DeleteDateList(dl)
       Next
 
       For Each dl As Datelist In _dateLists
@@ -390,11 +395,12 @@ Public Class FormDatebars
 
   ''' <summary>
   ''' Compares by DateListID rather than by reference, so any instance carrying a marked ID counts
-  ''' as marked.
+  ''' as marked. Lists not yet stored share the default ID and count only by reference.
   ''' </summary>
   Private Function IsMarkedForDeletion(ByVal dl As Datelist) As Boolean
+    Dim unsavedID = New Datelist().DateListID
     For Each dlDeleting As Datelist In _dateListsToDelete
-      If dlDeleting.DateListID = dl.DateListID Then
+      If dlDeleting Is dl OrElse (dlDeleting.DateListID = dl.DateListID AndAlso dl.DateListID <> unsavedID) Then
         Return True
       End If
     Next
@@ -544,7 +550,7 @@ Public Class FormDatebars
       For Each lvsearched As ListViewItem In Me.lstLeft.Items
         If lvsearched.Text = oName Then
           'Sucht Item aus der lstLeft
-          Dim lvsearchedItem As ListViewItem = Me.lstLeft.FindItemWithText(oName, False, 0)
+          Dim lvsearchedItem As ListViewItem = lvsearched
           lvi = lvsearchedItem
           lvsearchedItem.Tag = dList
           lvsearchedItem.Text = dList.DateListName
@@ -557,7 +563,7 @@ Public Class FormDatebars
       For Each lvsearched As ListViewItem In Me.lstRight.Items
         If lvsearched.Text = oName Then
           'Sucht Item aus der lstRight
-          Dim lvsearchedItem As ListViewItem = Me.lstRight.FindItemWithText(oName, False, 0)
+          Dim lvsearchedItem As ListViewItem = lvsearched
           lvi = lvsearchedItem
           lvsearchedItem.Tag = dList
           lvsearchedItem.Text = dList.DateListName
@@ -582,6 +588,7 @@ Public Class FormDatebars
     form.FromRequest = False
     AddHandler form.Saved, AddressOf receiveDownloadedDateLists
     form.ShowDialog()
+    form.Dispose()
   End Sub
 
   ''' <summary>
