@@ -167,7 +167,7 @@ Public Class FormDynamicReports
             Dim Dates As DateTime = New System.DateTime(_startDate.Year, 1, 1)
             ' Months are walked from 1 January of the start year so the remaining leave is
             ' recalculated for every month before the range. A month's rows are added only when
-            ' its first day is on or after _startDate. With StartDate 1 March 2023, January and
+            ' its last day is on or after _startDate. With StartDate 1 March 2023, January and
             ' February are calculated but not shown.
             While Dates <= _endDate
 
@@ -178,16 +178,18 @@ Public Class FormDynamicReports
 
                 row = m_dataSet.Tables("dtSelectionEntries").NewRow
                 ' Each month opens with a header row: the month name goes into the first column
-                ' and the remaining cells repeat the column captions. The report therefore gets
+                ' and the remaining text cells repeat the column captions. The report therefore gets
                 ' its headings from data rows, not from generated captions.
                 row(0) = Dates.ToString(" MMMM yyyy")
 
                 'Fülle den Rest mit den Spaltenüberschriften auf
                 For i As Integer = 1 To (m_dataSet.Tables("dtSelectionEntries").Columns.Count - 1)
-                    row(i) = m_dataSet.Tables("dtSelectionEntries").Columns.Item(i).Caption
+                    If m_dataSet.Tables("dtSelectionEntries").Columns.Item(i).DataType Is GetType(String) Then
+                        row(i) = m_dataSet.Tables("dtSelectionEntries").Columns.Item(i).Caption
+                    End If
                 Next
 
-                If Dates >= _startDate Then
+                If EndOfMonth >= _startDate Then
                     m_dataSet.Tables("dtSelectionEntries").Rows.Add(row)
                 End If
 
@@ -300,7 +302,7 @@ Public Class FormDynamicReports
 
                         Next
 
-                        If Dates >= _startDate Then
+                        If EndOfMonth >= _startDate Then
                             m_dataSet.Tables("dtSelectionEntries").Rows.Add(row)
                         End If
 
@@ -318,11 +320,13 @@ Public Class FormDynamicReports
             If showOptionsDialog Then
                 ' Cancelling the dialog closes the form before any report definition is built.
                 If optionsDlg.ShowDialog() <> DialogResult.OK Then
+                    optionsDlg.Dispose()
                     Me.Close()
                     Return
                 End If
             End If
             Dim selectedFields As List(Of String) = optionsDlg.GetSelectedFields()
+            optionsDlg.Dispose()
 
             ' The previous definition stream is disposed before it is replaced.
             If m_rdl IsNot Nothing Then
