@@ -78,6 +78,11 @@ Public Class FormEditDatebar
             hasError = True
         End If
 
+        If _originalCalendarDateRange IsNot Nothing AndAlso Not dtiStart.IsEmpty AndAlso Not dtiEnd.IsEmpty AndAlso dtiEnd.Value < dtiStart.Value Then
+            HighlighterDateBarEntry.SetHighlightColor(dtiEnd, DevComponents.DotNetBar.Validator.eHighlightColor.Red)
+            hasError = True
+        End If
+
         If hasError = False Then
             ' When editing, the old range is removed first, so days dropped by a shortened range
             ' disappear from the list.
@@ -89,13 +94,13 @@ Public Class FormEditDatebar
             Dim date_tmp As DateTime = dtiStart.Value
             Dim cd As CalendarDate = Nothing
             ' Both ends are inclusive: start 3 Mar and end 5 Mar add three entries (3, 4, 5). If
-            ' end is before start, nothing is added, but an edited range has already been deleted
+            ' end is before start, nothing is added; such an edit is rejected by the validation
             ' above.
             While date_tmp <= dtiEnd.Value
                 cd = New CalendarDate()
                 Dim _tmpID As ULong = 0
                 If _originalCalendarDateRange IsNot Nothing Then
-                    cd.ID = _originalCalendarDateRange.StartDate.ID
+                    _tmpID = _originalCalendarDateRange.StartDate.ID
                 End If
                 ' Validation above rejects blank captions, so the trimmed caption is never empty.
                 AddDate(_dateList, txtCaption.Text.Trim(), date_tmp, _tmpID)
