@@ -274,6 +274,7 @@ Public Class FormEmployeeinformation
         ' The string "Deductions" or "Request" selects which entries the dialog shows.
         ufrm.SelectedControl = sender
         ufrm.ShowDialog()
+        ufrm.Dispose()
     End Sub
 
     Private firstload As Boolean = True
@@ -295,28 +296,33 @@ Public Class FormEmployeeinformation
     End Sub
 
     Private Sub txtLeavePrevYear_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLeavePrevYear.Leave
-        ' The text is parsed without a check, so empty or invalid input throws here.
-        _userVacationData.CarriedLeave = Decimal.Parse(txtLeavePrevYear.Text)
+        ' Empty or invalid input is discarded, and FillContents shows the stored value again.
+        Dim value As Decimal
+        If Decimal.TryParse(txtLeavePrevYear.Text, value) Then _userVacationData.CarriedLeave = value
         FillContents()
     End Sub
 
     Private Sub txtPaidPrevYear_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPaidPrevYear.Leave
-        _userVacationData.LeavePaidBeforeExpiry = Decimal.Parse(txtPaidPrevYear.Text)
+        Dim value As Decimal
+        If Decimal.TryParse(txtPaidPrevYear.Text, value) Then _userVacationData.LeavePaidBeforeExpiry = value
         FillContents()
     End Sub
 
     Private Sub txtAnnualLeave_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnnualLeave.Leave
-        _userVacationData.AnnualLeave = Decimal.Parse(txtAnnualLeave.Text)
+        Dim value As Decimal
+        If Decimal.TryParse(txtAnnualLeave.Text, value) Then _userVacationData.AnnualLeave = value
         FillContents()
     End Sub
 
     Private Sub txtSpecialLeave_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSpecialLeave.Leave
-        _userVacationData.SpecialLeave = Decimal.Parse(txtSpecialLeave.Text)
+        Dim value As Decimal
+        If Decimal.TryParse(txtSpecialLeave.Text, value) Then _userVacationData.SpecialLeave = value
         FillContents()
     End Sub
 
     Private Sub txtPaydLeave_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPaydLeave.Leave
-        _userVacationData.LeavePaidAfterExpiry = Decimal.Parse(txtPaydLeave.Text)
+        Dim value As Decimal
+        If Decimal.TryParse(txtPaydLeave.Text, value) Then _userVacationData.LeavePaidAfterExpiry = value
         FillContents()
     End Sub
 
