@@ -615,6 +615,7 @@ Public Class FormEntryOverview
     ' used, not dtpTo's year. If the list is empty, it stays dtpTo's date from LoadEntries.
     fo.SelectedYear = endDate.Year
     fo.ShowDialog()
+    fo.Dispose()
     Application.DoEvents()
 
   End Sub
@@ -642,7 +643,7 @@ Public Class FormEntryOverview
 
       ' The selection handler sets _year to the selected row's year, so this matches the year used
       ' above.
-      lblPrevYear.Text = Math.Round(UM4.GetOverTimeLeaveOfPrevYearInHours(_user, _year)).ToString("0.00")
+      lblPrevYear.Text = Math.Round(UM4.GetOverTimeLeaveOfPrevYearInHours(_user, _year), 2).ToString("0.00")
       lblTotal.Text = Math.Round(calEntries.OvertimeMadeInHours, 2).ToString("0.00")
       lblTaken.Text = Math.Round(calEntries.OvertimeTakenInHours, 2).ToString("0.00")
     Catch ex As Exception
@@ -662,6 +663,7 @@ Public Class FormEntryOverview
       AddHandler fep.EntryRecalculated, AddressOf Reload
       fep.Text = My.Resources.WORD_PropertiesOf + ": " + .Type.AbsName
       fep.ShowDialog()
+      fep.Dispose()
     End With
   End Sub
 
@@ -673,6 +675,7 @@ Public Class FormEntryOverview
     Dim fe As New FormEmployeeinformation(_user, _year, False)
     AddHandler fe.Saved, AddressOf SendYearDataChanged
     fe.ShowDialog()
+    fe.Dispose()
 
   End Sub
 
@@ -779,6 +782,7 @@ Public Class FormEntryOverview
     ' Parameters are ';'-separated: name, start year, an empty field, and the date range text.
     frm.Parameters = _user.FirstName + " " + _user.SurName + ";" + CStr(dtpFrom.Value.Year) + ";" + ";" + CStr(dtpFrom.Value) + " - " + CStr(dtpTo.Value)
     frm.ShowDialog()
+    frm.Dispose()
 
   End Sub
 
@@ -803,6 +807,7 @@ Public Class FormEntryOverview
     'Parameters: username;year;;TimeIntervall;OvertimeMade;OvertimeTaken;AvaliableOvertime
     frm.Parameters = _user.FirstName + " " + _user.SurName + ";" + CStr(dtpFrom.Value.Year) + ";" + ";" + CStr(dtpFrom.Value) + " - " + CStr(dtpTo.Value) + ";" + lblTotal.Text + ";" + lblTaken.Text + ";" + lblAvaliable.Text
     frm.ShowDialog()
+    frm.Dispose()
 
   End Sub
 
@@ -1124,12 +1129,14 @@ Public Class FormEntryOverview
     Dim fse As New FormSetCalendarEntry(CType(lstCurrent.SelectedItems(0).Tag, EvroLor.Utils.CalendarEntry), New List(Of EvroLor.Utils.AbsenceUser) From {User}, True)
     AddHandler fse.SaveClicked, AddressOf PassEntryChange
     fse.ShowDialog()
+    fse.Dispose()
   End Sub
 
   Private Sub cbtnAllEdit_Click(sender As Object, e As EventArgs) Handles cbtnAllEdit.Click
     Dim fse As New FormSetCalendarEntry(CType(lstEntries.SelectedItems(0).Tag, EvroLor.Utils.CalendarEntry), New List(Of EvroLor.Utils.AbsenceUser) From {User}, True)
     AddHandler fse.SaveClicked, AddressOf PassEntryChange
     fse.ShowDialog()
+    fse.Dispose()
   End Sub
 
   ''' <summary>
