@@ -427,6 +427,7 @@ Public Class FormEntryProperties
         oFrm.Parameters = _calEntry.Type.AbsName
         oFrm.ReportResource = "Urlaubsmanager4.EntryProperties.rdlc"
         oFrm.ShowDialog()
+        oFrm.Dispose()
     End Sub
 
     Private Sub btnRestore_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRestore.Click
@@ -464,6 +465,8 @@ Public Class FormEntryProperties
             ' first list element as the new deputy. A Nothing list changes nothing.
             AddHandler Frm.Saved, AddressOf ReassignDeputy
             Frm.ShowDialog()
+            RemoveHandler Frm.Saved, AddressOf ReassignDeputy
+            Frm.Dispose()
         End If
     End Sub
 
