@@ -35,7 +35,7 @@ Public Class FormEntryTypeManagement
             swAbsPresence.Enabled = Program.FullTypeEditorEnabled
             swAbsPresence.Value = False
         Else
-            swAbsPresence.Enabled = True
+            swAbsPresence.Enabled = EntryType Is Nothing OrElse Program.FullTypeEditorEnabled
         End If
     End Sub
 
@@ -261,6 +261,7 @@ Public Class FormEntryTypeManagement
         dlg.CalType = Me.EntryType
         dlg.ShowTypeProperties = False
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
 #End Region
