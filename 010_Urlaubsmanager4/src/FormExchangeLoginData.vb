@@ -97,6 +97,7 @@ Public Class FormExchangeLoginData
             ' The bar counts top-level folders, not percent: with 8 folders, each finished folder
             ' moves it one step from 1 to 8.
             Me.pbTesting.Maximum = topLevelFolders.Count
+            Me.inExchangeTest = True
             Me.bwCalendarsTest.RunWorkerAsync(service)
             Me.btnTest.Text = My.Resources.WORD_Stop
         Else
@@ -206,6 +207,9 @@ Public Class FormExchangeLoginData
             ' btnTest_Click.
             Me.bwCalendarsTest.ReportProgress(i)
         Next
+        If Me.bwCalendarsTest.CancellationPending Then
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub bwCalendarsTest_ProgressChanged(sender As System.Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles bwCalendarsTest.ProgressChanged
@@ -213,6 +217,14 @@ Public Class FormExchangeLoginData
     End Sub
 
     Private Sub bwCalendarsTest_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwCalendarsTest.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Me.Cursor = Cursors.Default
+            Me.pbTesting.Visible = False
+            Me.btnTest.Text = My.Resources.WORD_Test
+            Me.inExchangeTest = False
+            MessageBox.Show(e.Error.Message)
+            Return
+        End If
         If e.Cancelled Then
             Me.Cursor = Cursors.Default
             Me.pbTesting.Visible = False
