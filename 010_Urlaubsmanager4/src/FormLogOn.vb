@@ -31,6 +31,8 @@ Public Class FormLogOn
         ' name gets filled.
         AddHandler selectuser.Saved, AddressOf AddUserToLogon
         selectuser.ShowDialog()
+        RemoveHandler selectuser.Saved, AddressOf AddUserToLogon
+        selectuser.Dispose()
 
     End Sub
     
