@@ -49,6 +49,9 @@ Public Class FormLoginConfig
                 Me.rbtnDefaultLoginWindows.Checked = True
         End Select
 
+        ' Apply the standalone state again after the login switches have been loaded.
+        sbtnAllowStandalone_ValueChanged(Me.sbtnAllowStandalone, System.EventArgs.Empty)
+
     End Sub
 
     Private Sub SaveSettings()
@@ -115,8 +118,9 @@ Public Class FormLoginConfig
     End Sub
 
     Private Sub btnChangeAdminPassword_Click(sender As System.Object, e As System.EventArgs) Handles btnChangeAdminPassword.Click
-        Dim adminPasswordForm As New FormAdminPassword
-        adminPasswordForm.ShowDialog()
+        Using adminPasswordForm As New FormAdminPassword
+            adminPasswordForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
