@@ -64,6 +64,8 @@ Public Class FormLogonButtons
             exAuthPossible = Not Program.UM4.GetUserByExchangeID(appExchSes.CurrentUser.Address).ID = 0
         Catch ex As Exception
             exAuthPossible = False
+        Finally
+            ReleaseExchangeSession(appExchSes)
         End Try
 
 
@@ -102,8 +104,8 @@ Public Class FormLogonButtons
     End Sub
 
     ''' <summary>
-    ''' Each successful branch sets DialogResult and falls through; each failure returns and keeps
-    ''' the dialog open for another try.
+    ''' Each successful branch sets DialogResult and falls through; each failure keeps the dialog
+    ''' open for another try, and a failed administrator or manual login falls through as well.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim encrypter As New EvroLor.Common.Cryptor
@@ -116,7 +118,6 @@ Public Class FormLogonButtons
                     CloseOK()
                 Else
                     MessageBox.Show(msg)
-                    Return
                 End If
 
             Case LOGIN_EXCHANGE
@@ -128,11 +129,14 @@ Public Class FormLogonButtons
                 Catch ex As Exception
                     ' A failed Redemption logon returns without a message, and the dialog stays
                     ' open.
+                    ReleaseExchangeSession(appExchSes)
                     Return
                 End Try
                 If Not appExchSes Is Nothing Then
                     Dim msg As String = ""
-                    If Program.UM4.AuthenticateUserByExchangeID(appExchSes.CurrentUser.Address, msg) Then
+                    Dim authenticated As Boolean = Program.UM4.AuthenticateUserByExchangeID(appExchSes.CurrentUser.Address, msg)
+                    ReleaseExchangeSession(appExchSes)
+                    If authenticated Then
                         If chkSaveLogin.Checked Then
                             ' Save login
                             My.Settings.UM4_LoginMode = _currentLoginMode
@@ -186,7 +190,6 @@ Public Class FormLogonButtons
                     CloseOK()
                 Else
                     MessageBox.Show(msg)
-                    Return
                 End If
 
             Case LOGIN_WINAUTH
@@ -249,6 +252,17 @@ Public Class FormLogonButtons
         Me.DialogResult = DialogResult.OK
     End Sub
 
+    Private Sub ReleaseExchangeSession(ByVal session As Redemption.RDOSession)
+        If session Is Nothing Then Return
+        Try
+            If session.LoggedOn Then session.Logoff()
+        Catch ex As Exception
+        End Try
+        If System.Runtime.InteropServices.Marshal.IsComObject(session) Then
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(session)
+        End If
+    End Sub
+
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.DialogResult = DialogResult.Cancel
         ' At start-up, cancelling ends the whole application; in switch mode only the dialog
@@ -288,6 +302,8 @@ Public Class FormLogonButtons
         frmUserSelection.HidePassives = True
         ' ShowDialog blocks, so Tag is already set, or still Nothing, when it is checked below.
         frmUserSelection.ShowDialog()
+        RemoveHandler frmUserSelection.Saved, New EvroLor.Controls.FormEvrolorUserSelection.SavedEventHandler(AddressOf AddUserToLogon)
+        frmUserSelection.Dispose()
     End Sub
 
     Private Sub btnEmployee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnManualLogin.Click
@@ -430,11 +446,14 @@ Public Class FormLogonButtons
                 appExchSes = RedemptionLoader.new_RDOSession()
                 appExchSes.Logon()
             Catch ex As Exception
+                ReleaseExchangeSession(appExchSes)
                 Return
             End Try
             If Not appExchSes Is Nothing Then
                 Dim msg As String = ""
-                If Program.UM4.AuthenticateUserByExchangeID(appExchSes.CurrentUser.Address, msg) Then
+                Dim authenticated As Boolean = Program.UM4.AuthenticateUserByExchangeID(appExchSes.CurrentUser.Address, msg)
+                ReleaseExchangeSession(appExchSes)
+                If authenticated Then
                     If chkSaveLogin.Checked Then
                         ' Save login
                         My.Settings.UM4_LoginMode = _currentLoginMode
@@ -513,6 +532,7 @@ Public Class FormLogonButtons
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Application.Restart()
         End If
+        frm.Dispose()
 
     End Sub
 End Class

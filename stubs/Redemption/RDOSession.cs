@@ -66,6 +66,16 @@ namespace Redemption
             mailbox = address;
         }
 
+        public bool LoggedOn
+        {
+            get { return mailbox != null; }
+        }
+
+        public void Logoff()
+        {
+            mailbox = null;
+        }
+
         private string Mailbox
         {
             get
