@@ -24,7 +24,7 @@ Public Class FormMonthOverView
     Dim LinieFusszeile As New Pen(Color.Blue, 1)
     Dim StrStift As Brush = Brushes.Black
     Dim CellBackcolor As Brush = Brushes.WhiteSmoke
-    Dim FreieTage As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Percent10, Color.Silver, _freeDaysColor)
+    Dim FreieTage As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Percent10, Color.Silver, Color.LemonChiffon)
     Dim ArbeitsTage As Brush = Brushes.Transparent
     Dim x As Single = 0.0!
     Dim y As Single = 0.0!
@@ -176,7 +176,9 @@ Public Class FormMonthOverView
 
         If PrintDateBars Then
             'Name der Datumsliste malen
-            g.FillRectangle(New SolidBrush(Color.FromArgb(_dateList.BackColor)), x, y, layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart + layoutValues.WidthUserName, layoutValues.HeightDatebar)
+            Using dateListBack As New SolidBrush(Color.FromArgb(_dateList.BackColor))
+                g.FillRectangle(dateListBack, x, y, layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart + layoutValues.WidthUserName, layoutValues.HeightDatebar)
+            End Using
             g.DrawRectangle(Stift, x, y, layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart + layoutValues.WidthUserName, layoutValues.HeightDatebar)
             g.DrawString(_dateList.DateListName, Myfont, StrStift, x + 4, y + 4)
 
@@ -211,8 +213,15 @@ Public Class FormMonthOverView
                             ' A run that starts on the last day of the range has only one cell, so
                             ' only the first three characters of the name are shown.
                             If eintrag.DateValue = New Date(_year, _endmonth, System.DateTime.DaysInMonth(_year, _endmonth)) Then
-                                g.FillRectangle(New SolidBrush(m_Collor), kaesten)
+                                Using dateBrush As New SolidBrush(m_Collor)
+                                    g.FillRectangle(dateBrush, kaesten)
+                                End Using
                                 g.DrawString(eintrag.Name.Substring(0, Math.Min(3, eintrag.Name.Length)), Myfont, StrStift, drawposx, drawposy)
+                            ElseIf allDates.IndexOf(eintrag) = allDates.Count - 1 OrElse allDates(allDates.IndexOf(eintrag) + 1).Name <> eintrag.Name Then
+                                Using dateBrush As New SolidBrush(m_Collor)
+                                    g.FillRectangle(dateBrush, kaesten)
+                                End Using
+                                g.DrawString(eintrag.Name, Myfont, StrStift, drawposx, drawposy)
                             End If
                         ElseIf aktDienstplanName = eintrag.Name Then
                             kaesten.Width += layoutValues.MonthCellWidth
@@ -221,12 +230,16 @@ Public Class FormMonthOverView
                             ' in the list.
                             If allDates.IndexOf(eintrag) < allDates.Count - 1 Then
                                 If allDates(allDates.IndexOf(eintrag) + 1).Name <> eintrag.Name OrElse eintrag.DateValue = New Date(_year, _endmonth, System.DateTime.DaysInMonth(_year, _endmonth)) Then
-                                    g.FillRectangle(New SolidBrush(m_Collor), kaesten)
+                                    Using dateBrush As New SolidBrush(m_Collor)
+                                        g.FillRectangle(dateBrush, kaesten)
+                                    End Using
                                     g.DrawString(eintrag.Name, Myfont, StrStift, drawposx, drawposy)
 
                                 End If
                             Else
-                                g.FillRectangle(New SolidBrush(m_Collor), kaesten)
+                                Using dateBrush As New SolidBrush(m_Collor)
+                                    g.FillRectangle(dateBrush, kaesten)
+                                End Using
                                 g.DrawString(eintrag.Name, Myfont, StrStift, drawposx, drawposy)
                             End If
                         End If
@@ -250,6 +263,7 @@ Public Class FormMonthOverView
         ' When the rows fill the last page exactly, an extra page follows with only the legend and
         ' footer. For example, 64 users at 32 per page give 3 pages.
         If restAnzahl = 0 Then
+            Me.GetCurrentAbsTypes()
             Me.seit = gesamtseitenAnzahl + 1
         Else
             Me.GetCurrentAbsTypes()
@@ -329,7 +343,7 @@ Public Class FormMonthOverView
 
             g.DrawRectangle(Stift, x, y, layoutValues.MonthCellWidth, layoutValues.HeightDayLabels)
             'Schrift-Rotation als Datentype für die Monate-Laberln
-            Dim rotescFont As New Font("Calibri", 8 - (_endmonth - _month))
+            Dim rotescFont As New Font("Calibri", Math.Max(1, 8 - (_endmonth - _month)))
             If _month = _endmonth Then
                 g.DrawString(omDate.ToString("ddd"), Myfont, Me.StrStift, x - 1, y)
             Else
@@ -421,7 +435,9 @@ Public Class FormMonthOverView
                 ' Days before the entry date or after the retirement date get a dark overlay. It
                 ' is drawn after the work-day fill so it stays on top.
                 If omDate < akUser.EntryDate OrElse omDate > akUser.RetirementDate Then
-                    g.FillRectangle(New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkHorizontal, Color.Gray, Color.Transparent), x + 1, y + 1, layoutValues.MonthCellWidth - 2, layoutValues.MonthCellHeight - 2)
+                    Using ausserDienst As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkHorizontal, Color.Gray, Color.Transparent)
+                        g.FillRectangle(ausserDienst, x + 1, y + 1, layoutValues.MonthCellWidth - 2, layoutValues.MonthCellHeight - 2)
+                    End Using
                 End If
                 omDate = omDate.AddDays(1)
                 x += layoutValues.MonthCellWidth
@@ -516,7 +532,9 @@ Public Class FormMonthOverView
                                         End If
                                     End If
 
-                                    g.FillRectangle(New SolidBrush(m_Color), kasten)
+                                    Using entryBrush As New SolidBrush(m_Color)
+                                        g.FillRectangle(entryBrush, kasten)
+                                    End Using
 
                                     ' The text box is pushed down below the top of the bar. With
                                     ' 20-high rows both branches shift it by 8; only taller rows
@@ -528,7 +546,9 @@ Public Class FormMonthOverView
                                         kasten.Y += layoutValues.MonthCellHeight - 12
                                     End If
 
-                                    g.DrawString(AktuellerEntry.Type.AbsName, DayFont, New SolidBrush(fontColor), kasten, New StringFormat(StringFormatFlags.LineLimit))
+                                    Using fontBrush As New SolidBrush(fontColor)
+                                        g.DrawString(AktuellerEntry.Type.AbsName, DayFont, fontBrush, kasten, New StringFormat(StringFormatFlags.LineLimit))
+                                    End Using
 
                                     If Not AktuellerEntry.User.ActualRegionHolidays.Any Then
                                         AktuellerEntry.User.ActualRegionHolidays.AddRange(akUser.ActualRegionHolidays)
@@ -590,7 +610,10 @@ Public Class FormMonthOverView
                                             kasten.X += cellbreitedurch2
                                         End If
 
-                                        If aktuelleAbsence.EntryEnd > bis Then
+                                        If aktuelleAbsence.EntryEnd >= bis AndAlso aktuelleAbsence.EntryStart <= von Then
+                                            kasten.X = CInt(x)
+                                            kasten.Width = CInt((((bis - von).TotalDays) + 1) * layoutValues.MonthCellWidth)
+                                        ElseIf aktuelleAbsence.EntryEnd > bis Then
                                             kasten.Width -= (aktuelleAbsence.EntryEnd - bis).Days * layoutValues.MonthCellWidth
                                         ElseIf aktuelleAbsence.EntryStart < von Then
                                             Dim nachherEntryStart As Integer = (aktuelleAbsence.EntryEnd - von).Days + 1
@@ -605,7 +628,9 @@ Public Class FormMonthOverView
                                         ' so the text starts at the top of the strip.
                                         kasten.Y -= 1
 
-                                        g.DrawString(My.Resources.WORD_Deputy & " " & aktuelleAbsence.User.FirstName & " " & aktuelleAbsence.User.SurName, DayFont, New SolidBrush(fontColor), kasten, New StringFormat(StringFormatFlags.LineLimit))
+                                        Using fontBrush As New SolidBrush(fontColor)
+                                            g.DrawString(My.Resources.WORD_Deputy & " " & aktuelleAbsence.User.FirstName & " " & aktuelleAbsence.User.SurName, DayFont, fontBrush, kasten, New StringFormat(StringFormatFlags.LineLimit))
+                                        End Using
 
                                     End If
                                 End If
@@ -658,10 +683,13 @@ Public Class FormMonthOverView
                                 ' project whose final date lies outside the printed range is not
                                 ' drawn.
                                 If dateListEntriesCount = DirectCast(projectDates.Dates, List(Of CalendarDate)).Count - 1 Then
-                                    g.FillRectangle(New Drawing2D.HatchBrush(Drawing2D.HatchStyle.SmallConfetti, semiTransColor, m_Color), kasten)
+                                    Using projectBrush As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.SmallConfetti, semiTransColor, m_Color)
+                                        g.FillRectangle(projectBrush, kasten)
+                                    End Using
 
                                     Dim fontBrush As New SolidBrush(Color.FromArgb(projectDates.ForeColor))
                                     g.DrawString(projectDates.DateListName, DayFont, fontBrush, lposx, lposy - 2)
+                                    fontBrush.Dispose()
                                 End If
                             End If
                         Next
@@ -702,6 +730,9 @@ Public Class FormMonthOverView
                 ' rows stay aligned.
                 If userYearStatistics Is Nothing Then
                     y += layoutValues.MonthCellHeight
+                    If i Mod anzahlProSeite = 0 AndAlso i > 0 Then
+                        Exit For
+                    End If
                     Continue For
                 End If
                 g.DrawRectangle(Stift, x, y, layoutValues.WidthMonthStart, layoutValues.MonthCellHeight)
@@ -745,15 +776,19 @@ Public Class FormMonthOverView
         For i As Integer = zaehlerStartIndex To _locUserList.Count
             Dim akUser As AbsenceUser = _locUserList(i - 1)
             'Die Backcolor der OE nehmen
-            g.FillRectangle(New SolidBrush(akUser.OrgUnit.BackColor), x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y, layoutValues.WidthUserName, layoutValues.MonthCellHeight)
+            Using orgUnitBack As New SolidBrush(akUser.OrgUnit.BackColor)
+                g.FillRectangle(orgUnitBack, x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y, layoutValues.WidthUserName, layoutValues.MonthCellHeight)
+            End Using
             g.DrawRectangle(Stift, x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y, layoutValues.WidthUserName, layoutValues.MonthCellHeight)
 
+            Dim fontBrush As New SolidBrush(akUser.OrgUnit.ForeColor)
             If GroupByOrgUnit Then
-                g.DrawString(akUser.FirstName & " " & akUser.SurName, Me.Myfont, New SolidBrush(akUser.OrgUnit.ForeColor), x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + 1)
-                g.DrawString("(" & akUser.OrgUnit.Name & ")", Me.Myfont, New SolidBrush(akUser.OrgUnit.ForeColor), x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + 14)
+                g.DrawString(akUser.FirstName & " " & akUser.SurName, Me.Myfont, fontBrush, x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + 1)
+                g.DrawString("(" & akUser.OrgUnit.Name & ")", Me.Myfont, fontBrush, x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + 14)
             Else
-                g.DrawString(akUser.FirstName & " " & akUser.SurName, Me.Myfont, New SolidBrush(akUser.OrgUnit.ForeColor), x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + layoutValues.MonthCellHeight - 14)
+                g.DrawString(akUser.FirstName & " " & akUser.SurName, Me.Myfont, fontBrush, x + layoutValues.WidthPersonalNumber + layoutValues.WidthMonthStart, y + layoutValues.MonthCellHeight - 14)
             End If
+            fontBrush.Dispose()
 
             y += layoutValues.MonthCellHeight
 
@@ -774,6 +809,9 @@ Public Class FormMonthOverView
 
                 If userYearStatistics Is Nothing Then
                     y += layoutValues.MonthCellHeight
+                    If i Mod anzahlProSeite = 0 AndAlso i > 0 Then
+                        Exit For
+                    End If
                     Continue For
                 End If
 
@@ -820,8 +858,11 @@ Public Class FormMonthOverView
                         Dim fontBrush As New SolidBrush(Color.FromArgb(cet.ForeColor))
                         ' Swatches are 250 wide and rows are 20 apart, matching the 20 per type in
                         ' the page count.
-                        g.FillRectangle(New SolidBrush(Color.FromArgb(cet.BackColor)), x - 2, y - 2, 250, 15)
+                        Using backBrush As New SolidBrush(Color.FromArgb(cet.BackColor))
+                            g.FillRectangle(backBrush, x - 2, y - 2, 250, 15)
+                        End Using
                         g.DrawString(cet.AbsName, Me.Myfont, fontBrush, x, y)
+                        fontBrush.Dispose()
                         y += 20
                     Next
                 End If
