@@ -56,6 +56,8 @@ Public Class FormNewYear
         ' Saved from the employee form is passed on as this form's own Saved event.
         AddHandler formEmploInfo.Saved, AddressOf SavedYear
         formEmploInfo.ShowDialog()
+        RemoveHandler formEmploInfo.Saved, AddressOf SavedYear
+        formEmploInfo.Dispose()
         ' ShowDialog blocks, so this form closes only after the employee form has been closed.
         Me.Close()
     End Sub
