@@ -552,6 +552,7 @@ Public Class FormOvertimeDetails
         End If
         Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
+        changeForm.Dispose()
     End Sub
 
     Private Sub btnManualEntryEdit_Click(sender As Object, e As EventArgs) Handles btnManualEntryEdit.Click
@@ -616,6 +617,7 @@ Public Class FormOvertimeDetails
         ' on btnRefresh.
         AddHandler addOvertimeFrm.SavedOvertime, AddressOf InitListViews
         addOvertimeFrm.ShowDialog()
+        addOvertimeFrm.Dispose()
 
     End Sub
 
@@ -649,6 +651,7 @@ Public Class FormOvertimeDetails
 
         AddHandler addOvertimeFrm.SavedOvertime, AddressOf InitListViews
         addOvertimeFrm.ShowDialog()
+        addOvertimeFrm.Dispose()
 
     End Sub
 
@@ -657,6 +660,7 @@ Public Class FormOvertimeDetails
         ' selection (see lstOvertimeTaken_MouseClick).
         Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeTaken.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
+        changeForm.Dispose()
     End Sub
 
     Private Sub btnOvertimeTakenRemove_Click(sender As Object, e As EventArgs) Handles btnOvertimeTakenRemove.Click
@@ -693,6 +697,7 @@ Public Class FormOvertimeDetails
         End If
         Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
+        changeForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -701,6 +706,7 @@ Public Class FormOvertimeDetails
     Private Sub cbtnMadeEdit_Click(sender As Object, e As EventArgs) Handles cbtnMadeEdit.Click
         Dim changeForm As New FormSetCalendarEntry(DirectCast(lstOvertimeMade.SelectedItems(0).Tag, CalendarEntry), New List(Of AbsenceUser) From {_user}, True)
         changeForm.ShowDialog()
+        changeForm.Dispose()
     End Sub
 
 #End Region
@@ -792,6 +798,7 @@ Public Class FormOvertimeDetails
         addOvertimeFrm.User = Me._user
         AddHandler addOvertimeFrm.SavedOvertime, AddressOf InitListViews
         addOvertimeFrm.ShowDialog()
+        addOvertimeFrm.Dispose()
 
     End Sub
 
