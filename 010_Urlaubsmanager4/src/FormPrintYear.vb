@@ -312,59 +312,61 @@ Public Class FormPrintYear
                                 If Eintrag.ActualStatus = "APPLICATION" OrElse Eintrag.ActualStatus = "DEPUTYAPPROVAL" OrElse Eintrag.ActualStatus = "PARTIALAPPROVAL" OrElse Eintrag.ActualStatus = "PLAN" Then
                                     If Eintrag.EntryDayTime.ID = "MORNING" Then
                                         If Not IgnoreApplications Then
-                                            g.FillRectangle(New SolidBrush(Color.Silver), x_zell, y_zell + heightHalf, widthHalf - 1, heightHalf)
+                                            g.FillRectangle(Brushes.Silver, x_zell, y_zell + heightHalf, widthHalf - 1, heightHalf)
 
                                             ' The two-letter label is drawn only on the first day.
                                             ' This needs EntryStart to match the midnight value of
                                             ' ActMonth exactly. AbsName must have at least two
                                             ' characters, or Substring throws.
                                             If ActMonth = Eintrag.EntryStart Then
-                                                Dim Schrift As New SolidBrush(Color.White)
+                                                Dim Schrift As Brush = Brushes.White
                                                 g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 1, y_zell + heightHalf + 2)
                                             End If
                                         End If
                                     ElseIf Eintrag.EntryDayTime.ID = "AFTERNOON" Then
                                         If Not IgnoreApplications Then
-                                            g.FillRectangle(New SolidBrush(Color.Silver), x_zell + widthHalf, y_zell + heightHalf, widthHalf, heightHalf)
+                                            g.FillRectangle(Brushes.Silver, x_zell + widthHalf, y_zell + heightHalf, widthHalf, heightHalf)
 
                                             If ActMonth = Eintrag.EntryStart Then
-                                                Dim Schrift As New SolidBrush(Color.White)
+                                                Dim Schrift As Brush = Brushes.White
                                                 g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + widthHalf + 1, y_zell + heightHalf + 2)
                                             End If
                                         End If
                                     Else
                                         If Not IgnoreApplications Then
-                                            g.FillRectangle(New SolidBrush(Color.Silver), x_zell, y_zell + heightHalf, yearLayout.MonthCellWidth, heightHalf)
+                                            g.FillRectangle(Brushes.Silver, x_zell, y_zell + heightHalf, yearLayout.MonthCellWidth, heightHalf)
 
                                             If ActMonth = Eintrag.EntryStart Then
-                                                Dim Schrift As New SolidBrush(Color.White)
+                                                Dim Schrift As Brush = Brushes.White
                                                 g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 7, y_zell + heightHalf + 2)
                                             End If
                                         End If
                                     End If
                                 Else
-                                    If Eintrag.EntryDayTime.ID = "MORNING" Then
-                                        g.FillRectangle(New SolidBrush(Color.FromArgb(Eintrag.Type.BackColor)), x_zell, y_zell + heightHalf, widthHalf - 1, heightHalf)
+                                    Using typeBack As New SolidBrush(Color.FromArgb(Eintrag.Type.BackColor)), typeFore As New SolidBrush(Color.FromArgb(Eintrag.Type.ForeColor))
+                                        If Eintrag.EntryDayTime.ID = "MORNING" Then
+                                            g.FillRectangle(typeBack, x_zell, y_zell + heightHalf, widthHalf - 1, heightHalf)
 
-                                        If ActMonth = Eintrag.EntryStart Then
-                                            Dim Schrift As New SolidBrush(Color.FromArgb(Eintrag.Type.ForeColor))
-                                            g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 1, y_zell + heightHalf + 2)
-                                        End If
-                                    ElseIf Eintrag.EntryDayTime.ID = "AFTERNOON" Then
-                                        g.FillRectangle(New SolidBrush(Color.FromArgb(Eintrag.Type.BackColor)), x_zell + widthHalf, y_zell + heightHalf, widthHalf, heightHalf)
+                                            If ActMonth = Eintrag.EntryStart Then
+                                                Dim Schrift As Brush = typeFore
+                                                g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 1, y_zell + heightHalf + 2)
+                                            End If
+                                        ElseIf Eintrag.EntryDayTime.ID = "AFTERNOON" Then
+                                            g.FillRectangle(typeBack, x_zell + widthHalf, y_zell + heightHalf, widthHalf, heightHalf)
 
-                                        If ActMonth = Eintrag.EntryStart Then
-                                            Dim Schrift As New SolidBrush(Color.FromArgb(Eintrag.Type.ForeColor))
-                                            g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + widthHalf + 1, y_zell + heightHalf + 2)
-                                        End If
-                                    Else
-                                        g.FillRectangle(New SolidBrush(Color.FromArgb(Eintrag.Type.BackColor)), x_zell, y_zell + heightHalf, yearLayout.MonthCellWidth, heightHalf)
+                                            If ActMonth = Eintrag.EntryStart Then
+                                                Dim Schrift As Brush = typeFore
+                                                g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + widthHalf + 1, y_zell + heightHalf + 2)
+                                            End If
+                                        Else
+                                            g.FillRectangle(typeBack, x_zell, y_zell + heightHalf, yearLayout.MonthCellWidth, heightHalf)
 
-                                        If ActMonth = Eintrag.EntryStart Then
-                                            Dim Schrift As New SolidBrush(Color.FromArgb(Eintrag.Type.ForeColor))
-                                            g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 7, y_zell + heightHalf + 2)
+                                            If ActMonth = Eintrag.EntryStart Then
+                                                Dim Schrift As Brush = typeFore
+                                                g.DrawString(Eintrag.Type.AbsName.Substring(0, 2), DayFont, Schrift, x_zell + 7, y_zell + heightHalf + 2)
+                                            End If
                                         End If
-                                    End If
+                                    End Using
                                 End If
                             End If
                         End If
@@ -373,7 +375,9 @@ Public Class FormPrintYear
                     If ActMonth < _usr.EntryDate OrElse ActMonth > _usr.RetirementDate Then
                         ' Days before EntryDate or after RetirementDate are hatched grey on top of
                         ' any entries already drawn.
-                        g.FillRectangle(New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkHorizontal, Color.Gray, Color.Transparent), x_zell, y_zell, yearLayout.MonthCellWidth, yearLayout.MonthCellHeight)
+                        Using ausserDienst As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkHorizontal, Color.Gray, Color.Transparent)
+                            g.FillRectangle(ausserDienst, x_zell, y_zell, yearLayout.MonthCellWidth, yearLayout.MonthCellHeight)
+                        End Using
                     End If
                     ' Border and weekday name are drawn last so no fill covers them.
                     g.DrawRectangle(Stift, x_zell, y_zell, yearLayout.MonthCellWidth, yearLayout.MonthCellHeight)
