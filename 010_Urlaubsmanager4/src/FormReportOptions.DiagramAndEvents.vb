@@ -137,7 +137,7 @@ Private Function GenerateSicknessDiagram(users As AbsenceUserList, startDate As 
 	range = xlsSheet.Range(xlsSheet.Cells(myBaseRow2, myBaseCol2), xlsSheet.Cells(myBaseRow2 + j - 1, myBaseCol2))
 	chart.SetSourceData(range)
 
-	range = xlsSheet.Range(xlsSheet.Cells(myBaseRow2, myBaseCol), xlsSheet.Cells(myBaseRow2 + j, myBaseCol))
+	range = xlsSheet.Range(xlsSheet.Cells(myBaseRow2, myBaseCol), xlsSheet.Cells(myBaseRow2 + j - 1, myBaseCol))
 	serie = TryCast(chart.SeriesCollection(1), Microsoft.Office.Interop.Excel.Series)
 	serie.XValues = range
 	serie.ApplyDataLabels(Microsoft.Office.Interop.Excel.XlDataLabelsType.xlDataLabelsShowValue, , True)
@@ -155,7 +155,7 @@ Private Function GenerateSicknessDiagram(users As AbsenceUserList, startDate As 
 	valueAxis.MajorUnit = If(maxSicknessDays > 20, 5, 1)
 
 	' XValues-Axis Text
-	xAx = TryCast(chart.Axes(Microsoft.Office.Interop.Excel.XlAxisType.xlSeriesAxis, Microsoft.Office.Interop.Excel.XlAxisGroup.xlPrimary), Microsoft.Office.Interop.Excel.Axis)
+	xAx = TryCast(chart.Axes(Microsoft.Office.Interop.Excel.XlAxisType.xlCategory, Microsoft.Office.Interop.Excel.XlAxisGroup.xlPrimary), Microsoft.Office.Interop.Excel.Axis)
 	xAx.HasTitle = True
 	xAx.AxisTitle.Text = My.Resources.WORD_Employee
 
@@ -297,6 +297,8 @@ Private Sub LinkLblAbsence_LinkClicked(sender As System.Object, e As System.Wind
 	Dim selectForm As New FormSelectCalendarEntryType
 	AddHandler selectForm.saved, AddressOf test
 	selectForm.ShowDialog()
+	RemoveHandler selectForm.saved, AddressOf test
+	selectForm.Dispose()
 End Sub
 
 Private Sub test(ct As CalendarEntryType)

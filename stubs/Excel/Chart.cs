@@ -8,7 +8,7 @@ namespace Microsoft.Office.Interop.Excel
 {
     public enum XlChartType { xl3DColumn = -4100 }
 
-    public enum XlAxisType { xlValue = 2, xlSeriesAxis = 3 }
+    public enum XlAxisType { xlCategory = 1, xlValue = 2, xlSeriesAxis = 3 }
 
     public enum XlAxisGroup { xlPrimary = 1 }
 
