@@ -944,7 +944,7 @@ Partial Public Class FormReportViewer
                 Else
                     ReportViewer.LocalReport.SetParameters(New ReportParameter("ExpireDate", "-"))
                 End If
-                If Not (userDetail.DefaultDeputy.FirstName & " " & userDetail.DefaultDeputy.SurName) = String.Empty Then
+                If Not (userDetail.DefaultDeputy.FirstName & " " & userDetail.DefaultDeputy.SurName).Trim = String.Empty Then
                     ReportViewer.LocalReport.SetParameters(New ReportParameter("Deputy", My.Resources.WORD_Yes))
                 Else
                     ReportViewer.LocalReport.SetParameters(New ReportParameter("Deputy", My.Resources.WORD_No))
@@ -1406,7 +1406,7 @@ Partial Public Class FormReportViewer
                     ' In that case the year is ensured and the statistics are read again.
                     Dim userYearStat As VacationYearStatistics = UM4.GetVacationYearStatisticsForUserWithID(user.ID, periodEnd.Year, periodEnd, True, StartDate, EndDate)
                     If userYearStat Is Nothing Then
-                        If UM4.GetUsersYearsList(user, False).Min > periodEnd.Year Then
+                        If UM4.GetUsersYearsList(user, False).DefaultIfEmpty(0).Min > periodEnd.Year Then
                             Continue For
                         End If
 
@@ -1674,7 +1674,7 @@ Partial Public Class FormReportViewer
                             ' report's parameters.
                             request.Parameters.Add("Report", ReportViewer.LocalReport)
 
-                            ReportViewer.LocalReport.ReportPath = "Reports\" + plugin.RdlcName
+                            ReportViewer.LocalReport.ReportPath = Path.Combine(Application.StartupPath, "Reports\" + plugin.RdlcName)
                             ReportViewer.LocalReport.DataSources.Clear()
 
                             response = PluginManager.Instance.ExecutePlugin(plugin, request)
