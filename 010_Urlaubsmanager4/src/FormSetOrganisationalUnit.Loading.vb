@@ -79,6 +79,7 @@ Partial Public Class FormSetOrganisationalUnit
             _actStoreID = Program.UM4.GetOrgUnitExStoreID(_orgUnit)
             folder = session.GetFolderFromID(_orgUnit.ExchangeCalendar, _actStoreID)
         Catch ex As Exception
+            session.Logoff()
             Return
         End Try
         ' A DefaultItemType of 1 is the Outlook appointment item type, so only calendar folders
@@ -88,8 +89,10 @@ Partial Public Class FormSetOrganisationalUnit
             ' The Tag keeps the folder EntryID, since the text box holds only the translated
             ' display path.
             txtMapiCalendar.Tag = folder.EntryID
+            session.Logoff()
             Return
         End If
+        session.Logoff()
         MsgBox("Selektierter Ordner ist kein Kalenderordner.", MsgBoxStyle.OkOnly)
     End Sub
 
