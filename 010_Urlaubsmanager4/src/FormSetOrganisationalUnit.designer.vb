@@ -434,7 +434,7 @@ Partial Class FormSetOrganisationalUnit
         '
         Me.DoubleBufferedTableLayoutPanel2.BackColor = System.Drawing.Color.Transparent
         resources.ApplyResources(Me.DoubleBufferedTableLayoutPanel2, "DoubleBufferedTableLayoutPanel2")
-        Me.DoubleBufferedTableLayoutPanel2.Controls.Add(Me.btnLeaderDown, 0, 4)
+        Me.DoubleBufferedTableLayoutPanel2.Controls.Add(Me.btnLeaderDown, 1, 4)
         Me.DoubleBufferedTableLayoutPanel2.Controls.Add(Me.lstvLeaderList, 0, 0)
         Me.DoubleBufferedTableLayoutPanel2.Controls.Add(Me.btnAddLeader, 1, 0)
         Me.DoubleBufferedTableLayoutPanel2.Controls.Add(Me.btnRemoveLeader, 1, 1)
