@@ -223,7 +223,7 @@ Partial Public Class FormSetUser
             Next
 
         Catch ex As Exception
-
+            Log.Error("Loading the remaining leave statistics failed.", ex)
         End Try
         ColorizeRemLeave()
     End Sub
@@ -267,6 +267,7 @@ Partial Public Class FormSetUser
 
 
         Catch ex As Exception
+            Log.Error("Loading the overtime statistics failed.", ex)
         End Try
 
     End Sub
