@@ -303,6 +303,9 @@ Partial Public Class FormSetUser
 
       RaiseEvent Saved(au)
 
+		Else
+			MessageBox.Show("Der Benutzer konnte nicht gespeichert werden.", "UrlaubsManager 4", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+			Exit Sub
 		End If
 
 		' A new user gets a vacation year for the current year before any leave dialog opens.
@@ -338,12 +341,14 @@ Partial Public Class FormSetUser
               Dim anLeave As Decimal = roundFNC(addledForm.AnnualLeave * (percantage_new / percantage_old))
               addledForm.AnnualLeave = anLeave
               addledForm.ShowDialog()
+              addledForm.Dispose()
             End If
           Next
 			End Select
 		ElseIf bStatus Then
 			Dim addledForm As New FormEmployeeinformation(_user, Date.Now.Year, False)
 			addledForm.ShowDialog()
+			addledForm.Dispose()
 		End If
 
     If bStatus = False Then
