@@ -268,6 +268,7 @@ Partial Public Class FormSetUser
     Private Sub btnExchangeUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExchangeUser.Click
         Dim rdoSession As Redemption.RDOSession = Nothing
         Try
+        Try
             ' If Redemption cannot start or log on, the handler returns quietly and the Exchange
             ' address stays unchanged.
             rdoSession = RedemptionLoader.new_RDOSession()
@@ -289,6 +290,12 @@ Partial Public Class FormSetUser
             rdoRcp = rdoAddBk.Item(1)
             txtExchange.Text = rdoRcp.Address
         End If
+        Finally
+            If rdoSession IsNot Nothing Then
+                If rdoSession.LoggedOn Then rdoSession.Logoff()
+                If System.Runtime.InteropServices.Marshal.IsComObject(rdoSession) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(rdoSession)
+            End If
+        End Try
     End Sub
 
     Private Sub btnSelectDeputy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectDeputy.Click
@@ -297,6 +304,7 @@ Partial Public Class FormSetUser
 
         AddHandler frm.Saved, AddressOf OnDeputySelected
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Private Sub OnDeputySelected(ByVal ul As List(Of AbsenceUser))
         If ul Is Nothing OrElse ul.Count = 0 Then Exit Sub
@@ -325,6 +333,7 @@ Partial Public Class FormSetUser
         Dim frm As New EvroLor.Controls.FormEvrolorUserSelection(Program.UM4, EvroLor.Controls.FormEvrolorUserSelection.modes.standard)
         AddHandler frm.Saved, AddressOf ExclusionSelected
         frm.ShowDialog()
+        frm.Dispose()
         RefreshExclusionButtons()
     End Sub
     Private Sub ExclusionSelected(ByVal ul As List(Of AbsenceUser))
@@ -469,12 +478,14 @@ Partial Public Class FormSetUser
         Dim frm As New FormEmployeeinformation(_user, CType(Me.lstRemainingLeave.SelectedItems(0).Tag, Integer), False)
         AddHandler frm.Saved, AddressOf SendYearDataChanged
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Private Sub RecalculateRemainingLeave()
         ' Opens the same form with the same arguments as EditRemainingLeave.
         Dim frm As New FormEmployeeinformation(_user, CType(Me.lstRemainingLeave.SelectedItems(0).Tag, Integer), False)
         AddHandler frm.Saved, AddressOf SendYearDataChanged
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -509,6 +520,7 @@ Partial Public Class FormSetUser
         frmOvertimeDetails.Text = My.Resources.WORD_OverTime & " - " + CType(_user, User).UserFullName
         frmOvertimeDetails.User = _user
         frmOvertimeDetails.ShowDialog()
+        frmOvertimeDetails.Dispose()
         Application.DoEvents()
     End Sub
 
@@ -527,6 +539,7 @@ Partial Public Class FormSetUser
         AddHandler frm.YearDataChanged, AddressOf SendYearDataChanged
         AddHandler frm.EntriesChanged, AddressOf PassEntryChange
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
@@ -539,6 +552,7 @@ Partial Public Class FormSetUser
         frm.Text = Application.ProductName
         AddHandler frm.Saved, AddressOf LoadRemainingLeave
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnAnnualCalendar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnualCalendar.Click
@@ -549,6 +563,7 @@ Partial Public Class FormSetUser
             frmYear.txtCaption.Text = My.Resources.WORD_YearOverView
             frmYear.SelectedYear = CType(Me.lstRemainingLeave.SelectedItems(0).Tag, Integer)
             frmYear.ShowDialog()
+            frmYear.Dispose()
             ' Brings this form back to the front after the options dialog closes.
             Me.Activate()
         Else
