@@ -48,9 +48,11 @@ Partial Public Class FormSetUser
             For Each y As Integer In UM4.GetUsersYearsList(_user, False)
                 UM4.SetAnnualLeaveExpiration(_user, y, Nothing)
             Next
-            ' Recalculates carried leave from the earliest year onward. Min() throws if the user
+            ' Recalculates carried leave from the earliest year onward. Skipped if the user
             ' has no years.
-            UM4.UpdateCarriedLeaveForUser(_user, UM4.GetUsersYearsList(_user, False).Min())
+            If UM4.GetUsersYearsList(_user, False).Any() Then
+                UM4.UpdateCarriedLeaveForUser(_user, UM4.GetUsersYearsList(_user, False).Min())
+            End If
             LoadRemainingLeave()
         End If
     End Sub
@@ -78,7 +80,9 @@ Partial Public Class FormSetUser
                     UM4.SetAnnualLeave(_user, y, adl, False)
                 End If
             Next
-            UM4.UpdateCarriedLeaveForUser(_user, UM4.GetUsersYearsList(_user, False).Min())
+            If UM4.GetUsersYearsList(_user, False).Any() Then
+                UM4.UpdateCarriedLeaveForUser(_user, UM4.GetUsersYearsList(_user, False).Min())
+            End If
             LoadRemainingLeave()
             ' Setting the value raises ValueChanged, which sets _annualLeaveDefaultChanged, so the
             ' flag must be reset after this line.
@@ -93,6 +97,8 @@ Partial Public Class FormSetUser
         fUserBrowser.ShowCheckBoxes = False
         AddHandler fUserBrowser.Saved, AddressOf OnAuthorizationUserSelected
         fUserBrowser.ShowDialog()
+        RemoveHandler fUserBrowser.Saved, AddressOf OnAuthorizationUserSelected
+        fUserBrowser.Dispose()
     End Sub
     Private Sub OnAuthorizationUserSelected(ByVal ul As List(Of AbsenceUser))
         ' Only the first selected user is used. An empty or Nothing list leaves the checkboxes
@@ -112,6 +118,8 @@ Partial Public Class FormSetUser
         fUserBrowser.ShowCheckBoxes = False
         AddHandler fUserBrowser.Saved, AddressOf OnCopyFromUserSelected
         fUserBrowser.ShowDialog()
+        RemoveHandler fUserBrowser.Saved, AddressOf OnCopyFromUserSelected
+        fUserBrowser.Dispose()
     End Sub
     Private Sub OnCopyFromUserSelected(ByVal ul As List(Of AbsenceUser))
         Dim selU As AbsenceUser = Nothing
@@ -265,7 +273,9 @@ Partial Public Class FormSetUser
             ' Binds to the directory object by SID. Any failure, including missing read rights,
             ' returns an empty string. A missing property returns Nothing.
             entry = New DirectoryEntry("LDAP://<SID=" & SID & ">")
-            searchResult = CStr(entry.Properties(fieldname).Value)
+            Using entry
+                searchResult = CStr(entry.Properties(fieldname).Value)
+            End Using
         Catch ex As Exception
             searchResult = String.Empty
         End Try
