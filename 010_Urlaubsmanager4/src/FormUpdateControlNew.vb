@@ -6,6 +6,8 @@ Public Class FormUpdateControlNew
     Public Declare Auto Function LoadImage Lib "user32" (hinst As IntPtr, lpszName As String, uType As UInteger, _
                                      cxDesired As Integer, cyDesired As Integer, fuLoad As UInteger) As IntPtr
 
+    Private Declare Auto Function DestroyIcon Lib "user32" (hIcon As IntPtr) As Boolean
+
     Dim updatePath As String = "http://updates.example/updates/um4/1.0"
     Dim updateFilename As String = "/update.txt"
     Dim Key As String = "YOUR_UPDATE_KEY"
@@ -26,12 +28,13 @@ Public Class FormUpdateControlNew
         Dim UpdateServer As String = updatePath & updateFilename
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Try
-            Dim webClient As New WebClient()
-            lblStatus.Text = My.Resources.MSG_SearchingForUpdate
-            Dim reader As New StreamReader(webClient.OpenRead(UpdateServer))
-            Dim tmp As String = reader.ReadToEnd
-
-            reader.Close()
+            Dim tmp As String
+            Using webClient As New WebClient()
+                lblStatus.Text = My.Resources.MSG_SearchingForUpdate
+                Using reader As New StreamReader(webClient.OpenRead(UpdateServer))
+                    tmp = reader.ReadToEnd
+                End Using
+            End Using
             If tmp <> String.Empty Then
                 Dim tmp1() As String
                 tmp1 = Split(tmp, vbCr)
@@ -63,6 +66,8 @@ Public Class FormUpdateControlNew
                 Else
                     lblStatus.Text = My.Resources.MSG_UpdateFail & vbNewLine & My.Resources.MSG_UpdateFileInvalid
                 End If
+            Else
+                lblStatus.Text = My.Resources.MSG_UpdateFail & vbNewLine & My.Resources.MSG_UpdateFileInvalid
             End If
         Catch ex As WebException
             lblStatus.Text = My.Resources.MSG_UpdateSearchFail
@@ -99,9 +104,14 @@ Public Class FormUpdateControlNew
         pbLoading.Show()
         Dim webClient As New WebClient()
         Dim randomString As String = Application.ExecutablePath & "|" & updatePath & "|" & Key & "|" & Microsoft.VisualBasic.Command()
-        If File.Exists(Path.GetTempPath() & "Updater.exe") Then
-            File.Delete(Path.GetTempPath() & "Updater.exe")
-        End If
+        Try
+            If File.Exists(Path.GetTempPath() & "Updater.exe") Then
+                File.Delete(Path.GetTempPath() & "Updater.exe")
+            End If
+        Catch ex As IOException
+            MessageBox.Show(ex.Message)
+            Return
+        End Try
         Try
             webClient.DownloadFile(updatePath & "/Updater.exe", Path.GetTempPath() & "Updater.exe")
         Catch ex As WebException
@@ -112,6 +122,8 @@ Public Class FormUpdateControlNew
                 MessageBox.Show(ex.Message)
             End If
             Return
+        Finally
+            webClient.Dispose()
         End Try
         lblStatus.Text = My.Resources.MSG_UpdateStarts
         Dim ps1 As New ProcessStartInfo()
@@ -140,9 +152,12 @@ Public Class FormUpdateControlNew
         End Try
         If shieldIcon <> IntPtr.Zero Then
             Dim bmp As New Bitmap(shieldSize.Width, shieldSize.Height)
-            Dim graphic As Graphics = Graphics.FromImage(bmp)
-            Dim i = Drawing.Icon.FromHandle(shieldIcon)
-            graphic.DrawIcon(i, New Rectangle(0, 0, shieldSize.Width, shieldSize.Height))
+            Using graphic As Graphics = Graphics.FromImage(bmp)
+                Using i As Drawing.Icon = Drawing.Icon.FromHandle(shieldIcon)
+                    graphic.DrawIcon(i, New Rectangle(0, 0, shieldSize.Width, shieldSize.Height))
+                End Using
+            End Using
+            DestroyIcon(shieldIcon)
             btn.Image = bmp
         End If
     End Sub
