@@ -219,9 +219,9 @@ Partial Public Class FormUrlaubsmanager
         ' handlers, which would write the colour back and raise this event again.
         If BlockColorChangeEvents = False Then
             BlockColorChangeEvents = True
-            sldPrimaryHue.Value = colorPrimary.SelectedColor.GetHue()
+            sldPrimaryHue.Value = colorPrimary.SelectedColor.GetHue() * 240 / 360
             ' GetSaturation and GetBrightness return 0 to 1 and are scaled to 0 to 240, e.g. 0.5
-            ' gives 120; GetHue returns degrees from 0 to 360 and is assigned unscaled.
+            ' gives 120; GetHue returns degrees from 0 to 360 and is scaled to 0 to 240 as well.
             sldPrimarySaturation.Value = colorPrimary.SelectedColor.GetSaturation() * 240
             sldPrimaryLuma.Value = colorPrimary.SelectedColor.GetBrightness() * 240
             BlockColorChangeEvents = False
@@ -232,7 +232,7 @@ Partial Public Class FormUrlaubsmanager
         lblSecondaryPreview.BackColor = colorSecondary.SelectedColor
         If BlockColorChangeEvents = False Then
             BlockColorChangeEvents = True
-            sldSecondaryHue.Value = colorSecondary.SelectedColor.GetHue()
+            sldSecondaryHue.Value = colorSecondary.SelectedColor.GetHue() * 240 / 360
             sldSecondarySaturation.Value = colorSecondary.SelectedColor.GetSaturation() * 240
             sldSecondaryLuma.Value = colorSecondary.SelectedColor.GetBrightness() * 240
             BlockColorChangeEvents = False
