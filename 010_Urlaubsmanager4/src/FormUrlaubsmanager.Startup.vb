@@ -315,7 +315,8 @@ Partial Public Class FormUrlaubsmanager
 
         Dim hostName As String = System.Net.Dns.GetHostName()
         ' Records the first IPv4 address of this host.
-        Dim ipAddress As String = System.Net.Dns.GetHostEntry(hostName).AddressList.FirstOrDefault(Function(ip) ip.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork).ToString()
+        Dim ipv4Entry As System.Net.IPAddress = System.Net.Dns.GetHostEntry(hostName).AddressList.FirstOrDefault(Function(ip) ip.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork)
+        Dim ipAddress As String = If(ipv4Entry Is Nothing, String.Empty, ipv4Entry.ToString())
 
         Program.UM4.SetUserSettings(Program.UM4.LoggedUser.ID, "UM4_ClientVersion", Assembly.GetExecutingAssembly().GetName().Version.ToString)
         ' The "s" format (yyyy-MM-ddTHH:mm:ss) is read back with Date.TryParse in the
