@@ -240,6 +240,7 @@ Partial Public Class FormUrlaubsmanager
         Dim frmReports As New FormReportOptions
         frmReports.Text = "Reports"
         frmReports.ShowDialog()
+        frmReports.Dispose()
     End Sub
 
     ''' <summary>
@@ -371,6 +372,7 @@ Partial Public Class FormUrlaubsmanager
         AddHandler frmMiscellaneous.Reload, AddressOf ReloadTimeline
         frmMiscellaneous.FormUM = Me
         frmMiscellaneous.ShowDialog()
+        frmMiscellaneous.Dispose()
         ' Returns focus to the main form after the modal dialog closes.
         Me.Activate()
 
@@ -569,12 +571,14 @@ Partial Public Class FormUrlaubsmanager
     Private Sub btnLicenses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicenses.Click
         Dim frmLincenses As New FormLicenses
         frmLincenses.ShowDialog()
+        frmLincenses.Dispose()
         Me.Activate()
     End Sub
 
     Private Sub btnDatabaseOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDatabaseOptions.Click
         Dim formDatabaseOptions As New FormDatabaseOptions
         formDatabaseOptions.ShowDialog()
+        formDatabaseOptions.Dispose()
         Me.Activate()
     End Sub
 
