@@ -209,7 +209,9 @@ Partial Public Class FormUrlaubsmanager
             ' is closed.
             AddHandler tmpForm2.FormClosed, AddressOf RefreshDateLists
             tmpForm2.ShowDialog()
+            tmpForm2.Dispose()
         End If
+        tmpForm.Dispose()
     End Sub
 
     Private Sub DatebarsDownloaded()
@@ -218,6 +220,7 @@ Partial Public Class FormUrlaubsmanager
         ' closes.
         AddHandler tmpForm.FormClosed, AddressOf RefreshDateLists
         tmpForm.ShowDialog()
+        tmpForm.Dispose()
     End Sub
 
 #End Region
