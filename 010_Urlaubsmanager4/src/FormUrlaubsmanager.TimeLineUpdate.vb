@@ -307,7 +307,8 @@ Partial Class FormUrlaubsmanager
                     If Not usr.ActualCalendarEntries.IDExists(entry.ID) Then
                         usr.ActualCalendarEntries.Add(entry)
                     Else
-                        usr.ActualCalendarEntries.Remove(entry)
+                        usr.ActualCalendarEntries.RemoveAll(Function(oldEntry As CalendarEntry) oldEntry.ID = entry.ID)
+                        usr.ActualCalendarEntries.Add(entry)
                     End If
                 End If
             Next
@@ -367,7 +368,8 @@ Partial Class FormUrlaubsmanager
             Try
                 timeLineMain.RefreshCalendarEntries()
             Catch ex As Exception
-                ' do nothing
+                ' Tell the user that the timeline may be incomplete.
+                MessageBox.Show(ex.Message, "UrlaubsManager 4", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
         formLoading.pbStep.PerformStep()
@@ -432,8 +434,9 @@ Partial Class FormUrlaubsmanager
                 SetTimeLinePosition()
                 timeLineMain.ScrollToOrganizationalUnit(orgUnit)
             Catch ex As Exception
-                ' Any exception from the reload is swallowed; only the cursor is restored.
+                ' Any exception from the reload is shown to the user and the cursor is restored.
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "UrlaubsManager 4", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             Me.Cursor = Cursors.Default
         End If
