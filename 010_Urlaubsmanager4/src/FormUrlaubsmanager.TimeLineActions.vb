@@ -167,7 +167,10 @@ Partial Public Class FormUrlaubsmanager
             If ZEIsActive AndAlso entry.Type.CalClass.Equals("ZE_MOD_ABSENCE_DAYS") Then
                 Dim ueberstunden As Evrolor.Zeiterfassung.Data.Overtime.UeberstundenAntrag = UMLib.EntryService.GetUeberstundenEntry(entry, ZEIsActive, UM4, ZEFacade, Nothing)
                 If ueberstunden Is Nothing Then
-                    ' Returns before the entry view, graphics and employee panel are refreshed.
+                    ' Nothing to save; the entry view, graphics and employee panel are refreshed before returning.
+                    UpdateCurrentEntryView()
+                    timeLineMain.RefreshGraphics()
+                    pnlEmployeeInformation.RefreshInformation()
                     Return
                 End If
 
@@ -232,6 +235,7 @@ Partial Public Class FormUrlaubsmanager
 
                     val = UM4.SetCalendarEntry(entry, "CANCELATION", True)
                     ShowEntryMessages()
+                    If val = 0 Then Exit Sub
 
                     'Zeiterfassung
                     Dim idUeberstundeneintrag As Nullable(Of ULong) = ZEFacade.GetUeberstundeneintragMitCalEntry(entry.ID)
