@@ -76,7 +76,7 @@ Public Class FormUserDefinedField
 
         ' Items are joined with CRLF, the same separator InitFields splits on.
         For inte As Integer = 0 To lstDefaultListValues.Items.Count - 1
-            _valuesList += String.Format(CStr(lstDefaultListValues.Items(inte))) + vbCrLf
+            _valuesList += CStr(lstDefaultListValues.Items(inte)) + vbCrLf
         Next
 
         ' These trims drop every CR and LF at either end, so blank items at the ends vanish while
@@ -117,7 +117,7 @@ Public Class FormUserDefinedField
             ' still pending indices in place.
             For inte As Integer = lstDefaultListValues.SelectedIndices.Count - 1 To 0 Step -1
                 Dim ind As Integer = lstDefaultListValues.SelectedIndices(inte)
-                lstDefaultListValues.Items.Remove(lstDefaultListValues.Items(ind))
+                lstDefaultListValues.Items.RemoveAt(ind)
             Next
         End If
     End Sub
