@@ -25,9 +25,12 @@ Public Class FormUserEntries
 
             Dim result As Integer
 
-            ' A pair is compared as dates only when both cells parse as dates in the current
-            ' culture. Otherwise that pair falls back to String.Compare on the cell text.
-            If IsDate(CType(x, ListViewItem).SubItems(column).Text) AndAlso IsDate(CType(y, ListViewItem).SubItems(column).Text) Then
+            ' A pair is compared as numbers when both cells parse as numbers in the current
+            ' culture, else as dates when both parse as dates. Otherwise that pair falls back to String.Compare on the cell text.
+            Dim number1, number2 As Double
+            If Double.TryParse(CType(x, ListViewItem).SubItems(column).Text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, number1) AndAlso Double.TryParse(CType(y, ListViewItem).SubItems(column).Text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, number2) Then
+                result = number1.CompareTo(number2)
+            ElseIf IsDate(CType(x, ListViewItem).SubItems(column).Text) AndAlso IsDate(CType(y, ListViewItem).SubItems(column).Text) Then
 
                 Dim stringDate1 As String = CType(x, ListViewItem).SubItems(column).Text
                 Dim stringDate2 As String = CType(y, ListViewItem).SubItems(column).Text
@@ -93,11 +96,11 @@ Public Class FormUserEntries
             Case "Deductions"
                 yearStats.EntriesAbsences.Where(Function(ce As CalendarEntry) ce.IsCompleted).ToList.ForEach(addEntry)
                 ' The total comes from the year statistics, not from adding up the listed rows.
-                Me.lblSum.Text = My.Resources.WORD_Total & " " & yearStats.LeaveSubtractionsApproved
+                Me.lblSum.Text = My.Resources.WORD_Total & " " & yearStats.LeaveSubtractionsApproved.ToString("0.##")
 
             Case "Request"
                 yearStats.EntriesAbsences.Where(Function(ce As CalendarEntry) ce.IsPending).ToList.ForEach(addEntry)
-                Me.lblSum.Text = My.Resources.WORD_Total & " " & yearStats.LeaveSubtractionsRequested
+                Me.lblSum.Text = My.Resources.WORD_Total & " " & yearStats.LeaveSubtractionsRequested.ToString("0.##")
 
         End Select
 
@@ -192,6 +195,7 @@ Public Class FormUserEntries
         ' title.
         Dim reportviewer As New FormReportViewer With {.LSTV = Me.lstEntries, .Parameters = Me.User.FirstName & " " & Me.User.SurName & ";" & SelectedYear & ";" & showvalue & ";" & Text, .ReportResource = "Urlaubsmanager4.EmployeeEntries.rdlc"}
         reportviewer.ShowDialog()
+        reportviewer.Dispose()
 
     End Sub
 
@@ -201,8 +205,8 @@ Public Class FormUserEntries
     ''' Die Eigenschaften des Eintrages anzeigen.
     ''' </summary>
     Private Sub lstEntries_DoubleClick(sender As System.Object, e As System.EventArgs) Handles lstEntries.DoubleClick
-        ' With no row selected, SelectedItems(0) throws and the empty Catch makes the double-click
-        ' do nothing.
+        ' With no row selected the double-click does nothing.
+        If Me.lstEntries.SelectedItems.Count = 0 Then Return
         Try
             Dim propsform As New FormEntryProperties
             ' Tag holds the CalendarEntry that LoadEntries stored on the row.
@@ -210,8 +214,10 @@ Public Class FormUserEntries
             propsform.Entry = entry
             propsform.Text = My.Resources.WORD_PropertiesOf & ": " & entry.Type.AbsName
             propsform.ShowDialog()
+            propsform.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -233,6 +239,7 @@ Public Class FormUserEntries
         ' Assigning a new sorter makes the ListView re-sort at once with this column and
         ' direction.
         lstEntries.ListViewItemSorter = New mixedListViewItemComparer(e.Column, lstEntries.Sorting)
+        Me.Colorize()
     End Sub
 #End Region
 
