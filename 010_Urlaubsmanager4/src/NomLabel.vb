@@ -7,7 +7,7 @@ Public Class NomLabel
     Private _color As System.Drawing.Color = Drawing.Color.Transparent
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, _color, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, _color, ButtonBorderStyle.Solid)
         MyBase.OnPaint(e)
     End Sub
 
@@ -17,6 +17,7 @@ Public Class NomLabel
         End Get
         Set(ByVal value As System.Drawing.Color)
             _color = value
+            Me.Invalidate()
         End Set
     End Property
 End Class
