@@ -39,8 +39,8 @@ Public Class OutlookSynchronizer
     Sub New()
         Try
             _rSession = RedemptionLoader.new_RDOSession()
-            ' If logon fails, _rUtils is never created, so GetUM3Items stops at its first row and
-            ' returns an empty list.
+            ' If logon fails, _rUtils is never created, so GetUM3Items fails at its first row and
+            ' raises the error to its caller.
             _rSession.Logon()
         Catch ex As Exception
             Exit Sub
@@ -58,11 +58,9 @@ Public Class OutlookSynchronizer
             Dim UME3Items As List(Of Redemption.RDOAppointmentItem) = GetUM3Items(calFolder, calEntry.ID)
 
             If UME3Items.Count > 0 Then
-                If UME3Items.Count > 1 Then
-                    For i As Integer = 1 To UME3Items.Count - 1
-                        UME3Items.Item(i).Delete()
-                    Next
-                End If
+                For i As Integer = 0 To UME3Items.Count - 1
+                    UME3Items.Item(i).Delete()
+                Next
             End If
             Program.UM4.SetCalendarEntrySyncStatus(calEntry, True)
         Catch ex As Exception
@@ -174,11 +172,9 @@ Public Class OutlookSynchronizer
         Dim UME3Items As List(Of Redemption.RDOAppointmentItem) = GetUM3Items(calFolder)
 
         If UME3Items.Count > 0 Then
-            If UME3Items.Count > 1 Then
-                For i As Integer = 1 To UME3Items.Count - 1
-                    UME3Items.Item(i).Delete()
-                Next
-            End If
+            For i As Integer = 0 To UME3Items.Count - 1
+                UME3Items.Item(i).Delete()
+            Next
         End If
 
 
@@ -211,8 +207,8 @@ Public Class OutlookSynchronizer
             ToExchangeID = Program.UM4.GetUserExchangeID(mail.ToUser)
         End If
 
-        ' An empty or invalid address marks the message as sent without building a mail.
-        If ToMailAddress.Trim = String.Empty Then
+        ' An empty or invalid address with no Exchange ID marks the message as sent without building a mail.
+        If ToMailAddress.Trim = String.Empty AndAlso String.IsNullOrWhiteSpace(ToExchangeID) Then
             Program.UM4.SetUserMailMessageSent(mail, True)
             Exit Sub
         End If
@@ -336,8 +332,7 @@ Public Class OutlookSynchronizer
         Dim item As Redemption.RDOAppointmentItem
         Dim row As Object
         Dim Props(0) As Object
-        ' Any error jumps to Done and returns the items gathered so far, so callers get a partial
-        ' or empty list and cannot tell a failure from no match.
+        ' Any error jumps to Done, which passes the error on to the caller.
         On Error GoTo Done
         Dim Table As Redemption.MAPITable
         Dim Filter As Redemption.TableFilter
@@ -407,7 +402,7 @@ Public Class OutlookSynchronizer
         Return GetUM3Items
 
 Done:
-        Return GetUM3Items
+        Throw Err.GetException()
     End Function
 
     Private Sub Add_PropertyLong(ByVal Item As Redemption.RDOMail, ByVal GUID As String, ByVal VarType As Long, ByVal ID As String, ByVal Value As Long)
