@@ -145,6 +145,7 @@ Public Class PanelAbsences
                 ' The row goes only if the deletion succeeded, but OnChange is raised either way
                 ' once confirmed.
                 lstvAbsences.Items.Remove(lstvAbsences.SelectedItems(0))
+                _calendarEntryTypes = UM4.GetCalendarEntryTypes()
 
                 ' Reselecting row 0 keeps the edit button enabled while rows remain.
                 If lstvAbsences.Items.Count > 0 Then lstvAbsences.Items(0).Selected = True
