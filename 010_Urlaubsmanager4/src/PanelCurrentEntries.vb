@@ -163,27 +163,38 @@ Public Class PanelCurrentEntries
     End Sub
 
     Private isLoadingFromDB As Boolean = False
+    Private ReadOnly loadLock As New Object
 
     Public Sub LoadCurrentEntries(ByVal loadUsers As IEnumerable(Of AbsenceUser))
         ' A call made while another load is running returns at once and loads nothing. That call's
         ' user set is therefore ignored, and callers then redraw from whatever _currentViewEntries
         ' already holds.
-        If Me.isLoadingFromDB Then
-            Return
-        End If
+        SyncLock Me.loadLock
+            If Me.isLoadingFromDB Then
+                Return
+            End If
 
-        Me.isLoadingFromDB = True
+            Me.isLoadingFromDB = True
+        End SyncLock
 
-        Dim years As SortedSet(Of Int32) = Program.UM4.GetCalendarEntriesYearsList()
-        ' The range runs from 1 January of the earliest year to the last second of the latest
-        ' year, so one load covers every year and the year filter can work in memory. It assumes
-        ' the years set is not empty, because SortedSet.Min of an empty set is 0 and DateTime
-        ' rejects year 0.
-        _currentViewEntries = Program.UM4.GetEntriesForCurrentView(loadUsers, New DateTime(years.Min, 1, 1), New DateTime(years.Max, 12, 31, 23, 59, 59))
-        ' Ordering follows CalendarEntry.CompareTo.
-        _currentViewEntries.Sort(Function(ce1, ce2) ce1.CompareTo(ce2))
-
-        Me.isLoadingFromDB = False
+        Try
+            Dim years As SortedSet(Of Int32) = Program.UM4.GetCalendarEntriesYearsList()
+            ' The range runs from 1 January of the earliest year to the last second of the latest
+            ' year, so one load covers every year and the year filter can work in memory. An empty
+            ' years set means no entries are stored, so the list is simply emptied.
+            If years.Count = 0 Then
+                _currentViewEntries = New List(Of CalendarEntry)
+                Return
+            End If
+            Dim loadedEntries As List(Of CalendarEntry) = Program.UM4.GetEntriesForCurrentView(loadUsers, New DateTime(years.Min, 1, 1), New DateTime(years.Max, 12, 31, 23, 59, 59))
+            ' Ordering follows CalendarEntry.CompareTo.
+            loadedEntries.Sort(Function(ce1, ce2) ce1.CompareTo(ce2))
+            _currentViewEntries = loadedEntries
+        Finally
+            SyncLock Me.loadLock
+                Me.isLoadingFromDB = False
+            End SyncLock
+        End Try
     End Sub
 
     Public Sub LoadCurrentEntries()
@@ -225,7 +236,8 @@ Public Class PanelCurrentEntries
                 ' The status column shows the most recent change.
                 Dim changeentry As CalendarEntryChange = calEntry.ChangeEntries.Last
                 If deputyApprovals AndAlso changeentry.ChangeID = "APPLICATION" AndAlso _
-                    calEntry.Deputy.ID = Program.UM4.LoggedUser.ID Then
+                    calEntry.Deputy.ID = Program.UM4.LoggedUser.ID AndAlso _
+                    Program.UM4.LoggedUser.ID <> 0 Then
                     item.SubItems.Add(My.Resources.WORD_AppliedWithDeputy)
                 Else
                     item.SubItems.Add(changeentry.ChangeName)
@@ -440,6 +452,7 @@ Public Class PanelCurrentEntries
         AddHandler f.EntryRecalculated, Sub(ren) RaiseEvent EntryChanged(ren)
         f.Text = My.Resources.WORD_PropertiesOf & ": " & sEntry.Type.AbsName
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub EntryDeleted(ByVal calEntry As CalendarEntry)
@@ -591,6 +604,7 @@ Public Class PanelCurrentEntries
 
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
 
                 RaiseEvent EntryChanged(entry)
@@ -641,6 +655,7 @@ Public Class PanelCurrentEntries
                 actionMessageDisplay.Actions = Program.UM4.GetLastActionInfo()
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
                 RaiseEvent EntryChanged(entry)
             End If
@@ -682,6 +697,7 @@ Public Class PanelCurrentEntries
 
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
 
                 RaiseEvent EntryChanged(entry)
@@ -700,6 +716,7 @@ Public Class PanelCurrentEntries
                 actionMessageDisplay.Actions = Program.UM4.GetLastActionInfo()
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
                 RaiseEvent EntryChanged(entry)
             End If
@@ -719,6 +736,7 @@ Public Class PanelCurrentEntries
                 actionMessageDisplay.Actions = Program.UM4.GetLastActionInfo()
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
                 RaiseEvent EntryChanged(entry)
             End If
@@ -737,6 +755,7 @@ Public Class PanelCurrentEntries
                 actionMessageDisplay.Actions = Program.UM4.GetLastActionInfo()
                 If actionMessageDisplay.Actions.Count > 0 Then
                     actionMessageDisplay.ShowDialog()
+                    actionMessageDisplay.Dispose()
                 End If
                 RaiseEvent EntryChanged(entry)
             End If
@@ -842,15 +861,25 @@ Public Class PanelCurrentEntries
                 ' captured here, because RefreshEntryLists touches controls. ContinueWith runs
                 ' even if the load failed, so the wait cursor is always reset.
                 Dim t As Task = Task.Factory.StartNew(Sub() LoadCurrentEntries(Program.FormUrlaubsManager.timeLineMain.Users))
-                t.ContinueWith(Sub()
-                                   Me.RefreshEntryLists()
+                t.ContinueWith(Sub(prev)
                                    Me.Cursor = Cursors.Default
+                                   If prev.IsFaulted Then
+                                       Log.Error("Loading entries failed", prev.Exception)
+                                       MessageBox.Show(prev.Exception.GetBaseException().Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                   Else
+                                       Me.RefreshEntryLists()
+                                   End If
                                End Sub, TaskScheduler.FromCurrentSynchronizationContext)
             Else
                 Dim t As Task = Task.Factory.StartNew(Sub() LoadCurrentEntries())
-                t.ContinueWith(Sub()
-                                   Me.RefreshEntryLists()
+                t.ContinueWith(Sub(prev)
                                    Me.Cursor = Cursors.Default
+                                   If prev.IsFaulted Then
+                                       Log.Error("Loading entries failed", prev.Exception)
+                                       MessageBox.Show(prev.Exception.GetBaseException().Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                   Else
+                                       Me.RefreshEntryLists()
+                                   End If
                                End Sub, TaskScheduler.FromCurrentSynchronizationContext)
             End If
         End If
