@@ -701,8 +701,8 @@ Public Class PanelEmployeeInformation
     ''' again, because the row style only signals them. "LinkClicked" has no check.
     ''' </summary>
     Private Sub dgxEmployeeInformations_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgxEmployeeInformations.CellDoubleClick
-        Dim action As String = DirectCast(dgxEmployeeInformations.SelectedRows(0).Tag, String)
         If dgxEmployeeInformations.SelectedRows.Count > 0 Then
+            Dim action As String = DirectCast(dgxEmployeeInformations.SelectedRows(0).Tag, String)
             Select Case action
                 Case "SetRemainingLeaveOfPrevYear"
                     If MayEditYearDataValues Then SetRemainingLeaveOfPrevYear()
