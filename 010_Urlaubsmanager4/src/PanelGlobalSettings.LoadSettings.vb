@@ -342,7 +342,7 @@ Partial Public Class PanelGlobalSettings
 
 #Region "LoadAllowHalfDay"
     Private Sub LoadAllowHalfDay()
-        If CInt(Program.UM4.GetGlobalParameter("ALLOW_HALF_DAY_ENTRIES")) = 1 Then
+        If Program.UM4.GetGlobalParameter("ALLOW_HALF_DAY_ENTRIES") = "1" Then
             sbtnAllowHalfDays.Value = True
         Else
             sbtnAllowHalfDays.Value = False
@@ -391,6 +391,10 @@ Partial Public Class PanelGlobalSettings
         cboExpirationDay.SelectedIndex = 0
 
         Dim expirationDate As String = Program.UM4.GetGlobalParameter("ANNUAL_LEAVE_EXPIRATION")
+        If String.IsNullOrWhiteSpace(expirationDate) Then
+            btnClearExpiration_Click(Nothing, Nothing)
+            Return
+        End If
 
         ' The value is expected as "month-day", 1-based. For example "03-31" selects index 2
         ' (March) and index 30 (day 31). A value without a dash, or with non-numeric parts, throws
@@ -493,7 +497,7 @@ Partial Public Class PanelGlobalSettings
 #Region "SaveAttributes"
     Private Sub SaveAttributes()
         For Each node As Node In tvGSUserFieldsInformations.Nodes.Find("nInternal", False)(0).Nodes
-            ' A node that fails is skipped without a message, and the remaining nodes are still
+            ' A node that fails shows its error message, and the remaining nodes are still
             ' saved.
             Try
                 Dim att As UserAttribute = node.Tag
@@ -507,7 +511,7 @@ Partial Public Class PanelGlobalSettings
                 End If
                 Program.UM4.SetLockedAttribute(att)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Next
         For Each node As Node In tvGSUserFieldsInformations.Nodes.Find("nCustom", False)(0).Nodes
@@ -521,7 +525,7 @@ Partial Public Class PanelGlobalSettings
                 End If
                 Program.UM4.SetCustomAttribute(att)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Next
     End Sub
