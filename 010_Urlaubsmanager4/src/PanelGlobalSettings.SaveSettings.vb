@@ -29,11 +29,11 @@ Partial Public Class PanelGlobalSettings
         cellActive.HostedControl = CreateYesNoComboBox("cbo" & sk.Name.Replace(" ", "") & "Active")
         newNode.Cells.Add(cellActive)
 
-        AddHandler CType(cellActive.HostedControl, DevComponents.DotNetBar.Controls.ComboBoxEx).SelectedIndexChanged, Sub(sender, e) HandleSkillNodeChange(newNode)
         CType(cellActive.HostedControl, ComboBox).SelectedIndex = 0
         If Not sk.Active Then
             CType(cellActive.HostedControl, ComboBox).SelectedIndex = 1
         End If
+        AddHandler CType(cellActive.HostedControl, DevComponents.DotNetBar.Controls.ComboBoxEx).SelectedIndexChanged, Sub(sender, e) HandleSkillNodeChange(newNode)
 
         '   AVAILABILITY NUMERIC UP DOWN ##################################################################################
         Dim cellAvailability As New Cell()
@@ -435,8 +435,9 @@ Partial Public Class PanelGlobalSettings
     End Sub
 
     Private Sub btnExchangeLogin_Click(sender As Object, e As EventArgs) Handles btnExchangeLogin.Click
-        Dim loginForm As New FormExchangeLoginData()
-        loginForm.ShowDialog()
+        Using loginForm As New FormExchangeLoginData()
+            loginForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnApplyDefaultsToUsers_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApplyDefaultsToUsers.Click
@@ -446,7 +447,7 @@ Partial Public Class PanelGlobalSettings
             Dim users As List(Of AbsenceUser) = Program.UM4.GetUserListLight(New OrganisationalUnit(), 1, False)
             For Each usr As AbsenceUser In users
                 Program.UM4.SetAnnualLeave(usr, 0, numAnnualLeave.Value, False)
-                Program.UM4.SetAnnualLeaveExpiration(usr, 0, New Date(1900, cboExpirationMonth.SelectedIndex + 1, cboExpirationDay.SelectedIndex + 1))
+                Program.UM4.SetAnnualLeaveExpiration(usr, 0, New Date(1900, cboExpirationMonth.SelectedIndex + 1, Math.Min(cboExpirationDay.SelectedIndex + 1, Date.DaysInMonth(1900, cboExpirationMonth.SelectedIndex + 1))))
                 Program.UM4.SetUserHolidayList(usr, cboHolidayList.SelectedItem.Tag)
                 usr.WorkDays = PeriodicWorkingDay1.WorkDays
                 Program.UM4.SetUserWorkDays(usr)
@@ -502,6 +503,7 @@ Partial Public Class PanelGlobalSettings
     Private Sub btnRecalculateCalculations_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRecalculateCalculations.Click
         Dim recalcForm As New FormRecalculate()
         recalcForm.ShowDialog()
+        recalcForm.Dispose()
 
     End Sub
 
