@@ -72,6 +72,8 @@ Partial Public Class PanelGlobalSettings
 
             End If
         Catch ex As Exception
+            sbtnVersionReleased.Value = False
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
