@@ -115,12 +115,12 @@ Public Class PanelHolidays
 			If tvCountriesRegions.SelectedNode.Text <> "Holidays" Then
 				parent = tvCountriesRegions.SelectedNode
 			Else
-				' With no selection or the root selected, the new list goes under the root's first
-				' child, so the root needs at least one list below it.
-				parent = tvCountriesRegions.Nodes(0).Nodes(0)
+				' With no selection or the root selected, the new list goes directly under the
+				' root as a top-level list.
+				parent = tvCountriesRegions.Nodes(0)
 			End If
 		Else
-			parent = tvCountriesRegions.Nodes(0).Nodes(0)
+			parent = tvCountriesRegions.Nodes(0)
 		End If
 
 		' ID 0 marks a list that is not yet stored. It gets its ID when AfterCellEdit saves the
@@ -427,7 +427,9 @@ Public Class PanelHolidays
 																	item.Tag = cd
 																	Return item
 																End Function).ToArray())
-			cboHolidayList.SelectedIndex = 0
+			If cboHolidayList.Items.Count > 0 Then
+				cboHolidayList.SelectedIndex = 0
+			End If
 		End If
 	End Sub
 
@@ -465,7 +467,7 @@ Public Class PanelHolidays
 				' A related holiday with ID > 0 means "before/after holiday". The sign of
 				' CalendarWeekOffset picks before or after, and the spinner shows its size. For
 				' example, -2 gives Before with 2.
-				If calDate.RelatedCalendarDate.ID > 0 Then
+				If calDate.RelatedCalendarDate IsNot Nothing AndAlso calDate.RelatedCalendarDate.ID > 0 Then
 					If calDate.CalendarWeekOffset < 0 Then
 						rbtnBefore.Checked = True
 					Else
