@@ -241,6 +241,7 @@ Public Class PanelMessages
         btnApprove.Enabled = False
         btnDismiss.Enabled = False
         btnPropertiesOfEntry.Enabled = False
+        btnApproveDeputy.Visible = False
 
         If usrmsg.CalEntry IsNot Nothing Then
             ' Entries already at APPROVAL or DISAPPROVAL leave Dismiss and Properties disabled.
@@ -615,6 +616,10 @@ Public Class PanelMessages
         ' Sets the linked calendar entry to DEPUTYAPPROVAL, then reloads the inbox to show the
         ' result.
         Program.UM4.SetCalendarEntry(usrmsg.CalEntry, "DEPUTYAPPROVAL", True, sErg, False, "", Nothing, False)
+        If Not String.IsNullOrEmpty(sErg) Then
+            MessageBox.Show(sErg)
+            Return
+        End If
         LoadInboxMessages()
 
     End Sub
@@ -626,6 +631,10 @@ Public Class PanelMessages
 
         Dim sErg As String = ""
         Program.UM4.SetCalendarEntry(DirectCast(lstInBox.SelectedItems(0).Tag, UserMessage).CalEntry, "DISAPPROVAL", True, sErg, False, "", Nothing, False)
+        If Not String.IsNullOrEmpty(sErg) Then
+            MessageBox.Show(sErg)
+            Return
+        End If
         LoadInboxMessages()
     End Sub
 
