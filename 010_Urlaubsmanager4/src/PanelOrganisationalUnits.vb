@@ -189,8 +189,9 @@ Public Class PanelOrganisationalUnits
 
         'Clean object
         trwOrganisation.Nodes.Clear()
-        ' A tag-less root is kept from load to load; its old unit nodes go with the old units.
-        _rootNode.Nodes.Clear()
+        ' Each load starts from a new tag-less root, as the constructor does; the unit with ID 0,
+        ' if loaded, takes its place.
+        _rootNode = New TreeNode()
 
         'Suspends updates of the control until endupdate has been called
         trwOrganisation.BeginUpdate()
@@ -510,10 +511,10 @@ Public Class PanelOrganisationalUnits
 
         If _readOnly Then Exit Sub
 
-        ' Only List(Of Utils.AbsenceUser) carries employees. A UserList drop throws
-        ' ArgumentException.
+        ' Only List(Of Utils.AbsenceUser) carries employees. A UserList drop is ignored.
         If (e.Data.GetDataPresent(GetType(UserList))) Then
-            Throw New ArgumentException
+            ColorAllNodes(trwOrganisation.BackColor)
+            Exit Sub
         End If
 
         If (e.Data.GetDataPresent(GetType(List(Of Utils.AbsenceUser)))) Then
@@ -530,6 +531,7 @@ Public Class PanelOrganisationalUnits
                 newOu = CType(e.Data.GetData(GetType(OrganisationalUnit)), OrganisationalUnit)
             End If
             RaiseEvent AddedSubunitToUnit(GetHighlightedUnit(trwOrganisation.Nodes(0)), newOu)
+            ColorAllNodes(trwOrganisation.BackColor)
         End If
 
     End Sub
@@ -847,6 +849,7 @@ Public Class PanelOrganisationalUnits
                 ' put while the modal dialog is open.
                 AddHandler od.Saved, AddressOf UnitChanged
                 od.ShowDialog()
+                od.Dispose()
             End If
         End If
 
@@ -1182,6 +1185,7 @@ Public Class PanelOrganisationalUnits
             ' The cursor is reset before the modal dialog opens.
             Cursor = Cursors.Default
             usrForm.ShowDialog()
+            usrForm.Dispose()
         End If
     End Sub
 
@@ -1197,6 +1201,7 @@ Public Class PanelOrganisationalUnits
             usrSel.FilterUnit = SelectedUnit
             usrSel.SingleUnit = True
             usrSel.ShowDialog()
+            usrSel.Dispose()
         End If
     End Sub
 
