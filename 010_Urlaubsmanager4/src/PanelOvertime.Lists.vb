@@ -177,7 +177,9 @@ Partial Public Class PanelOvertime
             End If
 
             ' A changer ID of zero or less is shown as "Admin".
-            If actCalEntry.ChangeEntries.Item(actCalEntry.ChangeEntries.Count - 1).ChangerUser.ID > 0 Then
+            If actCalEntry.ChangeEntries.Count = 0 Then
+                actListViewItem.SubItems.Add("-")
+            ElseIf actCalEntry.ChangeEntries.Item(actCalEntry.ChangeEntries.Count - 1).ChangerUser.ID > 0 Then
                 actListViewItem.SubItems.Add(actCalEntry.ChangeEntries.Item(actCalEntry.ChangeEntries.Count - 1).ChangerUser.FirstName & " " & actCalEntry.ChangeEntries.Item(actCalEntry.ChangeEntries.Count - 1).ChangerUser.SurName)
             Else
                 actListViewItem.SubItems.Add("Admin")
@@ -461,8 +463,12 @@ Partial Public Class PanelOvertime
 
         ' Refresh resets the range to the whole selected year. A change of the start date reloads
         ' the lists through its ValueChanged handler.
-        dtiSelRangeFrom.Value = New Date(CType(cboYear.SelectedItem, Integer), 1, 1)
         dtiRangeUntil.Value = New Date(CType(cboYear.SelectedItem, Integer), 12, 31)
+        If dtiSelRangeFrom.Value = New Date(CType(cboYear.SelectedItem, Integer), 1, 1) Then
+            UpdateOverTimeEntryLists()
+        Else
+            dtiSelRangeFrom.Value = New Date(CType(cboYear.SelectedItem, Integer), 1, 1)
+        End If
         dteOldStartDate = New Date(CType(cboYear.SelectedItem, Integer), 1, 1)
         dteOldEndDate = New Date(CType(cboYear.SelectedItem, Integer), 12, 31, 23, 59, 59)
 
