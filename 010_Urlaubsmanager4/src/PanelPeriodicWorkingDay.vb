@@ -50,6 +50,7 @@ Public Class PanelPeriodicWorkingDay
         Me.sbtnSaturday.Value = False
         Me.chkManualWorkload.Checked = False
 
+        Dim uniformPattern As Boolean = False
         For Each wd As WorkDay In _workDays
             Dim WorkTime As Decimal
 
@@ -75,9 +76,10 @@ Public Class PanelPeriodicWorkingDay
                     ' boxes. Day entries must therefore come after the allWeek entry to keep their
                     ' own hours.
                     Me.numWorkTime.Value = WorkTime
-                    ' A later day entry switches manual mode back on, so the kind of entry met
-                    ' last in the list decides the mode.
+                    ' A later day entry switches manual mode back on; it is switched off again
+                    ' after the loop because an allWeek entry means uniform mode.
                     Me.chkManualWorkload.Checked = False
+                    uniformPattern = True
                 Case WorkWeekDay.Sunday
                     ' "0.##" shows at most two decimals, so 8 gives "8" and 7.5 gives "7.5". It
                     ' and TryParse both use the current culture, so the text round-trips.
@@ -114,6 +116,7 @@ Public Class PanelPeriodicWorkingDay
 
 
         Next
+        If uniformPattern Then Me.chkManualWorkload.Checked = False
 
         'Automatisch gesetzte Wochenstunden anpassen:
         If Me.chkManualWorkload.Checked Then
