@@ -105,6 +105,8 @@ Public Class PanelProjects
             ' The leader is reloaded by ID, and the result is what txtLeader.Tag holds for saving.
             leader = UM4.GetUserLight(dl.Leader.ID)
             txtLeader.Text = leader.UserFullName
+        Else
+            txtLeader.Text = String.Empty
         End If
         txtLeader.Tag = leader
         If dl.Dates.Count > 0 Then
@@ -134,6 +136,7 @@ Public Class PanelProjects
         D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler D.Saved, New FormEvrolorUserSelection.SavedEventHandler(AddressOf Me.OnMembersSelected)
         D.ShowDialog()
+        D.Dispose()
     End Sub
 
     Private Sub OnMembersSelected(ul As List(Of AbsenceUser))
@@ -181,6 +184,7 @@ Public Class PanelProjects
         Dim D = New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.standard)
         AddHandler D.Saved, New FormEvrolorUserSelection.SavedEventHandler(AddressOf Me.OnUserSelected)
         D.ShowDialog()
+        D.Dispose()
     End Sub
 
     Private Sub OnUserSelected(ul As List(Of AbsenceUser))
