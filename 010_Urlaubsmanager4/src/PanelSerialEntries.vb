@@ -245,9 +245,10 @@ Public Class PanelSerialEntries
 							Case 5
 								weekDay = DayOfWeek.Saturday
 						End Select
-						' For the first entry, the first to fourth occurrence is counted from the
-						' start date, not from the 1st of the month. Later entries count from the
-						' 1st.
+						' For every entry, the first to fourth occurrence is counted from the 1st
+						' of the month. If the first one falls before the start date, the next
+						' month is used.
+						startDate = New Date(startDate.Year, startDate.Month, 1)
 						While (startDate.DayOfWeek <> weekDay)
 							startDate = startDate.AddDays(1)
 						End While
@@ -266,6 +267,7 @@ Public Class PanelSerialEntries
 								calcDate = calcDate.AddDays(-1)
 							Loop
 						End If
+						If calcDate < dtiStartDate.Value.Date Then calcDate = weekDayInMonth(calcDate.AddMonths(1), weekDay)
 
 						Do Until index >= numEndsAfter.Value
 							_dates.Add(calcDate)
@@ -333,6 +335,7 @@ Public Class PanelSerialEntries
 							Case 5
 								weekDay = DayOfWeek.Saturday
 						End Select
+						startDate = New Date(startDate.Year, startDate.Month, 1)
 						While (startDate.DayOfWeek <> weekDay)
 							startDate = startDate.AddDays(1)
 						End While
@@ -346,6 +349,7 @@ Public Class PanelSerialEntries
 								calcDate = calcDate.AddDays(-1)
 							Loop
 						End If
+						If calcDate < dtiStartDate.Value.Date Then calcDate = weekDayInMonth(calcDate.AddMonths(1), weekDay)
 						Do Until calcDate >= dtiEndsOn.Value
 							_dates.Add(calcDate)
 							calcDate = calcDate.AddMonths(CInt(numMonthXByWeekDay.Value))
@@ -380,6 +384,7 @@ Public Class PanelSerialEntries
 				' The span is the entry length in days. Half-day choices force it to 1.
 				previewForm.Span = CInt(numDurationInDays.Value)
 				previewForm.ShowDialog()
+				previewForm.Dispose()
 			End If
 
 		End If
@@ -397,7 +402,7 @@ Public Class PanelSerialEntries
 
 	Public Property DayTime() As EvroLor.Utils.CalendarEntryDayTime
 		Get
-			Return CType(CType(cboTimeOfDay.SelectedItem, DevComponents.Editors.ComboItem).Value, EvroLor.Utils.CalendarEntryDayTime)
+			Return New CalendarEntryDayTime(CStr(CType(cboTimeOfDay.SelectedItem, DevComponents.Editors.ComboItem).Value), "")
 		End Get
 		Set(ByVal value As EvroLor.Utils.CalendarEntryDayTime)
 			' When half days are not allowed, any requested value is replaced by all-day.
@@ -491,6 +496,19 @@ Public Class PanelSerialEntries
 	Private Sub cboTimeOfDay_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboTimeOfDay.SelectedValueChanged
 		Me.reloadFromTo()
 	End Sub
+
+	Private Function weekDayInMonth(ByVal inMonth As Date, ByVal weekDay As DayOfWeek) As Date
+		Dim result As New Date(inMonth.Year, inMonth.Month, 1)
+		Do Until result.DayOfWeek = weekDay
+			result = result.AddDays(1)
+		Loop
+		If cboMonthDay.SelectedIndex < 4 Then Return result.AddDays(7 * cboMonthDay.SelectedIndex)
+		result = New Date(inMonth.Year, inMonth.Month, Date.DaysInMonth(inMonth.Year, inMonth.Month))
+		Do Until result.DayOfWeek = weekDay
+			result = result.AddDays(-1)
+		Loop
+		Return result
+	End Function
 
 	Private Sub reloadFromTo()
 		Select Case CStr(CType(cboTimeOfDay.SelectedItem, DevComponents.Editors.ComboItem).Value)
