@@ -90,7 +90,7 @@ Public Class PanelSetCalendarEntry
         If _calEntry.ID > 0 AndAlso UM4.LoggedUser.ID > 0 Then
 
             If UM4.LoggedUser.OrgUnitLevel = 0 _
-            AndAlso _calEntry.User.OrgUnit.ID = UM4.LoggedUser.ID _
+            AndAlso _calEntry.User.OrgUnit.ID = UM4.LoggedUser.OrgUnit.ID _
             AndAlso Not UM4.LoggedUser.HasAuthorisation("UM_USR_CAN_CHANGE_APPLICANT") Then
                 btnUser.Enabled = False
             End If
@@ -878,7 +878,7 @@ Public Class PanelSetCalendarEntry
                             If workDays.WeekDays.Contains(d.DayOfWeek) Then
                                 Dim dtStart As DateTime
                                 Dim dtEnd As DateTime
-                                If _overTimeMode Then
+                                If Not _overTimeMode Then
                                     dtStart = d
                                     dtEnd = d.AddDays(serialOrder.EntryLength - 1)
                                 Else
@@ -906,7 +906,7 @@ Public Class PanelSetCalendarEntry
                             If workDays.WeekDays.Contains(d.DayOfWeek) Then
                                 Dim dtStart As DateTime
                                 Dim dtEnd As DateTime
-                                If _overTimeMode Then
+                                If Not _overTimeMode Then
                                     dtStart = d
                                     dtEnd = d.AddDays(serialOrder.EntryLength - 1)
                                 Else
@@ -949,9 +949,9 @@ Public Class PanelSetCalendarEntry
                                 End If
                                 t = t.AddDays(1)
                             Loop
-                            addedPeriod = True
                         End If
                     Next
+                    addedPeriod = True
                 End If
 
             Else
@@ -994,7 +994,7 @@ Public Class PanelSetCalendarEntry
             isElementValid = False
         End If
 
-        If _calEntry.Type.CalClass = "FLEXI_CAPTION" AndAlso txtSubject.Text.Trim() = String.Empty Then
+        If DirectCast(DirectCast(cboAbsences.SelectedItem, ExtendetComboboxItem).Tag, CalendarEntryType).CalClass = "FLEXI_CAPTION" AndAlso txtSubject.Text.Trim() = String.Empty Then
             hlSave.SetHighlightColor(txtSubject, DevComponents.DotNetBar.Validator.eHighlightColor.Red)
             txtSubject.Focus()
             isElementValid = False
@@ -1150,7 +1150,7 @@ Public Class PanelSetCalendarEntry
             For Each dt In serialMarkedDays
                 Dim dtStart As DateTime
                 Dim dtEnd As DateTime
-                If _overTimeMode Then
+                If Not _overTimeMode Then
                     dtStart = dt
                     dtEnd = dt.AddDays(serialOrder.EntryLength - 1)
                 Else
@@ -1278,6 +1278,7 @@ Public Class PanelSetCalendarEntry
         AddHandler frmU.Saved, AddressOf UsersSelected
 
         frmU.ShowDialog()
+        frmU.Dispose()
     End Sub
     Private Sub btnRepresentative_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRepresentative.Click
         Dim frmU As New FormEvrolorUserSelection(UM4, FormEvrolorUserSelection.modes.selectDeputy)
@@ -1285,6 +1286,7 @@ Public Class PanelSetCalendarEntry
         AddHandler frmU.Saved, AddressOf DeputySelected
 
         frmU.ShowDialog()
+        frmU.Dispose()
     End Sub
 
     ''' <summary>
