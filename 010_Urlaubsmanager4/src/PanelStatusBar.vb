@@ -140,10 +140,13 @@ Public Class PanelStatusBar
         Dim downloadAvaiable As Boolean = False
         Application.DoEvents()
         Try
-            Dim oWC As New WebClient()
-            Application.DoEvents()
             Dim oStream As New MemoryStream
-            oWC.OpenRead(datebarlist).CopyTo(oStream)
+            Using oWC As New WebClient()
+                Application.DoEvents()
+                Using netStream As Stream = oWC.OpenRead(datebarlist)
+                    netStream.CopyTo(oStream)
+                End Using
+            End Using
             oStream.Seek(0, SeekOrigin.Begin)
             Dim sr As New StreamReader(oStream)
             ' Peek returns -1 at end of stream, and 0 if the next character is NUL. Either one
