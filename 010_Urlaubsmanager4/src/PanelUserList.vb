@@ -283,9 +283,10 @@ Public Class PanelUserList
             .SubItems.Add(New ListViewItem.ListViewSubItem())
             .SubItems.Add(New ListViewItem.ListViewSubItem())
         End With
-        ' When a row is selected, that row is overwritten in place instead of the new item being
-        ' used.
-        If lstvUserList.SelectedItems.Count > 0 Then
+        ' When the selected row holds the same user, that row is overwritten in place instead of
+        ' the new item being used.
+        If lstvUserList.SelectedItems.Count > 0 AndAlso TryCast(lstvUserList.SelectedItems(0).Tag, AbsenceUser) IsNot Nothing _
+            AndAlso DirectCast(lstvUserList.SelectedItems(0).Tag, AbsenceUser).ID = e.ID Then
             liItem = lstvUserList.SelectedItems(0)
         End If
 
@@ -304,14 +305,15 @@ Public Class PanelUserList
                 Case Else
                     If e.IsActive Then .ImageIndex = 0 Else .ImageIndex = 2
             End Select
+            If e.UserType = UnitUserType.UAlias Then .ImageIndex = ALIAS_USER
             For Each usr As ListViewItem In lstvUserList.Items
                 Dim p As AbsenceUser = CType(usr.Tag, AbsenceUser)
             Next
         End With
 
         ' Wenn es sich um einen neuen Benutzer gehandelt hat, diesen nun zur Liste hinzufügen.
-        If lstvUserList.SelectedItems.Count = 0 Then
-            ' The item is added only when nothing was selected; otherwise the selected row was
+        If liItem.ListView Is Nothing Then
+            ' The item is added only when it is not yet in the list; otherwise the selected row was
             ' already updated.
             lstvUserList.Items.Add(liItem)
         End If
