@@ -273,7 +273,7 @@ Public Class PluginManager
 
         Dim outputRoot As String = Path.GetFullPath(outputPath).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar) & Path.DirectorySeparatorChar
 
-        Dim zipStream As ZipInputStream = New ZipInputStream(File.OpenRead(zipPath))
+        Using zipStream As ZipInputStream = New ZipInputStream(File.OpenRead(zipPath))
         Dim zipFile As ZipEntry
         Dim sourcebytes(2047) As Byte
         Dim size As Integer
@@ -287,7 +287,12 @@ Public Class PluginManager
             If Not entryPath.StartsWith(outputRoot, StringComparison.OrdinalIgnoreCase) Then
                 Continue Do
             End If
-            Dim streamwriter = File.Create(entryPath, 2048)
+            If zipFile.IsDirectory Then
+                Directory.CreateDirectory(entryPath)
+                Continue Do
+            End If
+            Directory.CreateDirectory(Path.GetDirectoryName(entryPath))
+            Using streamwriter = File.Create(entryPath, 2048)
             Do
                 size = zipStream.Read(sourcebytes, 0, 2048)
                 If size = 0 Then
@@ -295,9 +300,9 @@ Public Class PluginManager
                 End If
                 streamwriter.Write(sourcebytes, 0, size)
             Loop
-            streamwriter.Close()
+            End Using
         Loop
-        zipStream.Close()
+        End Using
 
         Return True
     End Function
@@ -546,10 +551,14 @@ Public Class PluginManager
 
         For Each pItem In pluginList
             Log.Debug(" add plugin '" & pItem & "'")
-            Dim n As AssemblyName = System.Reflection.AssemblyName.GetAssemblyName(pItem)
-            Dim a = Assembly.Load(n)
-            assembliesList.Add(a)
-            Log.Debug("- " & n.ToString())
+            Try
+                Dim n As AssemblyName = System.Reflection.AssemblyName.GetAssemblyName(pItem)
+                Dim a = Assembly.Load(n)
+                assembliesList.Add(a)
+                Log.Debug("- " & n.ToString())
+            Catch ex As System.Exception
+                Log.Error(pItem & " " & ex.Message)
+            End Try
         Next
 
         Dim t As Type = GetType(IPlugin)
@@ -594,7 +603,9 @@ Public Class PluginManager
     ''' <remarks>Gibt es für die Assembly keine GUID, wird ein leerer String zurückgegeben.</remarks>
     Private Function GetAssemblyGUID(assembly As Assembly) As String
         If Not IsNothing(assembly) Then
-            Return CType(assembly.GetCustomAttributes(GetType(GuidAttribute), True)(0), GuidAttribute).Value
+            Dim attrs = assembly.GetCustomAttributes(GetType(GuidAttribute), True)
+            If attrs.Length = 0 Then Return String.Empty
+            Return CType(attrs(0), GuidAttribute).Value
         Else
             Return String.Empty
         End If
