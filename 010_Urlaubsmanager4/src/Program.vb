@@ -143,7 +143,10 @@ Module Program
                     psi.Verb = "runas"
                     psi.WindowStyle = ProcessWindowStyle.Normal
                     psi.UseShellExecute = True
-                    Process.Start(psi)
+                    Try
+                        Process.Start(psi)
+                    Catch
+                    End Try
                     Exit Sub
                 ElseIf (txt.ToUpper.Contains("SETDATABASE")) Then
                     Dim cnnStr As String = txt.Substring(12)
@@ -276,7 +279,7 @@ Module Program
                 Throw New Exception(errMsg)
             End If
         Catch ex As Exception
-            Console.WriteLine("log4net is not configured:\n{0}", ex)
+            Console.WriteLine("log4net is not configured:" & Environment.NewLine & "{0}", ex)
         End Try
     End Sub
 
@@ -411,6 +414,14 @@ Module Program
                             exchangeUserUnknown = (UM4.GetUserByExchangeID(oOutlook.CurrentUser.Address).ID <> 0)
                         Catch ex As Exception
                             exchangeUserUnknown = False
+                        Finally
+                            If oOutlook IsNot Nothing Then
+                                Try
+                                    oOutlook.Logoff()
+                                Catch
+                                End Try
+                                If Runtime.InteropServices.Marshal.IsComObject(oOutlook) Then Runtime.InteropServices.Marshal.ReleaseComObject(oOutlook)
+                            End If
                         End Try
 
                     End If
@@ -681,6 +692,7 @@ Module Program
                     pm.Manager = UM4
                     pm.Initialize()
                 Catch ex As Exception
+                    Log.Error("PluginManager initialization failed", ex)
                 End Try
 
                 AddHandler UM4.TerminateProcess, AddressOf ExitApplication
@@ -828,11 +840,12 @@ Module Program
         Dim updateInfo As String = updatePath & updateFilename
 
         Try
-            Dim client As New System.Net.WebClient
-            Dim srm As New System.IO.StreamReader(client.OpenRead(updateInfo))
-
-            Dim str As String = srm.ReadToEnd
-            srm.Close()
+            Dim str As String
+            Using client As New System.Net.WebClient
+                Using srm As New System.IO.StreamReader(client.OpenRead(updateInfo))
+                    str = srm.ReadToEnd
+                End Using
+            End Using
             If (str <> String.Empty) Then
                 Dim lines() As String = Split(str, vbCr)
                 If (GetValue(0, lines(0)) = "PRODUCT") And (GetValue(1, lines(0)) = "URLAUBSMANAGER4") Then
@@ -883,6 +896,11 @@ Module Program
             If success Then Exit For
         Next
         If Not success Then
+            AddHandler frmWaiting.Shown, Sub(sender As Object, e As EventArgs)
+                                             SyncLock lck
+                                                 If skipWindowDisplay Then frmWaiting.Close()
+                                             End SyncLock
+                                         End Sub
             Windows.Forms.Application.Run(frmWaiting)
         End If
     End Sub
