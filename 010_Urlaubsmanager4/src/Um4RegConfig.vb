@@ -24,13 +24,15 @@ Public Class Um4RegConfig
         Try
             ' Creates the parent key first, then UrlaubsManager4 below it. CreateSubKey also opens
             ' a key that already exists, so repeat calls succeed.
-            Registry.LocalMachine.OpenSubKey("SOFTWARE", True).CreateSubKey("EvroLor")
+            Using softwareKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE", True), evroKey As RegistryKey = softwareKey.CreateSubKey("EvroLor")
+            End Using
         Catch napi As Exception
             Return False
         End Try
 
         Try
-            Registry.LocalMachine.OpenSubKey("SOFTWARE").OpenSubKey("EvroLor", True).CreateSubKey("UrlaubsManager4")
+            Using softwareKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE"), evroKey As RegistryKey = softwareKey.OpenSubKey("EvroLor", True), um4Key As RegistryKey = evroKey.CreateSubKey("UrlaubsManager4")
+            End Using
         Catch napi As Exception
             Return False
         End Try
@@ -43,7 +45,9 @@ Public Class Um4RegConfig
         Try
             ' If the key is missing, this line throws and the catch returns "", not the defaults
             ' below.
-            rkUM4 = Registry.LocalMachine.OpenSubKey("SOFTWARE").OpenSubKey("EvroLor").OpenSubKey("UrlaubsManager4")
+            Using softwareKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE"), evroKey As RegistryKey = softwareKey.OpenSubKey("EvroLor")
+                rkUM4 = evroKey.OpenSubKey("UrlaubsManager4")
+            End Using
             ' These defaults apply only when the key exists but the value is absent. AutoUpdate is
             ' stored as the text "False".
             Select Case par
@@ -60,13 +64,16 @@ Public Class Um4RegConfig
             End Select
         Catch napi As Exception
             Return ""
+        Finally
+            If rkUM4 IsNot Nothing Then rkUM4.Close()
         End Try
     End Function
 
     Public Shared Sub WriteKey(ByVal par As String, ByVal val As String)
         Try
-            Dim rkUM4 As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE").OpenSubKey("EvroLor").OpenSubKey("UrlaubsManager4", True)
-            rkUM4.SetValue(par, val)
+            Using softwareKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE"), evroKey As RegistryKey = softwareKey.OpenSubKey("EvroLor"), rkUM4 As RegistryKey = evroKey.OpenSubKey("UrlaubsManager4", True)
+                rkUM4.SetValue(par, val)
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
@@ -84,7 +91,9 @@ Public Class Um4RegConfig
                 newSubKey = subKeyOrPath.Substring(subKeyOrPath.LastIndexOf("\") + 1)
             End If
 
-            Return Not IsNothing(Registry.LocalMachine.OpenSubKey(parentKey, True).CreateSubKey(newSubKey))
+            Using parentHandle As RegistryKey = Registry.LocalMachine.OpenSubKey(parentKey, True), createdHandle As RegistryKey = parentHandle.CreateSubKey(newSubKey)
+                Return Not IsNothing(createdHandle)
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
@@ -93,11 +102,13 @@ Public Class Um4RegConfig
     Public Shared Function SubKeyExists(ByVal subKey As String) As Boolean
         Try
             ' A missing base key also yields False, through the catch.
-            If Registry.LocalMachine.OpenSubKey(RegistryBasePath).OpenSubKey(subKey) Is Nothing Then
-                Return False
-            Else
-                Return True
-            End If
+            Using baseHandle As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryBasePath), subKeyHandle As RegistryKey = baseHandle.OpenSubKey(subKey)
+                If subKeyHandle Is Nothing Then
+                    Return False
+                Else
+                    Return True
+                End If
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -106,7 +117,9 @@ Public Class Um4RegConfig
     Public Shared Function ReadSubKey(ByVal subKey As String, ByVal par As String) As String
         Try
             ' Returns Nothing for a missing subkey, a missing value or any error.
-            Return Registry.LocalMachine.OpenSubKey(RegistryBasePath).OpenSubKey(subKey).GetValue(par, Nothing)
+            Using baseHandle As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryBasePath), subKeyHandle As RegistryKey = baseHandle.OpenSubKey(subKey)
+                Return subKeyHandle.GetValue(par, Nothing)
+            End Using
         Catch
             Return Nothing
         End Try
@@ -114,7 +127,9 @@ Public Class Um4RegConfig
 
     Public Shared Function WriteSubKey(ByVal subKey As String, ByVal par As String, val As String) As Boolean
         Try
-            Registry.LocalMachine.OpenSubKey(RegistryBasePath).OpenSubKey(subKey, True).SetValue(par, val)
+            Using baseHandle As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryBasePath), subKeyHandle As RegistryKey = baseHandle.OpenSubKey(subKey, True)
+                subKeyHandle.SetValue(par, val)
+            End Using
             Return True
         Catch ex As Exception
             Throw ex
@@ -127,7 +142,10 @@ Public Class Um4RegConfig
         Try
             ' The key is relative to the base path. With recursion, each name is followed by its
             ' descendants' bare names, not full paths. A failing level contributes an empty list.
-            Dim subKeys As String() = Registry.LocalMachine.OpenSubKey(RegistryBasePath).OpenSubKey(key).GetSubKeyNames
+            Dim subKeys As String()
+            Using baseHandle As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryBasePath), keyHandle As RegistryKey = baseHandle.OpenSubKey(key)
+                subKeys = keyHandle.GetSubKeyNames
+            End Using
             For Each subKey As String In subKeys
                 finalList.Add(subKey)
                 If recurseSubTree Then
