@@ -1,5 +1,7 @@
 Public Class fADAuth
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     Private Sub fADAuth_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
@@ -37,7 +39,13 @@ Public Class fADAuth
         InitializeComponent()
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
-        Me.Icon = System.Drawing.Icon.FromHandle(My.Resources.Options.GetHicon)
+        Using bmpIcon As System.Drawing.Bitmap = My.Resources.Options
+            Dim hIcon As IntPtr = bmpIcon.GetHicon
+            Using tmpIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
+                Me.Icon = CType(tmpIcon.Clone, System.Drawing.Icon)
+            End Using
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        End Using
         ' Prefills from CurrentDomain. ConnectAD then overwrites these fields with its Item
         ' values.
         If CurrentDomain IsNot Nothing Then
