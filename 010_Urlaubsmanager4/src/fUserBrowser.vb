@@ -4,6 +4,8 @@ Public Class fUserBrowser
 
     Private m_SelectedSID As String
 
+    Private Declare Auto Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     Public Property SelectedSID() As String
         Get
             Return m_SelectedSID
@@ -43,7 +45,9 @@ Public Class fUserBrowser
         InitializeComponent()
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
-        Me.Icon = System.Drawing.Icon.FromHandle(My.Resources.Resources.user1.GetHicon)
+        Dim hIcon As IntPtr = My.Resources.Resources.user1.GetHicon
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -130,15 +134,16 @@ Public Class fUserBrowser
             End If
         Next ix
 
+        Dim myDirEntry As DirectoryEntry = Nothing
+        Dim mySearcher As DirectorySearcher = Nothing
         Try
-            Dim myDirEntry As DirectoryEntry
             If DomainName.UserName = String.Empty Then
                 myDirEntry = New DirectoryEntry("LDAP://" & sDomain)
             Else
                 myDirEntry = New DirectoryEntry(String.Format("LDAP://{0}", DomainName.ServerName & "/") & sDomain, DomainName.UserName, DomainName.Password, AuthenticationTypes.Secure)
 
             End If
-            Dim mySearcher As DirectorySearcher = New System.DirectoryServices.DirectorySearcher("(&(objectCategory=Person)(objectClass=user))")
+            mySearcher = New System.DirectoryServices.DirectorySearcher("(&(objectCategory=Person)(objectClass=user))")
 
             mySearcher.SearchRoot = myDirEntry
             mySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
@@ -180,6 +185,10 @@ Public Class fUserBrowser
 
         Catch ex As Exception
 
+        Finally
+            If Not colSearchResults Is Nothing Then colSearchResults.Dispose()
+            If Not mySearcher Is Nothing Then mySearcher.Dispose()
+            If Not myDirEntry Is Nothing Then myDirEntry.Dispose()
         End Try
 
         ' This sorts ascending by name, as set by the ListView's Sorting property.
