@@ -96,7 +96,7 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
         }
 
         /// <summary>The employee's group works the standard profile (8:00 to 16:30, half an hour's break) from 2024 on, Sundays free.</summary>
-        void AssignEarlyShift()
+        ulong AssignEarlyShift()
         {
             Zeitprofil profil = ZeitprofilDB.ErmittleStandardZeitprofil();
             profil.Bezeichnung = "Frueh";
@@ -106,6 +106,18 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
             var von = new DateTimeOffset(2024, 1, 1, 0, 0, 0, DateTimeOffset.Now.Offset);
             GruppenDB.MitarbeiterGruppeZuordnen(gruppe, new ObservableCollection<IKontext> { _employee }, von, null, true, null, null, 0, 0);
             SchichtDB.SchichtErstellen(gruppe, profil, von, null, true, null, null, 0, 0);
+            return gruppe;
+        }
+
+        [Fact]
+        public void DeletingTheShiftsOfAGroupKeepsItsEmployees()
+        {
+            ulong gruppe = AssignEarlyShift();
+
+            SchichtDB.SchichtenLoeschen(SchichtDB.SchichtenErmitteln(gruppe));
+
+            Assert.Empty(SchichtDB.SchichtenErmitteln(gruppe));
+            Assert.Equal(_employee.ID, GruppenDB.ErmittleZugeordneteMitarbeiter(gruppe).Single().KtxId);
         }
 
         [Fact]
