@@ -188,6 +188,12 @@ Public Class ImportToolTests
         Assert.Equal(3, _db.Query("SELECT COUNT(*) FROM UserWorkDay WHERE userID = 4"))
     End Sub
 
+    <Fact>
+    Public Sub Datebars_RunToTheirLastDay()
+        ' the fair from 20 to 23 April 2026 (group 1, stored under its ID plus 1000) keeps its last day
+        Assert.Equal(New Date(2026, 4, 23), _db.Query("SELECT MAX(calendarDate) FROM CalendarDate WHERE dateListID = 1001"))
+    End Sub
+
     <Theory>
     <InlineData("00000000DCA740C8C042101AB4B908002B2FE18201000000000000002F4F3D4558414D504C452F434E3D4A444F45", "/O=EXAMPLE/CN=JDOE")>
     <InlineData("4A2E446F650A21", "J.Doe")>
