@@ -196,6 +196,7 @@ Public Class ImportToolTests
 
     <Theory>
     <InlineData("00000000DCA740C8C042101AB4B908002B2FE18201000000000000002F4F3D4558414D504C452F434E3D4A444F45", "/O=EXAMPLE/CN=JDOE")>
+    <InlineData("00000000DCA740C8C042101AB4B908002B2FE18201000000000000002F4F3D4558414D504C452F434E3D4A444F4500", "/O=EXAMPLE/CN=JDOE")>
     <InlineData("4A2E446F650A21", "J.Doe")>
     Public Sub ConvertX400_TakesTheAddressAfterTheHeaderElseThePrintableCharacters(exid As String, address As String)
         Assert.Equal(address, New UrlaubsManager4_Importtool.HTX400().ConvertX400(exid))
