@@ -161,6 +161,9 @@ Public Class PrintTests
             Dim pixel = pages(0).GetPixel(180 + (31 + day - 1) * 10 + 5, 128 + 4)
             Assert.True(Near(vacation, pixel) = (day >= 10 AndAlso day <= 14), cellDate.ToString("dd MMM") & ": " & pixel.ToString())
         Next
+        ' Her first Saturday of January, a free day without entries, is hatched on the free days' colour.
+        Dim saturday = Enumerable.Range(0, 7).First(Function(d) New Date(Date.Today.Year, 1, 1).AddDays(d).DayOfWeek = DayOfWeek.Saturday)
+        Assert.Contains(Enumerable.Range(1, 8).Select(Function(dx) pages(0).GetPixel(180 + saturday * 10 + dx, 138)), Function(p) Near(Color.LemonChiffon, p))
     End Sub
 
     ''' <summary>
