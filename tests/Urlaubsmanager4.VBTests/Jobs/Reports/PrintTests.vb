@@ -166,6 +166,15 @@ Public Class PrintTests
         Assert.Contains(Enumerable.Range(1, 8).Select(Function(dx) pages(0).GetPixel(180 + saturday * 10 + dx, 138)), Function(p) Near(Color.LemonChiffon, p))
     End Sub
 
+    ''' <summary>A whole year in one overview: its 365 or 366 day cells and their turned labels are drawn on one page.</summary>
+    <Fact>
+    Public Sub MonthOverview_OfTheWholeYear_IsDrawn()
+        Using overview As New FormMonthOverView With {.Year = Date.Today.Year, .Month = 1, .EndMonth = 12}
+            overview.LocUserList = New List(Of AbsenceUser) From {Year(3UL)}
+            Assert.Single(PreviewPages(overview, Sub() overview.DialogDarstellen()))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Rows that don't fit go on the next page: 6 employees in rows 100 high (5 a page: 90 % of the
     ''' page's 827 less the header and margins, 160, by 100) take two pages, the second with one
