@@ -200,6 +200,25 @@ Public Class PrintTests
     End Sub
 
     ''' <summary>
+    ''' When the rows fill the first page exactly, the legend of December's entry types stands on
+    ''' the page after it: its first swatch from x = 67, y = 146 (the left edge 69 less 2, below the
+    ''' table's top 108, 20 for the gap and 20 for the heading).
+    ''' </summary>
+    <Fact>
+    Public Sub MonthOverview_LegendOnAPageOfItsOwn_ShowsTheTypes()
+        Dim users = {1UL, 2UL, 3UL, 4UL, 5UL, 6UL}.Select(Function(id) Year(id)).ToList()
+        Dim pages As List(Of Bitmap)
+        Using overview As New FormMonthOverView With {.Year = Date.Today.Year, .Month = 12, .EndMonth = 12, .CellHeight = 90, .PrintLegend = True}
+            overview.LocUserList = users
+            pages = PreviewPages(overview, Sub() overview.DialogDarstellen())
+        End Using
+
+        Assert.Equal(2, pages.Count)
+        Dim december = users.SelectMany(Function(u) u.ActualCalendarEntries).Where(Function(ce) ce.EntryStart.Month = 12 AndAlso Not ce.Type.IsSickness)
+        Assert.Contains(pages(1).GetPixel(250, 153).ToArgb(), december.Select(Function(ce) Color.FromArgb(ce.Type.BackColor).ToArgb()))
+    End Sub
+
+    ''' <summary>
     ''' The year page: a day cell is 31 square (31 columns across the page from x = 140, months from
     ''' y = 91). An entry fills the lower half of its days in the type's colour, one not yet approved
     ''' in silver, and such entries are left out when applications are ignored: Julia's approved
