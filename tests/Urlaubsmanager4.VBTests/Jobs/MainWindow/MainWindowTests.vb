@@ -108,6 +108,25 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' A reload of the main window's time line hands its employees their entries as stored now: an
+    ''' entry changed since the last load is replaced, on this reload and the next.
+    ''' </summary>
+    <Fact>
+    Public Sub TimeLineReload_ReplacesAChangedEntry()
+        Using answerer As New Answerer(DialogResult.OK), main As New Urlaubsmanager4.FormUrlaubsmanager(False)
+            main.Show()
+            Dim timeLine = CType(Member(main, "timeLineMain"), EvroLor.Controls.TimeLine)
+            Dim employee = timeLine.Users.First(Function(u) u.ActualCalendarEntries.Any())
+            Dim id As ULong = employee.ActualCalendarEntries.First().ID
+            Query("UPDATE CalendarEntry SET comment = @p0 WHERE calendarEntryID = @p1", values:={"Changed", CLng(id)})
+            For Each reload In {1, 2}
+                Invoke(main, "UpdateTimeLine", timeLine.StartDate, timeLine.EndDate, False, False)
+                Assert.Equal("Changed", employee.ActualCalendarEntries.Single(Function(ce) ce.ID = id).Comment)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' An employee who works one day in a shift that gives way to no holiday still counts absent on
     ''' a later holiday of his region: the availability of his unit in the main window's time line
     ''' drops to nought there, as his whole unit has the day off.
