@@ -140,6 +140,34 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
+    ''' A monthly series on the second Tuesday, started after that day of its month: twice, on the
+    ''' second Tuesday of each of the next two months.
+    ''' </summary>
+    <Fact>
+    Public Sub EntryDialog_MonthlySeriesOnASecondTuesday()
+        LogOn(5)
+        Dim start As New Date(NextYear, 9, 15)
+        Using form As New Urlaubsmanager4.FormSetCalendarEntry(New CalendarEntry(start, start) With {.User = UM4.LoggedUser}, New List(Of AbsenceUser)), answerer As New DialogAnswerer()
+            form.Show()
+            Dim panel As Object = Member(form, "pnlSetCalendarEntry")
+            Press(panel, "btnSerials_Click")
+            Dim serials As Urlaubsmanager4.PanelSerialEntries = form.Controls.OfType(Of Urlaubsmanager4.PanelSerialEntries)().Single()
+            CType(Member(serials, "rbtnMonthly"), RadioButton).Checked = True
+            CType(Member(serials, "rbtnOnMonthlyByWeekdayInMonth"), RadioButton).Checked = True
+            CType(Member(serials, "cboMonthDay"), ComboBox).SelectedIndex = 1
+            CType(Member(serials, "cboWeekDay"), ComboBox).SelectedIndex = 1
+            CType(Member(serials, "numEndsAfter"), NumericUpDown).Value = 2
+            serials.StartDate = start
+            Press(serials, "btnOk_Click")
+            Press(panel, "btnSave_Click")
+        End Using
+
+        Dim secondTuesdays = {10, 11}.Select(Function(m) Enumerable.Range(8, 7).Select(Function(d) New Date(NextYear, m, d)).Single(Function(d) d.DayOfWeek = DayOfWeek.Tuesday))
+        Dim entries = UM4.GetCalendarEntriesOfUser(5, start, New Date(NextYear, 12, 31), True, True)
+        Assert.Equal(secondTuesdays, entries.Select(Function(e) e.EntryStart.Date).OrderBy(Function(d) d))
+    End Sub
+
+    ''' <summary>
     ''' Collision test: an application over a leave lock is refused with the collision in the
     ''' action message display, and nothing is stored.
     ''' </summary>
