@@ -91,6 +91,18 @@ Namespace Jobs.Settings
             Assert.Contains(saxony.GetAllDates(), Function(d) d.Name = "Christmas Day")
         End Sub
 
+        ''' <summary>A list made with the tree's root selected and named is stored as a country of its own.</summary>
+        <Fact>
+        Public Sub Holidays_NewListAtTheRoot_IsStoredAsACountry()
+            Using panel As New PanelHolidays(), host As Form = Hosted(panel)
+                Dim tree As AdvTree = SelectList(panel, "Holidays")
+                Raise(panel, "btnRegNew_Click")
+                Raise(panel, "tvCountriesRegions_AfterCellEdit", tree, New CellEditEventArgs(tree.SelectedNode.Cells(0), "Austria"))
+            End Using
+
+            Assert.Contains(UM4.GetHolidays(), Function(l) l.DateListName = "Austria")
+        End Sub
+
         ''' <summary>
         ''' A region stored when it is named keeps the days it holds, as the panel's calendar import
         ''' hands it over only then.
