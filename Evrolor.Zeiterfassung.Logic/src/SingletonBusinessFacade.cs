@@ -93,12 +93,10 @@ namespace Evrolor.Zeiterfassung.Logic
                 IstNettoZeitGlobalAktiviert = text("NettozeitAktiviert") == "" ? (bool?)null : ja("NettozeitAktiviert")
             };
 
-            // Stored with "u": the clock time of the day it was set, marked Z; it stands for that
-            // clock time here.
+            // Stored with "u", that is in UTC; read back as the same instant in local time.
             if (text("ZeiterfassungAktivSeit") != "")
             {
-                DateTime seit = DateTime.ParseExact(text("ZeiterfassungAktivSeit"), "u", CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal);
-                einstellungen.ZeiterfassungAktivSeit = new DateTimeOffset(seit, DateTimeOffset.Now.Offset);
+                einstellungen.ZeiterfassungAktivSeit = DateTimeOffset.ParseExact(text("ZeiterfassungAktivSeit"), "u", CultureInfo.InvariantCulture, DateTimeStyles.AssumeUniversal).ToLocalTime();
             }
             return einstellungen;
         }
