@@ -485,6 +485,7 @@ fehler:
         Try
             folder = session.PickFolder(, "Kalenderauswahl", , , )
         Catch ex As Exception
+            session.Logoff()
             Return
         End Try
 
@@ -502,6 +503,7 @@ fehler:
         Catch ex As Exception
 
         End Try
+        session.Logoff()
 
     End Sub
 End Class
