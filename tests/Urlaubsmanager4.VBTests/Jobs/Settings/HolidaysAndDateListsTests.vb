@@ -146,6 +146,26 @@ Namespace Jobs.Settings
             Assert.Equal("Trade fair", UM4.GetUserDefinedDateListsOfOrganisationalUnit(UM4.GetOrganisationalUnitByID(2)).Single().DateListName)
         End Sub
 
+        ''' <summary>
+        ''' Two new date bars, the second deleted again before saving: the first is stored, and the bars
+        ''' and regions already stored stay.
+        ''' </summary>
+        <Fact>
+        Public Sub Datebars_NewBarBesideADeletedNewOne_IsStored()
+            Using form As New FormDatebars(), answer As New Global.Urlaubsmanager4.VBTests.DemoCompany.Answerer(DialogResult.Yes)
+                form.Show()
+                For Each name As String In {"Kept", "Dropped"}
+                    Raise(form, "receiveChangedDateList", New Datelist With {.DateListName = name, .DateListType = DateListType.Datebar}, String.Empty)
+                Next
+                Ctl(Of ListView)(form, "lstLeft").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Dropped").Selected = True
+                Raise(form, "btnDeleteDateBar_Click")
+                Raise(form, "btnSave_Click")
+            End Using
+
+            Assert.Equal({"Kept", "Trade fair"}, UM4.GetUserDefinedDateLists().Select(Function(l) l.DateListName).OrderBy(Function(n) n))
+            Assert.Contains(UM4.GetHolidays(), Function(l) l.DateListName = "Germany")
+        End Sub
+
         ''' <summary>Hands keys to a control as its window does: the texts' characters as key presses, Keys as key downs.</summary>
         Private Shared Sub PressKeys(target As Control, ParamArray keys As Object())
             Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
