@@ -160,6 +160,30 @@ Public Class ReportTests
         End Using
     End Sub
 
+    ''' <summary>A range starting in the middle of November still shows November: its header row and one row per employee.</summary>
+    <Fact>
+    Public Sub DynamicReport_RangeStartingMidMonth_ShowsThatMonth()
+        Using options = OpenReport("DynamicReport.rdlc", 5UL, 3UL)
+            CType(Member(options, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 15)
+            CType(Member(options, "dtiUntil"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 30, 23, 59, 59)
+            Dim table As DataTable = Nothing
+            Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
+                                                                      If TypeOf f Is FormDynamicReports Then
+                                                                          Dim viewer = CType(Member(f, "ReportViewer1"), ReportViewer)
+                                                                          If viewer.LocalReport.DataSources.Count = 0 Then Return False
+                                                                          table = CType(viewer.LocalReport.DataSources.Single().Value, DataTable)
+                                                                          f.Close()
+                                                                      Else
+                                                                          f.DialogResult = DialogResult.OK
+                                                                      End If
+                                                                      Return True
+                                                                  End Function, GetType(FormDynamicReports), GetType(DynamicReports.ReportOptionsDialog))
+                Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
+            End Using
+            Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The sickness diagram, drawn in Excel (here the stand-in; Word is missing): approved sick
     ''' days per employee; an employee without any gets no bar.
