@@ -204,6 +204,20 @@ Namespace Jobs.Settings
             Assert.Equal({New Date(2026, 1, 5), New Date(2026, 1, 6), New Date(2026, 1, 7)}, bar.Dates.Where(Function(d) d.Name = "Typed days").Select(Function(d) d.DateValue))
         End Sub
 
+        ''' <summary>An item of a date bar edited to end before it starts is refused, and the bar keeps its day.</summary>
+        <Fact>
+        Public Sub Datebars_ItemEditedToEndBeforeItsStart_KeepsItsDays()
+            Dim bar As Datelist = UM4.GetUserDefinedDateLists().Single(Function(l) l.DateListName = "Trade fair")
+            Dim item As CalendarDateRange = bar.Ranges.Single()
+            Using form As New FormEditDatebar With {.DateLst = bar, .OriginalCalendarDateRange = item}
+                form.Show()
+                Ctl(Of DevComponents.Editors.DateTimeAdv.DateTimeInput)(form, "dtiEnd").Value = item.StartDate.DateValue.AddDays(-1)
+                Raise(form, "btnSave_Click")
+            End Using
+
+            Assert.Equal({item.StartDate.DateValue}, bar.Dates.Select(Function(d) d.DateValue))
+        End Sub
+
         ''' <summary>
         ''' The date bars on offer, reached through the proxy that the machine's settings name: none
         ''' while the offer cannot be read; then the notifier's news, and a bar without links whose
