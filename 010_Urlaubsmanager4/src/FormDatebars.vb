@@ -304,9 +304,9 @@ Public Class FormDatebars
 
       ' Order matters: deletions run first, then lists are saved and get their IDs, and only then
       ' are unit links rewritten, so newly created lists already carry a stored ID. Lists never
-      ' stored carry the default ID and have nothing to delete.
+      ' stored carry the ID 0 and have nothing to delete.
       For Each dl As Datelist In _dateListsToDelete
-        If dl.DateListID <> New Datelist().DateListID Then Program.UM4.DeleteDateList(dl)
+        If dl.DateListID <> 0 Then Program.UM4.DeleteDateList(dl)
       Next
 
       For Each dl As Datelist In _dateLists
@@ -395,12 +395,11 @@ Public Class FormDatebars
 
   ''' <summary>
   ''' Compares by DateListID rather than by reference, so any instance carrying a marked ID counts
-  ''' as marked. Lists not yet stored share the default ID and count only by reference.
+  ''' as marked. Lists not yet stored share the ID 0 and count only by reference.
   ''' </summary>
   Private Function IsMarkedForDeletion(ByVal dl As Datelist) As Boolean
-    Dim unsavedID = New Datelist().DateListID
     For Each dlDeleting As Datelist In _dateListsToDelete
-      If dlDeleting Is dl OrElse (dlDeleting.DateListID = dl.DateListID AndAlso dl.DateListID <> unsavedID) Then
+      If dlDeleting Is dl OrElse (dlDeleting.DateListID = dl.DateListID AndAlso dl.DateListID <> 0) Then
         Return True
       End If
     Next
