@@ -856,32 +856,24 @@ Public Class PanelCurrentEntries
     Private Sub chkOnlyShowTimeline_CheckedChanged(sender As Object, e As EventArgs) Handles chkOnlyShowTimeline.CheckedChanged
         If Not suspendReload Then
             Me.Cursor = Cursors.WaitCursor
+            Dim t As Task
             If Me.chkOnlyShowTimeline.Checked Then
-                ' The load runs on a pool thread. The continuation is bound to the UI context
-                ' captured here, because RefreshEntryLists touches controls. ContinueWith runs
-                ' even if the load failed, so the wait cursor is always reset.
-                Dim t As Task = Task.Factory.StartNew(Sub() LoadCurrentEntries(Program.FormUrlaubsManager.timeLineMain.Users))
-                t.ContinueWith(Sub(prev)
-                                   Me.Cursor = Cursors.Default
-                                   If prev.IsFaulted Then
-                                       Log.Error("Loading entries failed", prev.Exception)
-                                       MessageBox.Show(prev.Exception.GetBaseException().Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                   Else
-                                       Me.RefreshEntryLists()
-                                   End If
-                               End Sub, TaskScheduler.FromCurrentSynchronizationContext)
+                t = Task.Factory.StartNew(Sub() LoadCurrentEntries(Program.FormUrlaubsManager.timeLineMain.Users))
             Else
-                Dim t As Task = Task.Factory.StartNew(Sub() LoadCurrentEntries())
-                t.ContinueWith(Sub(prev)
-                                   Me.Cursor = Cursors.Default
-                                   If prev.IsFaulted Then
-                                       Log.Error("Loading entries failed", prev.Exception)
-                                       MessageBox.Show(prev.Exception.GetBaseException().Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                   Else
-                                       Me.RefreshEntryLists()
-                                   End If
-                               End Sub, TaskScheduler.FromCurrentSynchronizationContext)
+                t = Task.Factory.StartNew(Sub() LoadCurrentEntries())
             End If
+            ' The load runs on a pool thread. The continuation is bound to the UI context
+            ' captured here, because RefreshEntryLists touches controls. ContinueWith runs
+            ' even if the load failed, so the wait cursor is always reset.
+            t.ContinueWith(Sub(prev)
+                               Me.Cursor = Cursors.Default
+                               If prev.IsFaulted Then
+                                   Log.Error("Loading entries failed", prev.Exception)
+                                   MessageBox.Show(prev.Exception.GetBaseException().Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                               Else
+                                   Me.RefreshEntryLists()
+                               End If
+                           End Sub, TaskScheduler.FromCurrentSynchronizationContext)
         End If
     End Sub
 
