@@ -44,6 +44,30 @@ Public Class ReportTests
         Return System.Text.Encoding.UTF8.GetString(report.Render("PDF"))
     End Function
 
+    ''' <summary>The dynamic report of Laura Weber and Julia Wagner over the pickers' range, as its viewer gets it; no message shows on the way.</summary>
+    Private Shared Function DynamicReportTable(fromDate As Date, untilDate As Date) As DataTable
+        Using options = OpenReport("DynamicReport.rdlc", 5UL, 3UL)
+            CType(Member(options, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = fromDate
+            CType(Member(options, "dtiUntil"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = untilDate
+            Dim table As DataTable = Nothing
+            Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
+                                                                      If TypeOf f Is FormDynamicReports Then
+                                                                          Dim viewer = CType(Member(f, "ReportViewer1"), ReportViewer)
+                                                                          If viewer.LocalReport.DataSources.Count = 0 Then Return False
+                                                                          table = CType(viewer.LocalReport.DataSources.Single().Value, DataTable)
+                                                                          f.Close()
+                                                                      Else
+                                                                          f.DialogResult = DialogResult.OK
+                                                                      End If
+                                                                      Return True
+                                                                  End Function, GetType(FormDynamicReports), GetType(DynamicReports.ReportOptionsDialog))
+                Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
+                Assert.Empty(answerer.Messages)
+            End Using
+            Return table
+        End Using
+    End Function
+
     ''' <summary>The report list shows each report's whole name, so that the similar ones are told apart.</summary>
     <Fact>
     Public Sub ReportList_ShowsWholeNames()
@@ -137,51 +161,16 @@ Public Class ReportTests
     ''' </summary>
     <Fact>
     Public Sub DynamicReport_OneMonthPerEmployee()
-        Using options = OpenReport("DynamicReport.rdlc", 5UL, 3UL)
-            CType(Member(options, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 1)
-            CType(Member(options, "dtiUntil"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 30, 23, 59, 59)
-            Dim viewer As ReportViewer = Nothing
-            Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
-                                                                      If TypeOf f Is FormDynamicReports Then
-                                                                          viewer = CType(Member(f, "ReportViewer1"), ReportViewer)
-                                                                          If viewer.LocalReport.DataSources.Count = 0 Then Return False
-                                                                          f.Close()
-                                                                      Else
-                                                                          f.DialogResult = DialogResult.OK
-                                                                      End If
-                                                                      Return True
-                                                                  End Function, GetType(FormDynamicReports), GetType(DynamicReports.ReportOptionsDialog))
-                Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
-                Assert.Empty(answerer.Messages)
-            End Using
-            Dim table = CType(viewer.LocalReport.DataSources.Single().Value, DataTable)
-            Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
-            Assert.Equal("Telephone", table.Rows(0)("Telephone"))
-        End Using
+        Dim table = DynamicReportTable(New Date(Date.Today.Year, 11, 1), New Date(Date.Today.Year, 11, 30, 23, 59, 59))
+        Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
+        Assert.Equal("Telephone", table.Rows(0)("Telephone"))
     End Sub
 
     ''' <summary>A range starting in the middle of November still shows November: its header row and one row per employee.</summary>
     <Fact>
     Public Sub DynamicReport_RangeStartingMidMonth_ShowsThatMonth()
-        Using options = OpenReport("DynamicReport.rdlc", 5UL, 3UL)
-            CType(Member(options, "dtiFrom"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 15)
-            CType(Member(options, "dtiUntil"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 11, 30, 23, 59, 59)
-            Dim table As DataTable = Nothing
-            Using answerer As New DialogAnswerer(DialogResult.OK, Function(f)
-                                                                      If TypeOf f Is FormDynamicReports Then
-                                                                          Dim viewer = CType(Member(f, "ReportViewer1"), ReportViewer)
-                                                                          If viewer.LocalReport.DataSources.Count = 0 Then Return False
-                                                                          table = CType(viewer.LocalReport.DataSources.Single().Value, DataTable)
-                                                                          f.Close()
-                                                                      Else
-                                                                          f.DialogResult = DialogResult.OK
-                                                                      End If
-                                                                      Return True
-                                                                  End Function, GetType(FormDynamicReports), GetType(DynamicReports.ReportOptionsDialog))
-                Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
-            End Using
-            Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
-        End Using
+        Dim table = DynamicReportTable(New Date(Date.Today.Year, 11, 15), New Date(Date.Today.Year, 11, 30, 23, 59, 59))
+        Assert.Equal({New Date(Date.Today.Year, 11, 1).ToString(" MMMM yyyy"), "Julia Wagner", "Laura Weber"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n))
     End Sub
 
     ''' <summary>
