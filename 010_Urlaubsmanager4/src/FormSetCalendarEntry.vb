@@ -1,4 +1,4 @@
-Imports DevComponents.DotNetBar
+﻿Imports DevComponents.DotNetBar
 Imports EvroLor.Utils
 Imports EvroLor.UserManagement
 Imports EvroLor.AbsenceManagement
@@ -51,9 +51,11 @@ Public Class FormSetCalendarEntry
         End If
 
         ' Stellvertreteraccounts im Mitarbeiter auf Stellvertreter im Organisationsmodell prüfen
-        For Each user As AbsenceUser In _users
+        For i As Integer = 0 To _users.Count - 1
+            Dim user As AbsenceUser = _users(i)
             If user.UserType = UnitUserType.UAlias Then
                 user = Program.UM4.GetUser(user.ID, True, True, True, False)
+                _users(i) = user
             End If
 
             ' A default deputy is reloaded only when it is set and has a positive ID.

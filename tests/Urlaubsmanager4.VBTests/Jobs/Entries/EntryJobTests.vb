@@ -168,6 +168,27 @@ Public Class EntryJobTests
     End Sub
 
     ''' <summary>
+    ''' The entry dialog opened on Laura's substitute account in Sales works with her own record,
+    ''' that of Development.
+    ''' </summary>
+    <Fact>
+    Public Sub EntryDialog_ForASubstituteAccount_TakesTheEmployeesOwnRecord()
+        Dim sales As OrganisationalUnit = UM4.GetOrganisationalUnitByID(2)
+        Dim laura As AbsenceUser = UM4.GetUserLight(5UL)
+        laura.UserType = UnitUserType.Control
+        UM4.SetUserOrganisationalUnit(laura, sales)
+        Try
+            Dim substitute As AbsenceUser = UM4.GetUserListByType(sales, "ALIAS", 2).Single(Function(u) u.ID = 5UL)
+            Using form As New Urlaubsmanager4.FormSetCalendarEntry(New CalendarEntry(Monday(5), Monday(5)) With {.User = substitute}, New List(Of AbsenceUser) From {substitute}), answerer As New DialogAnswerer()
+                form.Show()
+                Assert.Equal(3, CType(Member(Member(form, "pnlSetCalendarEntry"), "Users"), List(Of AbsenceUser)).Single().OrgUnit.ID)
+            End Using
+        Finally
+            UM4.DeleteUserAlias(laura, sales)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Collision test: an application over a leave lock is refused with the collision in the
     ''' action message display, and nothing is stored.
     ''' </summary>
