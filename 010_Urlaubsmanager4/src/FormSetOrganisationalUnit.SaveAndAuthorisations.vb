@@ -49,11 +49,13 @@ Partial Public Class FormSetOrganisationalUnit
         ' unit call has run and Saved is not raised, but the dialog still closes.
         If myReturn > 0 Then
             oOrgUnit.ID = myReturn
+            ' A new unit's leaders and assistants are written against the ID just returned.
+            _orgUnit.ID = myReturn
 
 
             ' Only exactly "0" stores the store ID. "1" takes the Exchange branch above, and any
             ' other value saves the MAPI entry ID without a store ID. Until the reassignment
-            ' further down, _orgUnit is still the unit the dialog opened with.
+            ' further down, _orgUnit is still the unit the dialog opened with, under its stored ID.
             If Program.UM4.GetGlobalParameter("GLOBAL_SYNCHRONIZATION") = "0" Then Program.UM4.SetOrgUnitExStoreID(_orgUnit, _actStoreID)
 
             'First delete former leader from orgunit

@@ -86,6 +86,29 @@ Public Class UnitTests
     End Sub
 
     ''' <summary>
+    ''' A unit added below the company and saved from its properties before it is named gets
+    ''' its leader under the ID that it is stored with.
+    ''' </summary>
+    <Fact>
+    Public Sub NewUnit_SavedFromItsProperties_KeepsItsLeader()
+        Using host As New Form(), admin As New PanelUserAdministration(),
+              answer As New DemoCompany.Answerer(DialogResult.OK, Sub(d)
+                                                                      DemoCompany.Invoke(d, "AddUsersToLeaders", New List(Of AbsenceUser) From {UM4.GetUserLight(6UL)})
+                                                                      DemoCompany.Press(d, "btnSave_Click")
+                                                                  End Sub)
+            host.Controls.Add(admin)
+            host.Show()
+            admin.tvOrganisation.SelectedUnit = New OrganisationalUnit(0, String.Empty)
+            DemoCompany.Invoke(admin.tvOrganisation, "AddOrganisationToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            DemoCompany.Invoke(admin.tvOrganisation, "UnitPropertiesToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+
+            Dim unitID As Integer = CType(Tree(admin).SelectedNode.Tag, AbsenceOrganisationalUnit).ID
+            Assert.Equal(0, ParentOf(unitID))
+            Assert.Equal(unitID, CInt(_db.Query("SELECT organisationalUnitID FROM User_has_OrganisationalUnit WHERE userID = 6 AND unitUserLevelID = 2")))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A unit with employees stays when deleted, an empty one added below the company goes; a
     ''' unit does not move below itself, and moves below another unit.
     ''' </summary>
