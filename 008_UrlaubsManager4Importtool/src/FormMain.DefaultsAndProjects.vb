@@ -241,8 +241,9 @@ Partial Public Class FormMain
 		' IDENTITY_INSERT is turned on so the explicit IDs built below can be written into
 		' DateList.
 		prepString &= String.Format(My.Resources.MSSQL_SET_IDENTITY_INSERT, "DateList", "ON")
-		' Because one Try spans the whole loop, a failing row stops the remaining projects. The
-		' statements built so far, plus IDENTITY_INSERT OFF, are still written and run.
+		' Because one Try spans the whole loop, a failing row stops the remaining projects; its
+		' error is shown. The statements built so far, plus IDENTITY_INSERT OFF, are still written
+		' and run. A project without a caption gets an empty name.
 		Try
 			For Each dr As DataRow In dtProjects.Rows
 				Application.DoEvents()
@@ -254,7 +255,7 @@ Partial Public Class FormMain
 				Else
 					ID_ = 0
 				End If
-				Caption = dr.Item("Caption")
+				Caption = dr.Item("Caption").ToString
 				' Single quotes are doubled because the values are formatted straight into SQL
 				' literals.
 				Caption = Caption.Replace("'", "''")
@@ -328,7 +329,7 @@ Partial Public Class FormMain
 				prepString &= String.Format(My.Resources.MSSQL_InsertDateList, ID_ + 500, Caption, forecolor_.ToArgb, backcolor_.ToArgb, userIdString, dateListString, usageString, hoursString, hoursString, hoursString, hoursString, hoursString, hoursString, hoursString, hoursString, hoursString, hoursString)
 			Next
 		Catch ex As Exception
-
+			MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 		prepString &= String.Format(My.Resources.MSSQL_SET_IDENTITY_INSERT, "DateList", "OFF")
 

@@ -194,6 +194,13 @@ Public Class ImportToolTests
         Assert.Equal(New Date(2026, 4, 23), _db.Query("SELECT MAX(calendarDate) FROM CalendarDate WHERE dateListID = 1001"))
     End Sub
 
+    <Fact>
+    Public Sub Projects_OneWithoutACaption_AndTheOnesAfterIt_AreImported()
+        ' projects are stored under their ID plus 500
+        Assert.Equal("", _db.Query("SELECT dateListName FROM DateList WHERE dateListID = 502"))
+        Assert.Equal("Audit", _db.Query("SELECT dateListName FROM DateList WHERE dateListID = 503"))
+    End Sub
+
     <Theory>
     <InlineData("00000000DCA740C8C042101AB4B908002B2FE18201000000000000002F4F3D4558414D504C452F434E3D4A444F45", "/O=EXAMPLE/CN=JDOE")>
     <InlineData("00000000DCA740C8C042101AB4B908002B2FE18201000000000000002F4F3D4558414D504C452F434E3D4A444F4500", "/O=EXAMPLE/CN=JDOE")>
