@@ -165,5 +165,24 @@ namespace Urlaubsmanager4.Tests.CommonDatabase
             Assert.Equal(240m, _facade.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(_employee.ID, new DateTime(2024, 6, 3)).Minuten());
             Assert.Equal(0m, _facade.ErmittleArbeitszeitDefinitionMitGueltigkeitAmTag(_employee.ID, new DateTime(2023, 12, 25)).Minuten());
         }
+
+        [Fact]
+        public void AStampIsLoadedWithItsProjectAndItsAutomaticWorkTime()
+        {
+            long id;
+            using (var cn = new SqlConnection(_facade.ConnectionString))
+            {
+                cn.Open();
+                id = (long)new SqlCommand("INSERT INTO TimeTable (userID, timeTableTypeID, timeStamp, isStart, autoWorktime, comment) OUTPUT INSERTED.timestampID VALUES (@u, 1, @t, 1, 1, @c)", cn)
+                    { Parameters = { new SqlParameter("@u", (long)_employee.ID), new SqlParameter("@t", new DateTimeOffset(2024, 7, 1, 8, 0, 0, TimeSpan.Zero)), new SqlParameter("@c", "Arzt") } }.ExecuteScalar();
+            }
+
+            ZeiterfassungZeitstempel stamp = TimeStampDB.GetZeitstempel(id);
+
+            Assert.Equal(_employee.ID, stamp.UserId);
+            Assert.Equal("No project", stamp.Projekt.Name);
+            Assert.Equal("Arzt", stamp.Kommentar);
+            Assert.True(stamp.AutoWorktime);
+        }
     }
 }
