@@ -164,9 +164,9 @@ Public Class FormMonthOverViewOptions
         frm.PrintSickness = chkPrintSickness.Checked
         frm.StartLeaveColumn = chkLeaveColumn.Checked
         frm.EndLeaveColumn = chkRemLeaveColumn.Checked
-        ' The date list is only passed when date bars are printed. This branch requires an item to
-        ' be selected in cboDatebar.
-        If chkPrintDatebars.Checked Then
+        ' The date list is only passed when date bars are printed and one is selected in
+        ' cboDatebar. With no user-defined date list, none is printed.
+        If chkPrintDatebars.Checked AndAlso cboDatebar.SelectedItem IsNot Nothing Then
             frm.PrintDateBars = True
             frm.Datelist = CType(CType(cboDatebar.SelectedItem, DevComponents.Editors.ComboItem).Value, Datelist)
         Else
