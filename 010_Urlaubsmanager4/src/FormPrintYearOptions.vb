@@ -67,8 +67,8 @@ Public Class FormPrintYearOptions
             printYearForm.StartDate = New DateTime(CInt(cboYear.SelectedItem), 1, 1)
             printYearForm.EndDate = New DateTime(CInt(cboYear.SelectedItem), 12, 31)
         Else
-            ' With no list selection, _selectedYear must be 1 to 9999, since DateTime throws for
-            ' year 0.
+            ' With no list selection and no year passed in, the current year is printed.
+            If _selectedYear = 0 Then _selectedYear = Date.Now.Year
             printYearForm.StartDate = New DateTime(_selectedYear, 1, 1)
             printYearForm.EndDate = New DateTime(_selectedYear, 12, 31)
         End If
