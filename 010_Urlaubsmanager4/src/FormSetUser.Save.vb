@@ -337,8 +337,9 @@ Partial Public Class FormSetUser
               End If
 
               ' Leave is scaled by the ratio of new to old share of the year. Example: 30 days,
-              ' old share 1.0, new share 0.5 gives 15 before rounding.
-              Dim anLeave As Decimal = roundFNC(addledForm.AnnualLeave * (percantage_new / percantage_old))
+              ' old share 1.0, new share 0.5 gives 15 before rounding. A year outside the old
+              ' employment is scaled from a whole year.
+              Dim anLeave As Decimal = roundFNC(addledForm.AnnualLeave * (percantage_new / If(percantage_old = 0, 1, percantage_old)))
               addledForm.AnnualLeave = anLeave
               addledForm.ShowDialog()
               addledForm.Dispose()
@@ -378,8 +379,10 @@ Partial Public Class FormSetUser
   Private Function EmploymentYearPercentage(ByVal entryDate As Date, ByVal retirementDate As Date, ByVal referenceYear As Integer) As Double
 
 
-      ' A date in any other year, earlier or later, is replaced by the year's bounds: 1 January,
-      ' or 1 January of the next year for the exit date.
+      ' A year before the entry or after the exit has no share; an exit date up to 1 January 1900
+      ' is none. Otherwise a date in another year is replaced by the year's bounds: 1 January, or
+      ' 1 January of the next year for the exit date.
+      If entryDate.Year > referenceYear OrElse (retirementDate > New DateTime(1900, 1, 1) AndAlso retirementDate.Year < referenceYear) Then Return 0
       If entryDate.Year <> referenceYear Then entryDate = New Date(referenceYear, 1, 1)
       If retirementDate.Year <> referenceYear Then retirementDate = New Date(referenceYear + 1, 1, 1)
 

@@ -96,6 +96,28 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
+    ''' Julia's entry on 1 July this year moves to 1 February next year: her leave of this year,
+    ''' which she is no longer employed in, is adjusted to none, and next year's to its share.
+    ''' </summary>
+    <Fact>
+    Public Sub EntryDateMovedIntoNextYear_AdjustsTheLeaveOfBothYears()
+        Dim year As Integer = Date.Today.Year
+        _db.Query("UPDATE [User] SET entryDate = '" & year & "0701' WHERE userID = 3")
+        UM4.EnsureVacationYearsForUser(UM4.GetUserLight(3UL), year, year + 1)
+        Using f As New FormSetUser(UM4.GetUserLight(3UL)),
+              answer As New DemoCompany.Answerer(DialogResult.Yes, Sub(d)
+                                                                       If TypeOf d Is FormEmployeeinformation Then DemoCompany.Press(d, "btnSave_Click") Else d.Close()
+                                                                   End Sub)
+            f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
+            f.Show()
+            CType(Ctl(f, "dtiDateOfEntry"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(year + 1, 2, 1)
+            DemoCompany.Press(f, "btnSave_Click")
+        End Using
+        Assert.Equal(0D, CDec(_db.Query("SELECT annualLeave FROM VacationLimit WHERE userID = 3 AND vacationYear = " & year)))
+        Assert.Equal(27.5D, CDec(_db.Query("SELECT annualLeave FROM VacationLimit WHERE userID = 3 AND vacationYear = " & (year + 1))))
+    End Sub
+
+    ''' <summary>
     ''' An employee of a unit that is not listed first, opened from the user administration's list,
     ''' shows his own unit; saving keeps him in it, and his row keeps his personal number.
     ''' </summary>
