@@ -107,6 +107,43 @@ Public Class PrintTests
     End Sub
 
     ''' <summary>
+    ''' The print options where nothing is there to choose: the administrator, who has no leave
+    ''' years, gets the current year printed, and the month overview asked for date bars while no
+    ''' date bar list exists prints without them.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintOptions_WithNothingToChoose_StillPrint()
+        Dim print As FormPrintYear = Nothing
+        Using options As New FormPrintYearOptions(), answerer As New DialogAnswerer(DialogResult.OK, Function(f)
+                                                                                                      print = CType(f, FormPrintYear)
+                                                                                                      f.Close()
+                                                                                                      Return True
+                                                                                                  End Function, GetType(FormPrintYear))
+            options.Show()
+            Invoke(options, "btnOK_Click", options, EventArgs.Empty)
+        End Using
+        Assert.Equal(New Date(Date.Today.Year, 1, 1), print.StartDate)
+
+        Dim overview As FormMonthOverView = Nothing
+        Query("UPDATE DateList SET dateListTypeID = 1 WHERE dateListID = 3")
+        Try
+            Using options As New FormMonthOverViewOptions With {.StartDate = New Date(Date.Today.Year, 1, 1)}, answerer As New DialogAnswerer(DialogResult.OK, Function(f)
+                                                                                                                                                                      overview = CType(f, FormMonthOverView)
+                                                                                                                                                                      f.Close()
+                                                                                                                                                                      Return True
+                                                                                                                                                                  End Function, GetType(FormMonthOverView))
+                options.Show()
+                Invoke(options, "AddUserToEmployeeList", New List(Of AbsenceUser) From {Demo(3UL)})
+                CType(Member(options, "chkPrintDatebars"), CheckBox).Checked = True
+                Invoke(options, "btnPrint_Click", options, EventArgs.Empty)
+            End Using
+        Finally
+            Query("UPDATE DateList SET dateListTypeID = 2 WHERE dateListID = 3")
+        End Try
+        Assert.False(overview.PrintDateBars)
+    End Sub
+
+    ''' <summary>
     ''' The pages that the form's preview shows once the form opens the preview through its own
     ''' DialogDarstellen (Mono's PrintPreviewControl keeps them in its field page_infos).
     ''' </summary>
