@@ -1,4 +1,4 @@
-﻿Imports DevComponents.DotNetBar
+Imports DevComponents.DotNetBar
 Imports EvroLor.Utils
 Imports EvroLor.UserManagement
 Imports EvroLor.AbsenceManagement
