@@ -13,12 +13,12 @@ Public MustInherit Class IntegrationJob
     Implements IClassFixture(Of SqlServerStandIn)
 
     Protected ReadOnly Sql As SqlServerStandIn
-    Private Shared ReadOnly Created As New HashSet(Of Integer)
+    Private Shared ReadOnly Created As New HashSet(Of SqlServerStandIn)
     Protected Shared ReadOnly ProgramModule As Type = GetType(Urlaubsmanager4.PluginManager).Assembly.GetType("Urlaubsmanager4.Program")
 
     Protected Sub New(sql As SqlServerStandIn)
         Me.Sql = sql
-        If Created.Add(sql.Port) Then
+        If Created.Add(sql) Then
             Query("CREATE DATABASE [UM4]", "master")
             For Each script In {"UM4_CREATE_DB.sql", "UM4_CREATE_DB_DemoData.sql"}
                 For Each batch In Text.RegularExpressions.Regex.Split(File.ReadAllText(Path.Combine(RepositoryRoot(), "007_UM4DatabaseConfigurator", "src", script)), "^\s*GO\s*$", Text.RegularExpressions.RegexOptions.Multiline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
