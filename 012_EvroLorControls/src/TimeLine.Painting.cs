@@ -162,7 +162,8 @@ namespace EvroLor.Controls
                     if (dl.Dates.Count > 0)
                     {
                         // The column that contains the project start sets the rectangle and marks
-                        // the project as found, so a later column outside the range can draw it.
+                        // the project as found, so a later column outside the range, or the last
+                        // column, can draw it.
                         if (dl.Dates[0].DateValue >= dt && dl.Dates[0].DateValue < dt.AddDays(1))
                         {
                             rec = dgTimeLine.GetCellDisplayRectangle(i, r.Index, true);
@@ -187,11 +188,12 @@ namespace EvroLor.Controls
                                 }
                             }
                         }
-                        else if (blocked || (i == dgTimeLine.Columns.Count - 1))
+                        if ((blocked && dt > dl.Dates[dl.Dates.Count - 1].DateValue) || (i == dgTimeLine.Columns.Count - 1))
                         {
-                            // At the last column this only draws if the start column was seen;
-                            // otherwise the project started before the first column and is not
-                            // drawn.
+                            // The last column draws the bar also when it has just widened it, so a
+                            // project that runs to or past it is drawn. It only draws if the start
+                            // column was seen; otherwise the project started before the first
+                            // column and is not drawn.
                             if (!blocked || !_showProjects)
                                 continue;
 

@@ -170,6 +170,33 @@ namespace Urlaubsmanager4.Tests.TimeLine
         }
 
         [Fact]
+        public void AProjectRunningToTheYearsLastDayIsDrawn()
+        {
+            using (var form = new Form { Size = new Size(900, 400) })
+            {
+                _timeLine.Dock = DockStyle.Fill;
+                form.Controls.Add(_timeLine);
+                form.Show();
+                Load();
+                _timeLine.ShowProjects = true;
+                _timeLine.JumpToDate(new DateTime(_year, 12, 15));
+                Application.DoEvents();
+                DataGridViewRow row = Grid.Rows.Cast<DataGridViewRow>().First(r => r.HeaderCell.Tag is AbsenceUser);
+                var project = new Datelist(1, "Year-end closing") { BackColor = Color.Blue.ToArgb() };
+                project.Dates.Add(new CalendarDate { DateValue = new DateTime(_year, 12, 29) });
+                project.Dates.Add(new CalendarDate { DateValue = new DateTime(_year, 12, 31) });
+                ((AbsenceUser)row.HeaderCell.Tag).ActualProjects.Add(project);
+                using (var bitmap = new Bitmap(Grid.Width, Grid.Height))
+                {
+                    using (Graphics g = Graphics.FromImage(bitmap))
+                        typeof(TimeLineControl).GetMethod("DrawProjects", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(_timeLine, new object[] { row, g });
+                    Rectangle lastDay = Grid.GetCellDisplayRectangle(Grid.Columns.Count - 1, row.Index, true);
+                    Assert.Contains(Enumerable.Range(lastDay.Y, lastDay.Height - 1), y => bitmap.GetPixel(lastDay.X + lastDay.Width / 2, y).A != 0);
+                }
+            }
+        }
+
+        [Fact]
         public void AnEntryFillsItsDaysInTheRowsOfItsUserAndDeputy()
         {
             Load();
