@@ -118,6 +118,25 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>
+    ''' "Apply to all years" of the annual leave and of the expiry day, for an employee who has no
+    ''' leave years yet, stores them as his defaults.
+    ''' </summary>
+    <Fact>
+    Public Sub AppliedToAllYears_ForAnEmployeeWithoutLeaveYears_AreStoredAsHisDefaults()
+        _db.Query("DELETE FROM VacationLimit WHERE userID = 1 AND vacationYear <> 1900")
+        Using f As New FormSetUser(UM4.GetUserLight(1UL)), answer As New DemoCompany.Answerer(DialogResult.Yes)
+            f.SetAvailableUnits(UM4.AuthOrgUnits.FlattenTree(True))
+            f.Show()
+            CType(Ctl(f, "numAnnualLeave"), NumericUpDown).Value = 28
+            DemoCompany.Press(f, "btnApplyAnnualLeaveToAllYears_Click")
+            CType(Ctl(f, "dtiVacationExpiryDate"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(Date.Today.Year, 4, 30)
+            DemoCompany.Press(f, "btnApplyExpiryDateToAllYears_Click")
+        End Using
+        Assert.Equal(28D, CDec(_db.Query("SELECT annualLeave FROM VacationLimit WHERE userID = 1 AND vacationYear = 1900")))
+        Assert.Equal(New Date(1900, 4, 30), CDate(_db.Query("SELECT vacationExpiry FROM VacationLimit WHERE userID = 1 AND vacationYear = 1900")))
+    End Sub
+
+    ''' <summary>
     ''' An employee of a unit that is not listed first, opened from the user administration's list,
     ''' shows his own unit; saving keeps him in it, and his row keeps his personal number.
     ''' </summary>
