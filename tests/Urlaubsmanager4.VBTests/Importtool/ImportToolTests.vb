@@ -76,6 +76,11 @@ Public Class ImportToolFixture
         form.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)
     End Sub
 
+    ''' <summary>"Start import" pressed once more on the loaded export.</summary>
+    Public Sub StartImportAgain()
+        Run(_form, "btnPruefen_Click", _form, EventArgs.Empty)
+    End Sub
+
     Public Function Query(sql As String) As Object
         Using cn As New SqlConnection(ConnectionString)
             cn.Open()
@@ -192,6 +197,28 @@ Public Class ImportToolTests
     Public Sub Datebars_RunToTheirLastDay()
         ' the fair from 20 to 23 April 2026 (group 1, stored under its ID plus 1000) keeps its last day
         Assert.Equal(New Date(2026, 4, 23), _db.Query("SELECT MAX(calendarDate) FROM CalendarDate WHERE dateListID = 1001"))
+    End Sub
+
+    <Fact>
+    Public Sub Import_WithoutTheHolidayExport_StopsBeforeDeletingAnything()
+        ' the holiday table, also the lower-case copy that the tool's rewrite leaves under Mono
+        Dim holidays As String() = Directory.GetFiles(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "tempUM4", "Import"), "*.xml").
+            Where(Function(f) Path.GetFileName(f).Equals("UM3_HOLIDAYS.xml", StringComparison.OrdinalIgnoreCase)).ToArray()
+        For Each f In holidays
+            File.Move(f, f & ".away")
+        Next
+        Try
+            Using answerer As New DemoCompany.Answerer(DialogResult.OK)
+                _db.StartImportAgain()
+                Assert.NotEmpty(answerer.Messages)
+            End Using
+        Finally
+            For Each f In holidays
+                File.Move(f & ".away", f)
+            Next
+        End Try
+        Assert.Equal(1, _db.Query("SELECT COUNT(*) FROM [User] WHERE surname = 'Muster'"))
+        Assert.NotEqual(0, _db.Query("SELECT COUNT(*) FROM CalendarDate"))
     End Sub
 
     <Fact>
