@@ -57,6 +57,17 @@ namespace Urlaubsmanager4.Tests.TimeLine
             _timeLine.FullReload();
         }
 
+        /// <summary>The time line in a shown window of 900 x 400, filled as the main window fills it.</summary>
+        Form ShowFilled()
+        {
+            var form = new Form { Size = new Size(900, 400) };
+            _timeLine.Dock = DockStyle.Fill;
+            form.Controls.Add(_timeLine);
+            form.Show();
+            Load();
+            return form;
+        }
+
         DataGridView Grid => (DataGridView)typeof(TimeLineControl).GetField("dgTimeLine", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_timeLine);
 
         DataGridViewCell Cell(ulong userID, int month, int day)
@@ -148,12 +159,8 @@ namespace Urlaubsmanager4.Tests.TimeLine
         [Fact]
         public void TheWeekRowKeepsToTheScrolledDaysAfterAResize()
         {
-            using (var form = new Form { Size = new Size(900, 400) })
+            using (Form form = ShowFilled())
             {
-                _timeLine.Dock = DockStyle.Fill;
-                form.Controls.Add(_timeLine);
-                form.Show();
-                Load();
                 Application.DoEvents();
                 var grid = (EvroLor.Controls.RestrictedDataGridView)Grid;
                 var weeks = (Panel)Field("pnlTimeLineHeader");
@@ -172,12 +179,8 @@ namespace Urlaubsmanager4.Tests.TimeLine
         [Fact]
         public void AProjectRunningToTheYearsLastDayIsDrawn()
         {
-            using (var form = new Form { Size = new Size(900, 400) })
+            using (Form form = ShowFilled())
             {
-                _timeLine.Dock = DockStyle.Fill;
-                form.Controls.Add(_timeLine);
-                form.Show();
-                Load();
                 _timeLine.ShowProjects = true;
                 _timeLine.JumpToDate(new DateTime(_year, 12, 15));
                 Application.DoEvents();
